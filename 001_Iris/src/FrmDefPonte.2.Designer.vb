@@ -1,0 +1,57 @@
+Partial Class FrmDefPonte
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents CboCat As System.Windows.Forms.ComboBox
+    Friend WithEvents GrdMat As System.Windows.Forms.DataGridView
+    Friend WithEvents GrpDati As System.Windows.Forms.GroupBox
+    Friend WithEvents RbtDatoUte As System.Windows.Forms.RadioButton
+    Friend WithEvents RbtDato10355 As System.Windows.Forms.RadioButton
+    Friend WithEvents RbtDato10456 As System.Windows.Forms.RadioButton
+    Friend WithEvents RbtDato10351 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TxtLambda As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents CboCatMat As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TxtMu As System.Windows.Forms.TextBox
+    Friend WithEvents TxtDescrMat As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GrdSpessOrizz As System.Windows.Forms.DataGridView
+    Friend WithEvents Column6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GrdSpessVert As System.Windows.Forms.DataGridView
+    Friend WithEvents CtmMat As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MnuCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuSplitCol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PicGraf As System.Windows.Forms.PictureBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TxtDescrPonte As System.Windows.Forms.TextBox
+    Friend WithEvents GrdComp As System.Windows.Forms.DataGridView
+    Friend WithEvents MnuClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PnlGraf As System.Windows.Forms.Panel
+    Friend WithEvents BtnZoomPiu As System.Windows.Forms.Button
+    Friend WithEvents BtnZoomMeno As System.Windows.Forms.Button
+    Friend WithEvents TabPonte As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents CboMese As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TxtTest As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TxtURest As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents GrpEst As System.Windows.Forms.GroupBox
+    Friend WithEvents TipMat As ToolTip
+    Friend WithEvents GrpRs As GroupBox
+    Friend WithEvents TxtRsiOb As TextBox
+    Friend WithEvents Label28 As Label
+    Friend WithEvents Label29 As Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class FrmDefPonte
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CboBint2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents TxtUr3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtT3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents CboBint3 As System.Windows.Forms.ComboBox
+    Friend WithEvents MnuSelectColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BtnUndo As System.Windows.Forms.Button
+    Friend WithEvents BtnRedo As System.Windows.Forms.Button
+    Friend WithEvents BtnInfoR As System.Windows.Forms.Button
+    Friend WithEvents RbtDatoLett As System.Windows.Forms.RadioButton
+    Friend WithEvents RbtDato6946 As System.Windows.Forms.RadioButton
+    Friend WithEvents RbtDato11552 As System.Windows.Forms.RadioButton
+    Friend WithEvents PnlBtr0 As System.Windows.Forms.Panel
+    Friend WithEvents CboBtr0 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtBtr0 As System.Windows.Forms.TextBox
+    Friend WithEvents BtnInfoBtr0 As System.Windows.Forms.Button
+    Friend WithEvents PnlBtr1 As System.Windows.Forms.Panel
+    Friend WithEvents BtnInfoBtr1 As System.Windows.Forms.Button
+    Friend WithEvents CboBtr1 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtBtr1 As System.Windows.Forms.TextBox
+    Friend WithEvents PnlBtr2 As System.Windows.Forms.Panel
+    Friend WithEvents BtnInfoBtr2 As System.Windows.Forms.Button
+    Friend WithEvents CboBtr2 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtBtr2 As System.Windows.Forms.TextBox
+    Friend WithEvents PnlBtr3 As System.Windows.Forms.Panel
+    Friend WithEvents BtnInfoBtr3 As System.Windows.Forms.Button
+    Friend WithEvents CboBtr3 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtBtr3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPerimetro As System.Windows.Forms.TextBox
+    Friend WithEvents txtArea As System.Windows.Forms.TextBox
+    Friend WithEvents lblD As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents BtnInfoMat As System.Windows.Forms.Button
+    Friend WithEvents btnInfoC As System.Windows.Forms.Button
+    Friend WithEvents PnlRsi As System.Windows.Forms.Panel
+    Friend WithEvents MnuSplitRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TxtZ As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents PnlTUR0 As Panel
+    Friend WithEvents PnlTUR1 As Panel
+    Friend WithEvents PnlTUR2 As Panel
+    Friend WithEvents PnlTUR3 As Panel
+    Friend WithEvents GrpMuro1 As GroupBox
+    Friend WithEvents TxtZ1 As TextBox
+    Friend WithEvents Label63 As Label
+    Friend WithEvents LblUbw1 As Label
+    Friend WithEvents Label66 As Label
+End Class
