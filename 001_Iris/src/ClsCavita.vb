@@ -40,9 +40,9 @@ Public Class ClsCavita
     ''' This Access version does not create the table on failure, so the cavita table must already
     ''' exist. OleDb binds parameters by position, so their order must follow the VALUES list.
     ''' </summary>
-    Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer, ByVal nr As Integer)
-        Dim cmd As OleDb.OleDbCommand
-        cmd = New OleDb.OleDbCommand("", cnn)
+    Public Sub Salva(ByVal cnn As OleDbConnection, ByVal ID As Integer, ByVal nr As Integer)
+        Dim cmd As OleDbCommand
+        cmd = New OleDbCommand("", cnn)
         cmd.CommandText = "INSERT INTO cavita (ID,nr,nAmb,T,P,Rs,Apert) " &
             "VALUES (@ID,@nr,@nAmb,@T,@P,@Rs,@Apert)"
         cmd.Parameters.AddWithValue("@ID", ID)
@@ -87,11 +87,11 @@ Public Class ClsCavita
 
     End Sub
 
-    Public Sub Apri(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer, ByVal nr As Integer)
-        Dim cmd As OleDb.OleDbCommand
-        Dim dr As OleDb.OleDbDataReader
+    Public Sub Apri(ByVal cnn As OleDbConnection, ByVal ID As Integer, ByVal nr As Integer)
+        Dim cmd As OleDbCommand
+        Dim dr As OleDbDataReader
 
-        cmd = New OleDb.OleDbCommand("SELECT * FROM cavita WHERE ID=@ID AND nr=@nr", cnn)
+        cmd = New OleDbCommand("SELECT * FROM cavita WHERE ID=@ID AND nr=@nr", cnn)
         cmd.Parameters.AddWithValue("@ID", ID)
         cmd.Parameters.AddWithValue("@nr", nr)
         ' A failing query, such as a missing table, returns silently and leaves the fields

@@ -94,8 +94,8 @@ Public Class ClsFinestraIris
             If Not CType(dr.Item("chk"), Boolean) Then Continue For
             Dim id As Integer = CInt(dr.Item(0))
             Dim sdc As New ClsFinestraIris
-            If TypeOf grdImp.Tag Is OleDb.OleDbConnection Then
-                sdc.Apri(CType(grdImp.Tag, OleDb.OleDbConnection), id)
+            If TypeOf grdImp.Tag Is OleDbConnection Then
+                sdc.Apri(CType(grdImp.Tag, OleDbConnection), id)
             Else
                 sdc.Apri(CType(grdImp.Tag, SQLite.SQLiteConnection), id)
             End If
@@ -111,11 +111,11 @@ Public Class ClsFinestraIris
 #End Region
 
 #Region "Salva - Apri"
-    Public Overrides Sub Apri(cnn As OleDb.OleDbConnection, ID As Integer)
-        Dim cmd As OleDb.OleDbCommand
-        Dim dr As OleDb.OleDbDataReader
+    Public Overrides Sub Apri(cnn As OleDbConnection, ID As Integer)
+        Dim cmd As OleDbCommand
+        Dim dr As OleDbDataReader
 
-        cmd = New OleDb.OleDbCommand("SELECT * FROM finestre WHERE ID=@id", cnn)
+        cmd = New OleDbCommand("SELECT * FROM finestre WHERE ID=@id", cnn)
         cmd.Parameters.AddWithValue("@id", ID)
         Try
             dr = cmd.ExecuteReader()
@@ -199,14 +199,14 @@ Public Class ClsFinestraIris
         CalcLambda()
     End Sub
 
-    Public Overrides Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
-        Dim cmd As OleDb.OleDbCommand
-        Dim tran As OleDb.OleDbTransaction
-        Dim prm As OleDb.OleDbParameterCollection
+    Public Overrides Sub Salva(cnn As OleDbConnection, ID As Integer)
+        Dim cmd As OleDbCommand
+        Dim tran As OleDbTransaction
+        Dim prm As OleDbParameterCollection
         'Apro transazione
         tran = cnn.BeginTransaction()
         'CREO IL COMANDO
-        cmd = New OleDb.OleDbCommand("", cnn)
+        cmd = New OleDbCommand("", cnn)
         cmd.Transaction = tran
         cmd.CommandText = "INSERT INTO finestre (ID, descr, Uw, spess, mu, area) VALUES (@ID, @descr, @Uw, @spess, @mu, @area)"
         With cmd

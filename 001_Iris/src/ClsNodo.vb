@@ -39,8 +39,8 @@ Public Class ClsNodo
 	''' <summary>
 	''' Saves only the dimensions, not the materials.
 	''' </summary>
-	Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
-		Dim cmd As New OleDb.OleDbCommand("", cnn)
+	Sub Salva(ByVal cnn As OleDbConnection, ByVal ID As Integer)
+		Dim cmd As New OleDbCommand("", cnn)
 		cmd.CommandText = String.Format("UPDATE ponti SET m={0}, n={1} WHERE ID={2}", mat.Count, mat(0).Count, ID)
 		cmd.ExecuteNonQuery()
 	End Sub

@@ -3,10 +3,10 @@ Imports it.zenvozo.base.ZenvozoRif
 Imports it.zenvozo.base.ZenvozoRegole
 Imports it.zenvozo.base.ZenvozoMath
 Imports it.zenvozo.base.ZenvozoRtfRep
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Styles
-Imports MigraDoc.Rendering
-Imports MigraDoc.RtfRendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Styles
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.RtfRendering
 
 Partial Public MustInherit Class ClsPonte
     Inherits it.zenvozo.base.ClsInvolucro
@@ -46,7 +46,7 @@ Partial Public MustInherit Class ClsPonte
         Dim tab As Tables.Table
         tab = sec.AddTable
         tab.Borders.Width = 1
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
         tab.AddColumn("1cm").Format.Alignment = ParagraphAlignment.Center
         tab.AddColumn("10cm").Format.Alignment = ParagraphAlignment.Left
@@ -81,16 +81,16 @@ Partial Public MustInherit Class ClsPonte
                 ' still yields a row, but its type cell is empty.
                 Select Case cli.Bint(ii)
                     Case 0
-                        tab(cnt, 0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.Blue
-                        tab(cnt, 1).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.Blue
+                        tab(cnt, 0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.Blue
+                        tab(cnt, 1).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.Blue
                         tab(cnt, 1).AddParagraph("Ambiente esterno")
                     Case 1
-                        tab(cnt, 0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.Green
-                        tab(cnt, 1).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.Green
+                        tab(cnt, 0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.Green
+                        tab(cnt, 1).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.Green
                         tab(cnt, 1).AddParagraph("Ambiente interno non riscaldato")
                     Case 2
-                        tab(cnt, 0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.Red
-                        tab(cnt, 1).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.Red
+                        tab(cnt, 0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.Red
+                        tab(cnt, 1).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.Red
                         tab(cnt, 1).AddParagraph("Ambiente interno riscaldato")
                 End Select
             End If
@@ -101,7 +101,7 @@ Partial Public MustInherit Class ClsPonte
 
         tab = sec.AddTable
         tab.Borders.Width = 1
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
         ' The first column holds the row labels and is shaded. The header row is shaded too, and
         ' its label cell stays blank.
         tab.AddColumn("7cm").Shading.Color = lightGray
@@ -211,7 +211,7 @@ Partial Public MustInherit Class ClsPonte
 
         tab = sec.AddTable
         tab.Borders.Width = 1
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
         tab.AddColumn("12cm").Shading.Color = lightGray
         tab.AddColumn("5cm").Format.Alignment = ParagraphAlignment.Center
 
@@ -234,8 +234,8 @@ Partial Public MustInherit Class ClsPonte
         ' into MigraDoc's own Font and Color types.
         Dim resMuff = SetComparisonResult(Convert.ToByte(Bmuffa = 0))
         With rig(1).AddParagraph
-            Dim fntMuff As New MigraDoc.DocumentObjectModel.Font(resMuff.Item3.OriginalFontName)
-            fntMuff.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(resMuff.Item2.R, resMuff.Item2.G, resMuff.Item2.B)
+            Dim fntMuff As New MigraDocCore.DocumentObjectModel.Font(resMuff.Item3.OriginalFontName)
+            fntMuff.Color = New MigraDocCore.DocumentObjectModel.Color(resMuff.Item2.R, resMuff.Item2.G, resMuff.Item2.B)
             .AddFormattedText(CStr(resMuff.Item1), fntMuff)
         End With
 
@@ -244,8 +244,8 @@ Partial Public MustInherit Class ClsPonte
         ' Same mapping as the mould check: Bcond = 0 passes 1, anything else 0.
         Dim resCond = SetComparisonResult(Convert.ToByte(Bcond = 0))
         With rig(1).AddParagraph
-            Dim fntCond As New MigraDoc.DocumentObjectModel.Font(resCond.Item3.OriginalFontName)
-            fntCond.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(resCond.Item2.R, resCond.Item2.G, resCond.Item2.B)
+            Dim fntCond As New MigraDocCore.DocumentObjectModel.Font(resCond.Item3.OriginalFontName)
+            fntCond.Color = New MigraDocCore.DocumentObjectModel.Color(resCond.Item2.R, resCond.Item2.G, resCond.Item2.B)
             .AddFormattedText(CStr(resCond.Item1), fntCond)
         End With
 

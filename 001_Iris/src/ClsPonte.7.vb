@@ -9,11 +9,11 @@ Partial Public MustInherit Class ClsPonte
     ''' slab and node, plus the note if there is one. Overridable so a derived bridge can lay out
     ''' its own page.
     ''' </summary>
-    Public Overridable Sub ScriviDescrMat(ByRef sec As MigraDoc.DocumentObjectModel.Section)
+    Public Overridable Sub ScriviDescrMat(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
 
         'aggiunge una pagina di descrizione dei materiali:
-        Dim tab As MigraDoc.DocumentObjectModel.Tables.Table
-        Dim row As MigraDoc.DocumentObjectModel.Tables.Row
+        Dim tab As MigraDocCore.DocumentObjectModel.Tables.Table
+        Dim row As MigraDocCore.DocumentObjectModel.Tables.Row
         sec.AddPageBreak()
         sec.AddParagraph("Descrizione materiali", "Heading4")
         'aggiunge immagine:
@@ -28,7 +28,7 @@ Partial Public MustInherit Class ClsPonte
             .DisegnaPonteMat(975, 600, 1, Nothing)
             ' The width of 17.0 matches the 17 cm width of every table on the page (1 + 10 + 3 +
             ' 3, or 1 + 13 + 3).
-            ZenvozoRtfRep.AddImageToParagraph(.img, sec.AddParagraph, 17.0, MigraDoc.DocumentObjectModel.ParagraphAlignment.Center)
+            ZenvozoRtfRep.AddImageToParagraph(.img, sec.AddParagraph, 17.0, MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center)
         End With
 
         ' The two tests may be met by different materials: one layer with Lambda > 0 and any layer
@@ -52,16 +52,16 @@ Partial Public MustInherit Class ClsPonte
 
             tab = sec.AddTable()
             tab.Borders.Width = 1
-            tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+            tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
-            tab.AddColumn("1cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
-            tab.AddColumn("10cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
-            tab.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-            tab.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
+            tab.AddColumn("1cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
+            tab.AddColumn("10cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
+            tab.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+            tab.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
 
             row = tab.AddRow
             row.Shading.Color = ZenvozoRtfRep.lightGray
-            row.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+            row.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
             ' Cell 0 of the header stays empty; in the data rows that column holds the material
             ' number on its colour.
             row.Cells.Item(1).AddParagraph("Materiale")
@@ -82,7 +82,7 @@ Partial Public MustInherit Class ClsPonte
                     row = tab.AddRow
                     ' Unlike the legends, which use FromRgb, the material colour is copied
                     ' together with its alpha.
-                    row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromArgb(m.Colore.A, m.Colore.R, m.Colore.G, m.Colore.B)
+                    row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(m.Colore.A, m.Colore.R, m.Colore.G, m.Colore.B)
                     row.Cells.Item(0).AddParagraph(n.ToString)
 
                     row.Cells.Item(1).AddParagraph(m.Descr)
@@ -99,16 +99,16 @@ Partial Public MustInherit Class ClsPonte
 
             tab = sec.AddTable()
             tab.Borders.Width = 1
-            tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+            tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
-            tab.AddColumn("1cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
-            tab.AddColumn("10cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
-            tab.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-            tab.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
+            tab.AddColumn("1cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
+            tab.AddColumn("10cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
+            tab.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+            tab.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
 
             row = tab.AddRow
             row.Shading.Color = ZenvozoRtfRep.lightGray
-            row.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+            row.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
             row.Cells.Item(1).AddParagraph("Materiale")
             row.Cells.Item(2).AddParagraph("s" & vbNewLine & "[m]")
             With row.Cells.Item(3).AddParagraph()
@@ -121,7 +121,7 @@ Partial Public MustInherit Class ClsPonte
                 n += 1
                 If m.Lambda > 0 Then
                     row = tab.AddRow()
-                    row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromArgb(m.Colore.A, m.Colore.R, m.Colore.G, m.Colore.B)
+                    row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(m.Colore.A, m.Colore.R, m.Colore.G, m.Colore.B)
                     row.Cells.Item(0).AddParagraph(n.ToString)
 
                     row.Cells.Item(1).AddParagraph(m.Descr)
@@ -140,16 +140,16 @@ Partial Public MustInherit Class ClsPonte
 
             tab = sec.AddTable()
             tab.Borders.Width = 1
-            tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+            tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
-            tab.AddColumn("1cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
-            tab.AddColumn("10cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
-            tab.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-            tab.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
+            tab.AddColumn("1cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
+            tab.AddColumn("10cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
+            tab.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+            tab.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
 
             row = tab.AddRow
             row.Shading.Color = ZenvozoRtfRep.lightGray
-            row.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+            row.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
             row.Cells.Item(1).AddParagraph("Materiale")
             row.Cells.Item(2).AddParagraph("s" & vbNewLine & "[m]")
             With row.Cells.Item(3).AddParagraph()
@@ -162,7 +162,7 @@ Partial Public MustInherit Class ClsPonte
                 n += 1
                 If m.Lambda > 0 Then
                     row = tab.AddRow()
-                    row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromArgb(m.Colore.A, m.Colore.R, m.Colore.G, m.Colore.B)
+                    row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(m.Colore.A, m.Colore.R, m.Colore.G, m.Colore.B)
                     row.Cells.Item(0).AddParagraph(n.ToString)
 
                     row.Cells.Item(1).AddParagraph(m.Descr)
@@ -180,15 +180,15 @@ Partial Public MustInherit Class ClsPonte
 
         tab = sec.AddTable()
         tab.Borders.Width = 1
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
-        tab.AddColumn("1cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
-        tab.AddColumn("13cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
-        tab.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
+        tab.AddColumn("1cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
+        tab.AddColumn("13cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
+        tab.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
 
         row = tab.AddRow
         row.Shading.Color = ZenvozoRtfRep.lightGray
-        row.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        row.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
         row.Cells.Item(1).AddParagraph("Materiale")
         With row.Cells.Item(2).AddParagraph()
             .AddFormattedText("l", "sym")
@@ -211,7 +211,7 @@ Partial Public MustInherit Class ClsPonte
                     row = tab.AddRow
                     row.Cells.Item(0).AddParagraph(i.ToString)
                     With nodo.mat(ii)(jj)
-                        row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromArgb(.Colore.A,
+                        row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(.Colore.A,
                                                                                                       .Colore.R,
                                                                                                       .Colore.G,
                                                                                                       .Colore.B)
@@ -232,9 +232,9 @@ Partial Public MustInherit Class ClsPonte
 
             tab = sec.AddTable()
             tab.Borders.Width = 1
-            tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+            tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
-            tab.AddColumn("17cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
+            tab.AddColumn("17cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
 
 
             row = tab.AddRow
@@ -247,27 +247,27 @@ Partial Public MustInherit Class ClsPonte
     ''' Writes the boundary-conditions table that heads every graph page: one outdoor row, then one
     ''' row per indoor environment.
     ''' </summary>
-    Public Sub ScriviTabCond(ByRef sec As MigraDoc.DocumentObjectModel.Section)
+    Public Sub ScriviTabCond(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
 
-        Dim tab As MigraDoc.DocumentObjectModel.Tables.Table
-        Dim row As MigraDoc.DocumentObjectModel.Tables.Row
-        Dim p As MigraDoc.DocumentObjectModel.Paragraph
+        Dim tab As MigraDocCore.DocumentObjectModel.Tables.Table
+        Dim row As MigraDocCore.DocumentObjectModel.Tables.Row
+        Dim p As MigraDocCore.DocumentObjectModel.Paragraph
 
         tab = sec.AddTable()
-        For Each tb As MigraDoc.DocumentObjectModel.Borders In {tab.Borders}
+        For Each tb As MigraDocCore.DocumentObjectModel.Borders In {tab.Borders}
             tb.Width = "1"
         Next
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
         tab.AddColumn("5cm").Shading.Color = ZenvozoRtfRep.lightGray
-        tab.AddColumn("4cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
-        tab.AddColumn("4cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-        tab.AddColumn("4cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
+        tab.AddColumn("4cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
+        tab.AddColumn("4cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+        tab.AddColumn("4cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
 
 
         row = tab.AddRow
         row.Shading.Color = ZenvozoRtfRep.lightGray
-        row.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        row.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
 
         ' The first two header cells are merged into one blank heading over the label columns.
@@ -324,10 +324,10 @@ Partial Public MustInherit Class ClsPonte
     ''' Temperature page: conditions table, then a two-column table with the 25-step legend on the
     ''' left and the image on the right.
     ''' </summary>
-    Public Sub ScriviGrafTemp(ByRef sec As MigraDoc.DocumentObjectModel.Section)
-        Dim tab As MigraDoc.DocumentObjectModel.Tables.Table
-        Dim row As MigraDoc.DocumentObjectModel.Tables.Row
-        Dim p As MigraDoc.DocumentObjectModel.Paragraph
+    Public Sub ScriviGrafTemp(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
+        Dim tab As MigraDocCore.DocumentObjectModel.Tables.Table
+        Dim row As MigraDocCore.DocumentObjectModel.Tables.Row
+        Dim p As MigraDocCore.DocumentObjectModel.Paragraph
 
         sec.AddPageBreak()
         sec.AddParagraph("Grafico delle temperature", "Heading4")
@@ -345,15 +345,15 @@ Partial Public MustInherit Class ClsPonte
         grafo.DisegnaRis(975, 600, 0, Me.TMaxScala, Me.TMinScala)
 
         tab = sec.AddTable()
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
-        tab.AddColumn("1.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-        tab.AddColumn("15.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.AddColumn("1.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+        tab.AddColumn("15.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
         row = tab.AddRow
 
         p = row.Cells.Item(0).AddParagraph()
         p.AddFormattedText("q", "sym")
         p.AddText("" & vbNewLine & "[°C]")
-        p.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        p.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
 
         Dim valx As Double
@@ -364,7 +364,7 @@ Partial Public MustInherit Class ClsPonte
         row = tab.AddRow
         valx = Me.TMaxScala
         cx = grafo.ColPonte(valx, Me.TMaxScala, Me.TMinScala, 0, 0)
-        row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+        row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
         str = valx.ToString("0.0")
         row.Cells.Item(0).AddParagraph(str)
 
@@ -374,13 +374,13 @@ Partial Public MustInherit Class ClsPonte
             ' minimum of -5, the step is 25/24 ≈ 1.04, and i = 24 gives -5.0.
             valx = Me.TMaxScala - i * (Me.TMaxScala - Me.TMinScala) / 24
             cx = grafo.ColPonte(valx, Me.TMaxScala, Me.TMinScala, 0, 0)
-            row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+            row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
             str = valx.ToString("0.0")
             row.Cells.Item(0).AddParagraph(str)
             ' On dark swatches (red channel below 128) the value is printed in white so it stays
             ' readable.
             If cx.R < 128 Then
-                row.Cells.Item(0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.White
+                row.Cells.Item(0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.White
             End If
         Next
         ' The legend has a header row, 25 value rows and this blank row, 27 rows in all. MergeDown
@@ -388,17 +388,17 @@ Partial Public MustInherit Class ClsPonte
         ' changes.
         tab.AddRow()
         tab(0, 1).MergeDown = 26
-        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDoc.DocumentObjectModel.ParagraphAlignment.Center)
+        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center)
 
     End Sub
 
     ''' <summary>
     ''' Heat-flux page, built the same way as the temperature page, using the FMax/FMin range.
     ''' </summary>
-    Public Sub ScriviGrafFlux(ByRef sec As MigraDoc.DocumentObjectModel.Section)
-        Dim tab As MigraDoc.DocumentObjectModel.Tables.Table
-        Dim row As MigraDoc.DocumentObjectModel.Tables.Row
-        Dim p As MigraDoc.DocumentObjectModel.Paragraph
+    Public Sub ScriviGrafFlux(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
+        Dim tab As MigraDocCore.DocumentObjectModel.Tables.Table
+        Dim row As MigraDocCore.DocumentObjectModel.Tables.Row
+        Dim p As MigraDocCore.DocumentObjectModel.Paragraph
 
         sec.AddPageBreak()
         sec.AddParagraph("Grafico dei flussi", "Heading4")
@@ -416,16 +416,16 @@ Partial Public MustInherit Class ClsPonte
         grafo.DisegnaRis(975, 600, 2, Me.FMax, Me.FMin)
 
         tab = sec.AddTable()
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
-        tab.AddColumn("1.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-        tab.AddColumn("15.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.AddColumn("1.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+        tab.AddColumn("15.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
         row = tab.AddRow
 
         p = row.Cells.Item(0).AddParagraph()
         p.AddFormattedText("F", "sym")
         p.AddText("" & vbNewLine & "[W/m²]")
-        p.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        p.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
 
         Dim valx As Double
@@ -436,7 +436,7 @@ Partial Public MustInherit Class ClsPonte
         row = tab.AddRow
         valx = Me.FMax
         cx = grafo.ColPonte(valx, Me.FMax, Me.FMin, 0, 0)
-        row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+        row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
         str = valx.ToString("0.0")
         row.Cells.Item(0).AddParagraph(str)
 
@@ -444,16 +444,16 @@ Partial Public MustInherit Class ClsPonte
             row = tab.AddRow
             valx = Me.FMax - i * (Me.FMax - Me.FMin) / 24
             cx = grafo.ColPonte(valx, Me.FMax, Me.FMin, 0, 0)
-            row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+            row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
             str = valx.ToString("0.0")
             row.Cells.Item(0).AddParagraph(str)
             If cx.R < 128 Then
-                row.Cells.Item(0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.White
+                row.Cells.Item(0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.White
             End If
         Next
         tab.AddRow()
         tab(0, 1).MergeDown = 26
-        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDoc.DocumentObjectModel.ParagraphAlignment.Center)
+        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center)
 
     End Sub
 
@@ -462,9 +462,9 @@ Partial Public MustInherit Class ClsPonte
     ''' Relative-humidity page. Its introduction states that only vapour diffusion is modelled and
     ''' that the result is not a condensation check.
     ''' </summary>
-    Public Sub ScriviGrafUr(ByRef sec As MigraDoc.DocumentObjectModel.Section)
-        Dim tab As MigraDoc.DocumentObjectModel.Tables.Table
-        Dim row As MigraDoc.DocumentObjectModel.Tables.Row
+    Public Sub ScriviGrafUr(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
+        Dim tab As MigraDocCore.DocumentObjectModel.Tables.Table
+        Dim row As MigraDocCore.DocumentObjectModel.Tables.Row
 
         sec.AddPageBreak()
         sec.AddParagraph("Grafico dell'umidità relativa", "Heading4")
@@ -484,12 +484,12 @@ Partial Public MustInherit Class ClsPonte
         grafo.DisegnaRis(975, 600, 3, Me.UMax, Me.UMin)
 
         tab = sec.AddTable()
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
-        tab.AddColumn("1.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-        tab.AddColumn("15.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.AddColumn("1.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+        tab.AddColumn("15.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
         row = tab.AddRow
 
-        row.Cells.Item(0).AddParagraph("UR" & vbNewLine & "[%]").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        row.Cells.Item(0).AddParagraph("UR" & vbNewLine & "[%]").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
         Dim valx As Double
         Dim cx As System.Drawing.Color
@@ -505,9 +505,9 @@ Partial Public MustInherit Class ClsPonte
         If valx = 100 Then
             row.Cells.Item(0).Shading.Color = ZenvozoRtfRep.lightGray
         Else
-            row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+            row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
             If cx.R < 128 Then
-                row.Cells.Item(0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.White
+                row.Cells.Item(0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.White
             End If
 
         End If
@@ -518,16 +518,16 @@ Partial Public MustInherit Class ClsPonte
             row = tab.AddRow
             valx = Me.UMax - i * (Me.UMax - Me.UMin) / 24
             cx = grafo.ColPonte(Me.UMax + Me.UMin - valx, Me.UMax, Me.UMin, 1, 0)
-            row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+            row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
             str = valx.ToString("0.0")
             row.Cells.Item(0).AddParagraph(str)
             If cx.R < 128 Then
-                row.Cells.Item(0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.White
+                row.Cells.Item(0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.White
             End If
         Next
         tab.AddRow()
         tab(0, 1).MergeDown = 26
-        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDoc.DocumentObjectModel.ParagraphAlignment.Center)
+        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center)
 
 
     End Sub
@@ -536,10 +536,10 @@ Partial Public MustInherit Class ClsPonte
     ''' Temperature page that also marks the mould and condensation isotherms. Its image and legend
     ''' use variant 1 of DisegnaRis and ColPonte, unlike the plain temperature page.
     ''' </summary>
-    Public Sub ScriviGrafTempG(ByRef sec As MigraDoc.DocumentObjectModel.Section)
-        Dim tab As MigraDoc.DocumentObjectModel.Tables.Table
-        Dim row As MigraDoc.DocumentObjectModel.Tables.Row
-        Dim p As MigraDoc.DocumentObjectModel.Paragraph
+    Public Sub ScriviGrafTempG(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
+        Dim tab As MigraDocCore.DocumentObjectModel.Tables.Table
+        Dim row As MigraDocCore.DocumentObjectModel.Tables.Row
+        Dim p As MigraDocCore.DocumentObjectModel.Paragraph
 
         sec.AddPageBreak()
         sec.AddParagraph("Grafico delle isoterme di rischio muffa e condensa", "Heading4")
@@ -557,15 +557,15 @@ Partial Public MustInherit Class ClsPonte
         grafo.DisegnaRis(975, 600, 1, Me.TMaxScala, Me.TMinScala)
 
         tab = sec.AddTable()
-        tab.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
-        tab.AddColumn("1.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-        tab.AddColumn("15.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tab.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tab.AddColumn("1.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+        tab.AddColumn("15.5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
         row = tab.AddRow
 
         p = row.Cells.Item(0).AddParagraph()
         p.AddFormattedText("q", "sym")
         p.AddText("" & vbNewLine & "[°C]")
-        p.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        p.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
 
         Dim valx As Double
@@ -578,7 +578,7 @@ Partial Public MustInherit Class ClsPonte
         ' The last argument is 1 here and 0 in ScriviGrafTemp. Keep it matched to the DisegnaRis
         ' call on the same page so the legend fits the image.
         cx = grafo.ColPonte(valx, Me.TMaxScala, Me.TMinScala, 0, 1)
-        row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+        row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
         str = valx.ToString("0.0")
         row.Cells.Item(0).AddParagraph(str)
 
@@ -586,26 +586,26 @@ Partial Public MustInherit Class ClsPonte
             row = tab.AddRow
             valx = Me.TMaxScala - i * (Me.TMaxScala - Me.TMinScala) / 24
             cx = grafo.ColPonte(valx, Me.TMaxScala, Me.TMinScala, 0, 1)
-            row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(cx.R, cx.G, cx.B)
+            row.Cells.Item(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(cx.R, cx.G, cx.B)
             str = valx.ToString("0.0")
             row.Cells.Item(0).AddParagraph(str)
             If cx.R < 128 Then
-                row.Cells.Item(0).Format.Font.Color = MigraDoc.DocumentObjectModel.Colors.White
+                row.Cells.Item(0).Format.Font.Color = MigraDocCore.DocumentObjectModel.Colors.White
             End If
         Next
         tab.AddRow()
         tab(0, 1).MergeDown = 26
-        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDoc.DocumentObjectModel.ParagraphAlignment.Center)
+        ZenvozoRtfRep.AddImageToParagraph(grafo.img, tab(0, 1).AddParagraph(), 15.5, MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center)
 
         ' These two rows come after the merge, so they sit below the image, which spans only rows
         ' 0 to 26. Green and cyan match the colours named in the introduction for mould and
         ' condensation.
         row = tab.AddRow
-        row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Colors.SpringGreen
+        row.Cells.Item(0).Shading.Color = MigraDocCore.DocumentObjectModel.Colors.SpringGreen
         row.Cells.Item(0).AddParagraph(Me.cli.TemperSupMin80.ToString("0.0"))
 
         row = tab.AddRow
-        row.Cells.Item(0).Shading.Color = MigraDoc.DocumentObjectModel.Colors.Cyan
+        row.Cells.Item(0).Shading.Color = MigraDocCore.DocumentObjectModel.Colors.Cyan
         row.Cells.Item(0).AddParagraph(Me.cli.TemperSupMin100.ToString("0.0"))
     End Sub
 End Class

@@ -1,7 +1,7 @@
 Imports Iris.modIris
 Imports it.zenvozo.Base
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Tables
 Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public MustInherit Class ClsPonte
     Inherits ClsInvolucro
@@ -40,11 +40,11 @@ Partial Public MustInherit Class ClsPonte
                 ' Underline colours match the chart colour families for Bint 0, 1 and 2.
                 Select Case cli.Bint(k)
                     Case 0
-                        r(2).Borders.Bottom.Color = MigraDoc.DocumentObjectModel.Colors.Blue
+                        r(2).Borders.Bottom.Color = MigraDocCore.DocumentObjectModel.Colors.Blue
                     Case 1
-                        r(2).Borders.Bottom.Color = MigraDoc.DocumentObjectModel.Colors.Green
+                        r(2).Borders.Bottom.Color = MigraDocCore.DocumentObjectModel.Colors.Green
                     Case 2
-                        r(2).Borders.Bottom.Color = MigraDoc.DocumentObjectModel.Colors.Red
+                        r(2).Borders.Bottom.Color = MigraDocCore.DocumentObjectModel.Colors.Red
                 End Select
                 r(2).Borders.Bottom.Width = 2
             End If

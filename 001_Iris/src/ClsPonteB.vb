@@ -486,9 +486,9 @@ Public Class ClsPonteB
         GrdComp.Rows(3).Visible = False
     End Sub
 
-    Public Overrides Sub Apri(cnn As OleDb.OleDbConnection, ID As Integer)
-        Dim cmd As New OleDb.OleDbCommand("SELECT * FROM ponti WHERE ID=" & String.Format("{0}", ID), cnn)
-        Dim RS As OleDb.OleDbDataReader
+    Public Overrides Sub Apri(cnn As OleDbConnection, ID As Integer)
+        Dim cmd As New OleDbCommand("SELECT * FROM ponti WHERE ID=" & String.Format("{0}", ID), cnn)
+        Dim RS As OleDbDataReader
         Try
             ' A failed query returns without loading anything. With no rows the base record is
             ' skipped, but conditions and materials are still read.

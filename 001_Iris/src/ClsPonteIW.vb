@@ -586,11 +586,11 @@ Public Class ClsPonteIW
 
     End Sub
 
-    Public Overrides Sub Apri(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
+    Public Overrides Sub Apri(ByVal cnn As OleDbConnection, ByVal ID As Integer)
         'apre il ponte di identificativo ID
-        Dim myCmd As New System.Data.OleDb.OleDbCommand(String.Format("SELECT * FROM ponti WHERE ID={0}", ID), cnn)
+        Dim myCmd As New OleDbCommand(String.Format("SELECT * FROM ponti WHERE ID={0}", ID), cnn)
         ' If the query fails, the method returns and leaves the object unchanged.
-        Dim myRead As System.Data.OleDb.OleDbDataReader
+        Dim myRead As OleDbDataReader
 
         Try
             myRead = myCmd.ExecuteReader()

@@ -620,17 +620,17 @@ Partial Public MustInherit Class ClsPonte
 
     End Sub
 
-    Public Overrides Function CreaDoc() As MigraDoc.DocumentObjectModel.Document
-        Dim doc As New MigraDoc.DocumentObjectModel.Document With {.UseCmykColor = True}
-        Dim sec As MigraDoc.DocumentObjectModel.Section
+    Public Overrides Function CreaDoc() As MigraDocCore.DocumentObjectModel.Document
+        Dim doc As New MigraDocCore.DocumentObjectModel.Document With {.UseCmykColor = True}
+        Dim sec As MigraDocCore.DocumentObjectModel.Section
         sec = doc.AddSection
         Prog.DefinisciStili(sec)
         'creo la tabella per inserire la prima colonna
-        Dim tabTestata As MigraDoc.DocumentObjectModel.Tables.Table = sec.AddTable
+        Dim tabTestata As MigraDocCore.DocumentObjectModel.Tables.Table = sec.AddTable
         With tabTestata
             .AddColumn("17cm").Shading.Color = it.zenvozo.base.ZenvozoRtfRep.lightGray
             .Borders.Width = 1
-            .Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+            .Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
         End With
         With tabTestata.AddRow
             .Item(0).AddParagraph("RELAZIONE - ANALISI SINGOLO PONTE TERMICO").Style = "Heading1"

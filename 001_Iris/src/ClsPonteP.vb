@@ -321,9 +321,9 @@ Public Class ClsPonteP
         GrdComp.Rows(2).Visible = False
         GrdComp.Rows(3).Visible = False
     End Sub
-    Public Overrides Sub Apri(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
-        Dim ris As System.Data.OleDb.OleDbDataReader
-        Dim dc As New System.Data.OleDb.OleDbCommand("SELECT * FROM ponti WHERE ID=?", cnn)
+    Public Overrides Sub Apri(ByVal cnn As OleDbConnection, ByVal ID As Integer)
+        Dim ris As OleDbDataReader
+        Dim dc As New OleDbCommand("SELECT * FROM ponti WHERE ID=?", cnn)
         dc.Parameters.AddWithValue("?", ID)
         Try : ris = dc.ExecuteReader
         Catch ex As Exception : Exit Sub : End Try

@@ -548,13 +548,13 @@ Public Class ClsPonteR
         End If
     End Sub
 
-    Protected Overrides Sub ApriMat(cnn As OleDb.OleDbConnection, tipo As String, ID As Integer)
+    Protected Overrides Sub ApriMat(cnn As OleDbConnection, tipo As String, ID As Integer)
         ' OleDb binds "?" by position, so the parameters must be added in this order. Their names
         ' are not used.
-        Dim cmd As New OleDb.OleDbCommand("SELECT * FROM matPonti WHERE ID=? AND tipo=? ORDER BY n", cnn)
+        Dim cmd As New OleDbCommand("SELECT * FROM matPonti WHERE ID=? AND tipo=? ORDER BY n", cnn)
         cmd.Parameters.AddWithValue("@ID", ID)
         cmd.Parameters.AddWithValue("@tipo", tipo)
-        Dim rd As OleDb.OleDbDataReader
+        Dim rd As OleDbDataReader
         'Aziona la lettura
         Try
             rd = cmd.ExecuteReader

@@ -1145,39 +1145,39 @@ Public Class ClsPonteSB
         GrdComp.Visible = False
     End Sub
 
-    Public Overrides Sub ScriviDettaglioPon(ByRef sec As MigraDoc.DocumentObjectModel.Section)
+    Public Overrides Sub ScriviDettaglioPon(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
 
-        Dim tb As MigraDoc.DocumentObjectModel.Tables.Table
-        Dim c As MigraDoc.DocumentObjectModel.Color
+        Dim tb As MigraDocCore.DocumentObjectModel.Tables.Table
+        Dim c As MigraDocCore.DocumentObjectModel.Color
         Dim itb As Integer
-        Dim rw As MigraDoc.DocumentObjectModel.Tables.Row
+        Dim rw As MigraDocCore.DocumentObjectModel.Tables.Row
         Dim grS As ClsGrafSB
         Dim tr As Tuple(Of Char, System.Drawing.Color, System.Drawing.Font)
 
         tb = sec.AddTable : tb.Borders.Width = 0
-        tb.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tb.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
         tb.AddColumn("8.5cm") : tb.AddColumn("8.5cm")
         rw = tb.AddRow
 
         grS = New ClsGrafSB(Me)
         grS.DisegnaPonteMat(325, 200, 2, Nothing)
-        ZenvozoRtfRep.AddImageToParagraph(grS.img, rw.Cells(0).AddParagraph, 0, MigraDoc.DocumentObjectModel.ParagraphAlignment.Center)
+        ZenvozoRtfRep.AddImageToParagraph(grS.img, rw.Cells(0).AddParagraph, 0, MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center)
 
         grS.DisegnaPonteMat(325, 200, 1, Nothing)
-        ZenvozoRtfRep.AddImageToParagraph(grS.img, rw.Cells(1).AddParagraph, 0, MigraDoc.DocumentObjectModel.ParagraphAlignment.Center)
+        ZenvozoRtfRep.AddImageToParagraph(grS.img, rw.Cells(1).AddParagraph, 0, MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center)
 
         '**
         sec.AddParagraph() : sec.AddParagraph("Condizioni al contorno").Format.Font.Italic = True
         tb = sec.AddTable : tb.Borders.Width = 1
-        tb.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
-        tb.AddColumn("1cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
-        tb.AddColumn("10cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
-        tb.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-        tb.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
+        tb.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tb.AddColumn("1cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
+        tb.AddColumn("10cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
+        tb.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+        tb.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
 
         tb.AddRow()
         tb.Rows.Item(0).Shading.Color = ZenvozoRtfRep.lightGray
-        tb.Rows.Item(0).Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tb.Rows.Item(0).Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
         tb(0, 1).AddParagraph("Tipologia")
 
@@ -1203,15 +1203,15 @@ Public Class ClsPonteSB
 
             Select Case cli.Bint(i)
                 Case 0
-                    c = MigraDoc.DocumentObjectModel.Colors.Blue
+                    c = MigraDocCore.DocumentObjectModel.Colors.Blue
                     tb(itb, 0).Format.Font.Color = c : tb(itb, 1).Format.Font.Color = c
                     tb(itb, 1).AddParagraph("Ambiente esterno")
                 Case 1
-                    c = MigraDoc.DocumentObjectModel.Colors.Green
+                    c = MigraDocCore.DocumentObjectModel.Colors.Green
                     tb(itb, 0).Format.Font.Color = c : tb(itb, 1).Format.Font.Color = c
                     tb(itb, 1).AddParagraph("Ambiente interno non riscaldato")
                 Case 2
-                    c = MigraDoc.DocumentObjectModel.Colors.Red
+                    c = MigraDocCore.DocumentObjectModel.Colors.Red
                     tb(itb, 0).Format.Font.Color = c : tb(itb, 1).Format.Font.Color = c
                     tb(itb, 1).AddParagraph("Ambiente interno riscaldato")
 
@@ -1222,9 +1222,9 @@ Public Class ClsPonteSB
         '******************
         sec.AddParagraph() : sec.AddParagraph("Principali risultati del calcolo").Format.Font.Italic = True
         tb = sec.AddTable : tb.Borders.Width = 1
-        tb.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tb.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
         tb.AddColumn("12cm").Shading.Color = ZenvozoRtfRep.lightGray
-        tb.AddColumn("5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tb.AddColumn("5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
         rw = tb.AddRow
         rw(0).AddParagraph("Trasmittanza media [W/m²K]") : rw(1).AddParagraph(Um.ToString("0.000"))
@@ -1245,10 +1245,10 @@ Public Class ClsPonteSB
         '******************
         sec.AddParagraph() : sec.AddParagraph("Verifiche igrotermiche").Format.Font.Italic = True
         tb = sec.AddTable : tb.Borders.Width = 1
-        tb.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tb.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
 
         tb.AddColumn("12cm").Shading.Color = ZenvozoRtfRep.lightGray
-        tb.AddColumn("5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tb.AddColumn("5cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
 
         rw = tb.AddRow
         rw(0).AddParagraph("Temperatura superficiale minima di progetto [°C]") : rw(1).AddParagraph(TempSupIntMin.ToString("0.0"))
@@ -1264,29 +1264,29 @@ Public Class ClsPonteSB
         ' A zero flag means the check passed. The comparison becomes 1 when true and 0 when false.
         tr = ZenvozoRif.SetComparisonResult(Convert.ToByte(Bmuffa = 0))
         With rw(1).AddParagraph
-            .AddFormattedText(tr.Item1, New MigraDoc.DocumentObjectModel.Font(tr.Item3.OriginalFontName) With {.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(tr.Item2.R, tr.Item2.G, tr.Item2.B)})
+            .AddFormattedText(tr.Item1, New MigraDocCore.DocumentObjectModel.Font(tr.Item3.OriginalFontName) With {.Color = New MigraDocCore.DocumentObjectModel.Color(tr.Item2.R, tr.Item2.G, tr.Item2.B)})
         End With
 
         rw = tb.AddRow
         rw(0).AddParagraph("Esito della verifica del rischio di condensa superficiale")
         tr = ZenvozoRif.SetComparisonResult(Convert.ToByte(Bcond = 0))
         With rw(1).AddParagraph
-            .AddFormattedText(tr.Item1, New MigraDoc.DocumentObjectModel.Font(tr.Item3.OriginalFontName) With {.Color = MigraDoc.DocumentObjectModel.Color.FromRgb(tr.Item2.R, tr.Item2.G, tr.Item2.B)})
+            .AddFormattedText(tr.Item1, New MigraDocCore.DocumentObjectModel.Font(tr.Item3.OriginalFontName) With {.Color = New MigraDocCore.DocumentObjectModel.Color(tr.Item2.R, tr.Item2.G, tr.Item2.B)})
         End With
     End Sub
 
-    Public Overrides Sub ScriviDescrMat(ByRef sec As MigraDoc.DocumentObjectModel.Section)
+    Public Overrides Sub ScriviDescrMat(ByRef sec As MigraDocCore.DocumentObjectModel.Section)
 
-        Dim tb As MigraDoc.DocumentObjectModel.Tables.Table
+        Dim tb As MigraDocCore.DocumentObjectModel.Tables.Table
         Dim itb As Integer
-        Dim r As MigraDoc.DocumentObjectModel.Tables.Row
+        Dim r As MigraDocCore.DocumentObjectModel.Tables.Row
 
         sec.AddParagraph() : sec.AddParagraph("Descrizione materiali - nel nodo").Format.Font.Italic = True
-        tb = sec.AddTable : tb.Borders.Width = 1 : tb.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
-        tb.AddColumn("1cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
-        tb.AddColumn("13cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
-        tb.AddColumn("3cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
-        r = tb.AddRow() : r.Shading.Color = ZenvozoRtfRep.lightGray : r.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        tb = sec.AddTable : tb.Borders.Width = 1 : tb.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
+        tb.AddColumn("1cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
+        tb.AddColumn("13cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
+        tb.AddColumn("3cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Right
+        r = tb.AddRow() : r.Shading.Color = ZenvozoRtfRep.lightGray : r.Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Center
         r(1).AddParagraph("Materiale")
         With r(2).AddParagraph
             .AddFormattedText("l", "sym")
@@ -1304,7 +1304,7 @@ Public Class ClsPonteSB
                     itb += 1 : r = tb.AddRow()
                     r(0).AddParagraph(itb.ToString)
                     With nodo.mat(i)(j)
-                        r(0).Shading.Color = MigraDoc.DocumentObjectModel.Color.FromArgb(.Colore.A, .Colore.R, .Colore.G, .Colore.B)
+                        r(0).Shading.Color = New MigraDocCore.DocumentObjectModel.Color(.Colore.A, .Colore.R, .Colore.G, .Colore.B)
                         r(1).AddParagraph(.Descr)
                         r(2).AddParagraph(.Lambda.ToString("0.000"))
                     End With
@@ -1315,8 +1315,8 @@ Public Class ClsPonteSB
         If Not String.IsNullOrEmpty(Nota) Then
             '******************
             sec.AddParagraph() : sec.AddParagraph("Nota").Format.Font.Italic = True
-            tb = sec.AddTable : tb.Borders.Width = 1 : tb.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
-            tb.AddColumn("17cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
+            tb = sec.AddTable : tb.Borders.Width = 1 : tb.Rows.VerticalAlignment = MigraDocCore.DocumentObjectModel.Tables.VerticalAlignment.Center
+            tb.AddColumn("17cm").Format.Alignment = MigraDocCore.DocumentObjectModel.ParagraphAlignment.Left
 
             r = tb.AddRow()
             r(0).AddParagraph(Nota)

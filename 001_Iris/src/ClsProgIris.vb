@@ -2,7 +2,7 @@ Imports System.Collections.ObjectModel
 Imports System.Data.OleDb
 Imports System.Data.SQLite
 Imports it.zenvozo.base
-Imports MigraDoc.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel
 
 ''' <summary>
 ''' Iris project holding walls, windows, shutter boxes and thermal bridges. Descr is kept unique in
@@ -404,11 +404,11 @@ Public Class ClsProgIris
         DefinisciStili(sec)
 
         ' questo è il titolo 
-        Dim t As MigraDoc.DocumentObjectModel.Tables.Table = sec.AddTable()
+        Dim t As MigraDocCore.DocumentObjectModel.Tables.Table = sec.AddTable()
         t.AddColumn("17cm").Shading.Color = ZenvozoRtfRep.lightGray
         t.Borders.Width = 1
         t.Rows.VerticalAlignment = Tables.VerticalAlignment.Center
-        Dim r As MigraDoc.DocumentObjectModel.Tables.Row = t.AddRow()
+        Dim r As MigraDocCore.DocumentObjectModel.Tables.Row = t.AddRow()
         r(0).AddParagraph($"RELAZIONE DI PROGETTO DEI PONTI TERMICI - {vbCrLf}ANALISI AGLI ELEMENTI FINITI").Style = "Heading1"
 
         Dim LMet As New List(Of System.Reflection.MethodInfo)

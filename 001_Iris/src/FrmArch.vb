@@ -142,8 +142,8 @@ Public Class FrmArch
             conn = New Data.SQLite.SQLiteConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.SQLite, cfd.FileName, ""))
             cmd = New Data.SQLite.SQLiteCommand("", conn)
         Else
-            conn = New Data.OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, cfd.FileName, ""))
-            cmd = New Data.OleDb.OleDbCommand("", conn)
+            conn = New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, cfd.FileName, ""))
+            cmd = New OleDbCommand("", conn)
         End If
 
         Try
@@ -339,8 +339,8 @@ Public Class FrmArch
             conn = New Data.SQLite.SQLiteConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.SQLite, cfd.FileName, ""))
             cmd = New Data.SQLite.SQLiteCommand("", conn)
         Else
-            conn = New Data.OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, cfd.FileName, ""))
-            cmd = New Data.OleDb.OleDbCommand("", conn)
+            conn = New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, cfd.FileName, ""))
+            cmd = New OleDbCommand("", conn)
         End If
 
         Try

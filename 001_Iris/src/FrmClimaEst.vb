@@ -33,7 +33,7 @@ Public Class FrmClimaEst
         'Combo Provincia di appartenenza
         Dim ds As New DataTable
         'Carica la provincia
-        Using z As New OleDb.OleDbDataAdapter("SELECT ID, sigla, prov, (sigla & ' - ' & prov) AS testo FROM prov ORDER BY prov", Prog.Clima.ConnCli)
+        Using z As New OleDbDataAdapter("SELECT ID, sigla, prov, (sigla & ' - ' & prov) AS testo FROM prov ORDER BY prov", Prog.Clima.ConnCli)
             z.Fill(ds)
         End Using
         ' Detached so that setting DataSource and clearing the selection do not load
@@ -86,7 +86,7 @@ Public Class FrmClimaEst
         'Carica combo comune di appartenenza
         Dim ds As New DataTable
         Dim sSql As String = "SELECT ID, comune FROM comuni WHERE sigla=@sigla ORDER BY comune"
-        Using a As New OleDb.OleDbDataAdapter(sSql, Prog.Clima.ConnCli)
+        Using a As New OleDbDataAdapter(sSql, Prog.Clima.ConnCli)
             ' OleDb binds parameters by position, so each AddWithValue must follow the order of
             ' the placeholders.
             a.SelectCommand.Parameters.AddWithValue("@sigla", Prog.Clima.Sigla)
@@ -106,7 +106,7 @@ Public Class FrmClimaEst
         'Carica combo provincia di riferimento
         Dim dt As New DataTable
         Dim qry As String = "SELECT P.sigla, P.prov, (P.sigla & ' - ' & P.prov) AS testo FROM prov P INNER JOIN confProv C ON P.sigla=C.siglaConf WHERE C.sigla=@sigla ORDER BY P.sigla"
-        Using a As New OleDb.OleDbDataAdapter(qry, Prog.Clima.ConnCli)
+        Using a As New OleDbDataAdapter(qry, Prog.Clima.ConnCli)
             a.SelectCommand.Parameters.AddWithValue("@sigla", Prog.Clima.Sigla)
             a.Fill(dt)
         End Using

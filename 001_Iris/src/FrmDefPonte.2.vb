@@ -465,7 +465,7 @@ Partial Public Class FrmDefPonte
                 .Rows(i).HeaderCell.Value = $"Struttura {i + 1}"
             Next
         End With
-        Dim comm As IDbCommand = New OleDb.OleDbCommand("", ZenvozoIO.conn)
+        Dim comm As IDbCommand = New OleDbCommand("", ZenvozoIO.conn)
         With CboTerreno
             .Items.Clear()
             comm.CommandText = "SELECT * FROM terreno ORDER BY cat"

@@ -12,10 +12,10 @@ Imports it.zenvozo.urtf.sxRtfFontStyle
 Imports it.zenvozo.urtf.sxRtfFontTypes
 Imports it.zenvozo.urtf.sxRtfParAlign
 Imports it.zenvozo.urtf.sxRtfParFill
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Styles
-Imports MigraDoc.DocumentObjectModel.Tables
-Imports MigraDoc.RtfRendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Styles
+Imports MigraDocCore.DocumentObjectModel.Tables
+Imports MigraDocCore.RtfRendering
 Imports it.zenvozo.math
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>

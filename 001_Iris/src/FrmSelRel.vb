@@ -1,5 +1,5 @@
 Imports it.zenvozo.base
-Imports MigraDoc.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel
 
 Public Class FrmSelRel
     Public ponte As ClsPonte

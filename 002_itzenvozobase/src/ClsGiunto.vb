@@ -332,8 +332,8 @@ Public Class ClsGiunto
 #Region "Load,Save"
     Public Event SetUcalc()
 
-    Overrides Sub Apri(cnn As OleDb.OleDbConnection, ID As Integer)
-        Dim cmd As New OleDb.OleDbCommand
+    Overrides Sub Apri(cnn As OleDbConnection, ID As Integer)
+        Dim cmd As New OleDbCommand
         Dim sTab, sKey As String
         If mTipo = 0 Then
             sTab = "ponti" : sKey = "IDpar"
@@ -346,7 +346,7 @@ Public Class ClsGiunto
         Dim sCmd = $"SELECT * FROM {sTab} WHERE {sKey}={ID} AND tipo={mTipo}"
         cmd.Connection = cnn
         cmd.CommandText = sCmd
-        Dim DR As OleDb.OleDbDataReader
+        Dim DR As OleDbDataReader
         Try
             DR = cmd.ExecuteReader
         Catch
@@ -417,8 +417,8 @@ Public Class ClsGiunto
         End If
 
     End Sub
-    Overloads Sub Salva(cnn As OleDb.OleDbConnection, IDzona As Integer, IDstrutt As Integer, i As Integer, j As Integer, ti As Byte)
-        Dim cmd As New OleDb.OleDbCommand("", cnn)
+    Overloads Sub Salva(cnn As OleDbConnection, IDzona As Integer, IDstrutt As Integer, i As Integer, j As Integer, ti As Byte)
+        Dim cmd As New OleDbCommand("", cnn)
         cmd.CommandText = $"INSERT INTO grafPonti (IDzona, IDstrutt, i, j, bTipo, cat, descr) VALUES ({IDzona},{IDstrutt},{i},{j},{ti},?,?)"
         cmd.Parameters.AddWithValue("@cat", If(Cat, ""))
         cmd.Parameters.AddWithValue("@descr", If(Descr, ""))
@@ -441,8 +441,8 @@ Public Class ClsGiunto
         cmd.ExecuteNonQuery()
 
     End Sub
-    Overrides Sub Salva(cnn As OleDb.OleDbConnection, IDzona As Integer, IDstrutt As Integer, IDpon As Integer, IDprog As Integer)
-        Dim cmd As New OleDb.OleDbCommand("INSERT INTO ponProg (IDzona, IDstrutt, IDpon, IDprog) VALUES (@IDzona, @IDstrutt, @IDpon, @IDprog)", cnn)
+    Overrides Sub Salva(cnn As OleDbConnection, IDzona As Integer, IDstrutt As Integer, IDpon As Integer, IDprog As Integer)
+        Dim cmd As New OleDbCommand("INSERT INTO ponProg (IDzona, IDstrutt, IDpon, IDprog) VALUES (@IDzona, @IDstrutt, @IDpon, @IDprog)", cnn)
         With cmd.Parameters
             .AddWithValue("@IDzona", IDzona)
             .AddWithValue("@IDstrutt", IDstrutt)
@@ -455,8 +455,8 @@ Public Class ClsGiunto
         Next
     End Sub
 
-    Overloads Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer, ti As Byte, sTab As String, Optional IDpar As Integer = 0)
-        Dim cmd As New OleDb.OleDbCommand("", cnn)
+    Overloads Sub Salva(cnn As OleDbConnection, ID As Integer, ti As Byte, sTab As String, Optional IDpar As Integer = 0)
+        Dim cmd As New OleDbCommand("", cnn)
         'tipo=0        tipo=1
         'id = idpon    id = IDfin
         'IDpar=IDpar   id = 0
@@ -473,7 +473,7 @@ Public Class ClsGiunto
 
 
         If ti = 0 Then
-            Dim cmdAlter As New OleDb.OleDbCommand("", cnn)
+            Dim cmdAlter As New OleDbCommand("", cnn)
             cmd.CommandText = $"UPDATE {sTab} SET descr='{Apo2(Descr)}' WHERE ID={ID} AND tipo=0"
             If IDpar > 0 Then cmd.CommandText &= $" AND IDpar={IDpar}"
             cmd.ExecuteNonQuery()
