@@ -27,7 +27,6 @@ Partial Public MustInherit Class ClsPonte
     Protected mNfix As Integer        'Numero di iterazioni EF ad accurateza 2cifre
 
     'Condizioni al contorno terminale
-    Protected mBmuffa As Byte
 
     'Dimensioni degli elementi finiti
 
@@ -55,7 +54,6 @@ Partial Public MustInherit Class ClsPonte
     Protected U2 As Double
     Protected Te As Double
     Protected Ti As Double
-    Protected btr2 As Double
     Protected AiFin1 As Double
     Protected AeFin1 As Double
     Protected AiFin2 As Double

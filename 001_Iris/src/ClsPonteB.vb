@@ -220,9 +220,9 @@ Public Class ClsPonteB
                 btr2 = 1
             End If
             flI1 = elFin.FlSol(2) + elFin.FlFinH(2)
-            flI2 = elFin.FlLin(2) + elFin.FlFinV(2)
-            flE1 = -elFin.FlLin(1) - elFin.FlSol(1) - elFin.FlFinH(1) - elFin.FlFinV(1)
-            flE2 = -elFin.FlLin(0) - elFin.FlSol(0) - elFin.FlFinH(0) - elFin.FlFinV(0)
+            flI2 = elFin.FlPar(2) + elFin.FlFinV(2)
+            flE1 = -elFin.FlPar(1) - elFin.FlSol(1) - elFin.FlFinH(1) - elFin.FlFinV(1)
+            flE2 = -elFin.FlPar(0) - elFin.FlSol(0) - elFin.FlFinH(0) - elFin.FlFinV(0)
             If elFin.FlFinV(2) <> 0 And elFin.FlFinH(2) = 0 Then
                 ModFluFin(2, mParSup.Lungh, mParInf.U)
             ElseIf elFin.FlFinH(2) <> 0 Then
@@ -259,10 +259,10 @@ Public Class ClsPonteB
                 btr1 = 1
                 btr2 = 1
             End If
-            flI1 = elFin.FlLin(1) + elFin.FlFinV(1)
+            flI1 = elFin.FlPar(1) + elFin.FlFinV(1)
             flI2 = elFin.FlSol(1) + elFin.FlFinH(1)
-            flE1 = -elFin.FlLin(0) - elFin.FlSol(0) - elFin.FlFinH(0) - elFin.FlFinV(0)
-            flE2 = -elFin.FlLin(2) - elFin.FlSol(2) - elFin.FlFinH(2) - elFin.FlFinV(2)
+            flE1 = -elFin.FlPar(0) - elFin.FlSol(0) - elFin.FlFinH(0) - elFin.FlFinV(0)
+            flE2 = -elFin.FlPar(2) - elFin.FlSol(2) - elFin.FlFinH(2) - elFin.FlFinV(2)
             If elFin.FlFinV(1) + elFin.FlFinH(1) <> 0 And elFin.FlFinV(1) * elFin.FlFinH(1) = 0 Then
                 If elFin.FlFinV(1) <> 0 And elFin.FlFinH(1) = 0 Then
                     ModFluFin(1, mParInf.Lungh, mParSup.U)
@@ -284,13 +284,13 @@ Public Class ClsPonteB
             mAe2 = (mPyIni(3) - mPyIni(2)) + (mPyIni(2) - mPyFin(1)) / 2
             U1 = mParInf.U
             U2 = mParSup.U
-            flI1 = elFin.FlLin(1) + elFin.FlSol(1) + elFin.FlFinV(1) + elFin.FlFinH(1)
-            flI2 = elFin.FlLin(2) + elFin.FlSol(2) + elFin.FlFinV(2) + elFin.FlFinH(2)
+            flI1 = elFin.FlPar(1) + elFin.FlSol(1) + elFin.FlFinV(1) + elFin.FlFinH(1)
+            flI2 = elFin.FlPar(2) + elFin.FlSol(2) + elFin.FlFinV(2) + elFin.FlFinH(2)
             ' The outer flow of structure 0 is shared between structures 1 and 2 in proportion to
-            ' FlLin + FlFinV. A total of 30 with weights 4 and 6 gives flE1 = 12 and flE2 = 18.
+            ' FlPar + FlFinV. A total of 30 with weights 4 and 6 gives flE1 = 12 and flE2 = 18.
             ' Weights that are both zero leave a zero divisor.
-            flE1 = (-elFin.FlLin(0) - elFin.FlSol(0) - elFin.FlFinV(0) - elFin.FlFinH(0)) * (elFin.FlLin(1) + elFin.FlFinV(1)) / (elFin.FlLin(1) + elFin.FlLin(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
-            flE2 = (-elFin.FlLin(0) - elFin.FlSol(0) - elFin.FlFinV(0) - elFin.FlFinH(0)) * (elFin.FlLin(2) + elFin.FlFinV(2)) / (elFin.FlLin(1) + elFin.FlLin(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
+            flE1 = (-elFin.FlPar(0) - elFin.FlSol(0) - elFin.FlFinV(0) - elFin.FlFinH(0)) * (elFin.FlPar(1) + elFin.FlFinV(1)) / (elFin.FlPar(1) + elFin.FlPar(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
+            flE2 = (-elFin.FlPar(0) - elFin.FlSol(0) - elFin.FlFinV(0) - elFin.FlFinH(0)) * (elFin.FlPar(2) + elFin.FlFinV(2)) / (elFin.FlPar(1) + elFin.FlPar(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
             ' A non-zero sum with a zero product means exactly one of the two fin flows is
             ' non-zero. Only then is ModFluFin applied, to that structure.
             If elFin.FlFinV(1) + elFin.FlFinV(2) <> 0 And elFin.FlFinV(1) * elFin.FlFinV(2) = 0 Then
@@ -326,8 +326,8 @@ Public Class ClsPonteB
                 btr1 = 1
                 btr2 = 1
             End If
-            flE1 = -elFin.FlLin(1) - elFin.FlSol(1) - elFin.FlFinV(1) - elFin.FlFinH(1)
-            flE2 = -elFin.FlLin(2) - elFin.FlSol(2) - elFin.FlFinV(2) - elFin.FlFinH(2)
+            flE1 = -elFin.FlPar(1) - elFin.FlSol(1) - elFin.FlFinV(1) - elFin.FlFinH(1)
+            flE2 = -elFin.FlPar(2) - elFin.FlSol(2) - elFin.FlFinV(2) - elFin.FlFinH(2)
             ' When the outer flows have opposite signs, a solid flow moves between them. The
             ' second test sees flE2 already changed by the first, so both shifts can run in one
             ' call.
@@ -342,13 +342,13 @@ Public Class ClsPonteB
                 End If
             End If
             ' Same proportional split, applied to the inner flow of structure 0.
-            flI1 = (elFin.FlLin(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) * (elFin.FlLin(1) + elFin.FlFinV(1)) / (elFin.FlLin(1) + elFin.FlLin(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
-            flI2 = (elFin.FlLin(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) * (elFin.FlLin(2) + elFin.FlFinV(2)) / (elFin.FlLin(1) + elFin.FlLin(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
+            flI1 = (elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) * (elFin.FlPar(1) + elFin.FlFinV(1)) / (elFin.FlPar(1) + elFin.FlPar(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
+            flI2 = (elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) * (elFin.FlPar(2) + elFin.FlFinV(2)) / (elFin.FlPar(1) + elFin.FlPar(2) + elFin.FlFinV(1) + elFin.FlFinV(2))
             ' If either share comes out zero, the inner flow of structure 0 is halved between both
             ' parts instead.
             If flI1 * flI2 = 0 Then
-                flI1 = (elFin.FlLin(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) / 2
-                flI2 = (elFin.FlLin(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) / 2
+                flI1 = (elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) / 2
+                flI2 = (elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)) / 2
             End If
             If elFin.FlFinV(1) + elFin.FlFinV(2) <> 0 And elFin.FlFinV(1) * elFin.FlFinV(2) = 0 Then
                 If elFin.FlFinV(1) <> 0 Then
@@ -368,9 +368,9 @@ Public Class ClsPonteB
             mAi1 = mPyIni(2) - mPyFin(0)
             mAi2 = mPxIni(2) - mPxIni(3)
 
-            flI1 = elFin.FlLin(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)
-            flI2 = elFin.FlLin(2) + elFin.FlSol(2) + elFin.FlFinV(2) + elFin.FlFinH(2)
-            flE1 = -elFin.FlLin(1) + elFin.FlFinV(1)
+            flI1 = elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)
+            flI2 = elFin.FlPar(2) + elFin.FlSol(2) + elFin.FlFinV(2) + elFin.FlFinH(2)
+            flE1 = -elFin.FlPar(1) + elFin.FlFinV(1)
             flE2 = -elFin.FlSol(1) + elFin.FlFinH(1)
             If elFin.FlFinV(1) + elFin.FlFinH(1) <> 0 And elFin.FlFinV(1) * elFin.FlFinH(1) = 0 Then
                 If elFin.FlFinV(1) <> 0 And elFin.FlFinH(1) = 0 Then
@@ -390,10 +390,10 @@ Public Class ClsPonteB
             mAi1 = mPxFin(1) - mPxIni(3)
             mAi2 = mPyIni(3) - mPyFin(1)
 
-            flI1 = elFin.FlLin(1) + elFin.FlSol(1) + elFin.FlFinV(1) + elFin.FlFinH(1)
-            flI2 = elFin.FlLin(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)
+            flI1 = elFin.FlPar(1) + elFin.FlSol(1) + elFin.FlFinV(1) + elFin.FlFinH(1)
+            flI2 = elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)
             flE1 = -elFin.FlSol(2) - elFin.FlFinH(2)
-            flE2 = -elFin.FlLin(2) - elFin.FlFinV(2)
+            flE2 = -elFin.FlPar(2) - elFin.FlFinV(2)
             If elFin.FlFinV(2) + elFin.FlFinH(2) <> 0 And elFin.FlFinV(2) * elFin.FlFinH(2) = 0 Then
                 If elFin.FlFinV(2) <> 0 Then
                     ModFluFin(2, mParSup.Lungh, mParInf.U)

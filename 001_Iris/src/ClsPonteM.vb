@@ -598,7 +598,7 @@ Partial Public MustInherit Class ClsPonte
         End With
 
         ch.AxisX.Minimum = 0
-        ch.AxisX.Maximum = Enumerable.Range(0, 4).Select(Function(cx) TempSupUni_Max(cx)).Max
+        ch.AxisX.Maximum = Enumerable.Range(0, 4).Select(Function(cx) XsupMax(cx)).Max
         ch.AxisX.CustomLabels.Clear()
         ' Labels A and B occupy 0.01-wide slots at the two ends, and the strip line just before
         ' the maximum draws the right-hand border.

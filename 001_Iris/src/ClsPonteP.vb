@@ -241,15 +241,15 @@ Public Class ClsPonteP
         ' External flows are negated to match the internal ones.
         If cli.Bint(0) = 2 Then
             Ti = cli.Temper(0) : Te = cli.Temper(1)
-            flI1 = elFin.Fl(0) + elFin.FlFinV(0)
+            flI1 = elFin.FlPar(0) + elFin.FlFinV(0)
             flI2 = elFin.FlSol(0) + elFin.FlFinH(0)
             flE1 = -elFin.FlSol(1) - elFin.FlFinH(1)
-            flE2 = -elFin.Fl(1) - elFin.FlFinV(1)
+            flE2 = -elFin.FlPar(1) - elFin.FlFinV(1)
         Else
             Ti = cli.Temper(1) : Te = cli.Temper(0)
             flI1 = elFin.FlSol(1) + elFin.FlFinH(1)
-            flI2 = elFin.Fl(1) + elFin.FlFinV(1)
-            flE1 = -elFin.Fl(0) - elFin.FlFinV(0)
+            flI2 = elFin.FlPar(1) + elFin.FlFinV(1)
+            flE1 = -elFin.FlPar(0) - elFin.FlFinV(0)
             flE2 = -elFin.FlSol(0) - elFin.FlFinH(0)
         End If
 

@@ -112,15 +112,15 @@ Public Class ClsPonteW
                 ' and index 0 flows internal.
                 If cli.Bint(0) = 2 Then
 
-                    mFlEst1 = New ClsFlusso(-dt, -elFin.Flusso(1) - elFin.FlFinV(1), mAi1, ParInf.U)
+                    mFlEst1 = New ClsFlusso(-dt, -elFin.FlPar(1) - elFin.FlFinV(1), mAi1, ParInf.U)
                     mFlEst2 = New ClsFlusso(-dt, -elFin.FlSol(1) - elFin.FlFinH(1), mAi2, ParSup.U)
-                    mFlInt1 = New ClsFlusso(-dt, elFin.Flusso(0) + elFin.FlFinV(0), mAe1, ParInf.U)
+                    mFlInt1 = New ClsFlusso(-dt, elFin.FlPar(0) + elFin.FlFinV(0), mAe1, ParInf.U)
                     mFlInt2 = New ClsFlusso(-dt, elFin.FlSol(0) + elFin.FlFinH(0), mAi2, ParSup.U)
                 Else
 
-                    mFlInt1 = New ClsFlusso(dt, elFin.Flusso(1) + elFin.FlFinV(1), mAi1, ParInf.U)
+                    mFlInt1 = New ClsFlusso(dt, elFin.FlPar(1) + elFin.FlFinV(1), mAi1, ParInf.U)
                     mFlInt2 = New ClsFlusso(dt, elFin.FlSol(1) + elFin.FlFinH(1), mAi2, ParSup.U)
-                    mFlEst1 = New ClsFlusso(dt, -elFin.Flusso(0) - elFin.FlFinV(0), mAe1, ParInf.U)
+                    mFlEst1 = New ClsFlusso(dt, -elFin.FlPar(0) - elFin.FlFinV(0), mAe1, ParInf.U)
                     mFlEst2 = New ClsFlusso(dt, -elFin.FlSol(0) - elFin.FlFinH(0), mAi2, ParSup.U)
                 End If
 
@@ -140,17 +140,17 @@ Public Class ClsPonteW
                     ' Part 1 gets only its one-dimensional flow A*U*dt. Subtracting it from part 2
                     ' keeps the total. For example, A=1, U=0.5, dt=20 puts 10 on part 1 and the
                     ' remainder on part 2.
-                    mFlEst2 = New ClsFlusso(-dt, -elFin.Flusso(1) - elFin.FlSol(1) - elFin.FlFinV(1) - elFin.FlFinH(1) - mAi1 * ParInf.U * dt, mAi2, ParSup.U)
+                    mFlEst2 = New ClsFlusso(-dt, -elFin.FlPar(1) - elFin.FlSol(1) - elFin.FlFinV(1) - elFin.FlFinH(1) - mAi1 * ParInf.U * dt, mAi2, ParSup.U)
                     mFlEst1 = New ClsFlusso(-dt, mAi1 * ParInf.U * dt, mAi1, ParInf.U)
-                    mFlInt2 = New ClsFlusso(-dt, elFin.Flusso(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0) - mAe1 * ParInf.U * dt, mAe2, ParSup.U)
+                    mFlInt2 = New ClsFlusso(-dt, elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0) - mAe1 * ParInf.U * dt, mAe2, ParSup.U)
                     mFlInt1 = New ClsFlusso(-dt, mAe1 * ParInf.U * dt, mAe1, ParInf.U)
 
                 Else
 
 
-                    mFlInt2 = New ClsFlusso(dt, elFin.Flusso(1) + elFin.FlSol(1) + elFin.FlFinV(1) + elFin.FlFinH(1) - mAi1 * ParInf.U * dt, mAi2, ParSup.U)
+                    mFlInt2 = New ClsFlusso(dt, elFin.FlPar(1) + elFin.FlSol(1) + elFin.FlFinV(1) + elFin.FlFinH(1) - mAi1 * ParInf.U * dt, mAi2, ParSup.U)
                     mFlInt1 = New ClsFlusso(dt, mAi1 * ParInf.U * dt, mAi1, ParInf.U)
-                    mFlEst2 = New ClsFlusso(dt, -elFin.Flusso(0) - elFin.FlSol(0) - elFin.FlFinV(0) - elFin.FlFinH(0) - mAe1 * ParInf.U * dt, mAe2, ParSup.U)
+                    mFlEst2 = New ClsFlusso(dt, -elFin.FlPar(0) - elFin.FlSol(0) - elFin.FlFinV(0) - elFin.FlFinH(0) - mAe1 * ParInf.U * dt, mAe2, ParSup.U)
                     mFlEst1 = New ClsFlusso(dt, mAe1 * ParInf.U * dt, mAe1, ParInf.U)
                 End If
 
@@ -168,15 +168,15 @@ Public Class ClsPonteW
 
                 If cli.Bint(0) = 2 Then
 
-                    mFlEst1 = New ClsFlusso(-dt, -elFin.Flusso(1) - elFin.FlSol(1) - elFin.FlFinH(1) - elFin.FlFinV(1) - mAi2 * ParSup.U * dt, mAi1, ParInf.U)
+                    mFlEst1 = New ClsFlusso(-dt, -elFin.FlPar(1) - elFin.FlSol(1) - elFin.FlFinH(1) - elFin.FlFinV(1) - mAi2 * ParSup.U * dt, mAi1, ParInf.U)
                     mFlEst2 = New ClsFlusso(-dt, mAi2 * ParSup.U * dt, mAi2, ParSup.U)
-                    mFlInt1 = New ClsFlusso(-dt, elFin.Flusso(0) + elFin.FlSol(0) + elFin.FlFinH(0) + elFin.FlFinV(0) - mAe2 * ParSup.U * dt, mAe1, ParInf.U)
+                    mFlInt1 = New ClsFlusso(-dt, elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinH(0) + elFin.FlFinV(0) - mAe2 * ParSup.U * dt, mAe1, ParInf.U)
                     mFlInt2 = New ClsFlusso(-dt, mAe2 * ParSup.U * dt, mAi2, ParSup.U)
                 Else
 
-                    mFlInt1 = New ClsFlusso(dt, elFin.Flusso(1) + elFin.FlSol(1) + elFin.FlFinH(1) + elFin.FlFinV(1) - mAi2 * ParSup.U * dt, mAi1, ParInf.U)
+                    mFlInt1 = New ClsFlusso(dt, elFin.FlPar(1) + elFin.FlSol(1) + elFin.FlFinH(1) + elFin.FlFinV(1) - mAi2 * ParSup.U * dt, mAi1, ParInf.U)
                     mFlInt2 = New ClsFlusso(dt, mAi2 * ParSup.U * dt, mAi2, ParSup.U)
-                    mFlEst1 = New ClsFlusso(dt, -elFin.Flusso(0) - elFin.FlSol(0) - elFin.FlFinH(0) - elFin.FlFinV(0) - mAe2 * ParSup.U * dt, mAe1, ParInf.U)
+                    mFlEst1 = New ClsFlusso(dt, -elFin.FlPar(0) - elFin.FlSol(0) - elFin.FlFinH(0) - elFin.FlFinV(0) - mAe2 * ParSup.U * dt, mAe1, ParInf.U)
                     mFlEst2 = New ClsFlusso(dt, mAe2 * ParSup.U * dt, mAe2, ParSup.U)
 
                 End If

@@ -9,7 +9,7 @@ Partial Public Class FrmDefPonte
     Dim azienda As String = ""
     Dim IDscenario As String
     Dim Nzoom As Integer = 1
-    Dim Nzoom0 As Integer = 2, Wimg As Integer, Himg As Integer
+    Dim Nzoom0 As Integer = 2
     Dim IDcomp As Integer = -1
     Dim isSelecting As Boolean = False
 

@@ -106,6 +106,10 @@ Partial Public Class FrmDefPonte
     ''' Starts at 0, so 0 cannot be told apart from an unassigned identifier.
     ''' </summary>
     Private IDmat As Integer
+    ''' <summary>
+    ''' Materiale in modifica, scritto nei campi della scheda materiali
+    ''' </summary>
+    Private mtrl As New ClsMateriale
 
     ''' <summary>
     ''' Wimg and Himg are 0 until assigned.

@@ -3,6 +3,7 @@ Public Class ClsOmbraOra
     Inherits it.zenvozo.base.ClsOmbra
 
     Public Sub New(indOrient As Integer, bt As Byte)
+        MyBase.New(indOrient, bt)
     End Sub
     Public Property Lw As Double
     Public Property Hw As Double
