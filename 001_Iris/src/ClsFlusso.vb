@@ -16,7 +16,7 @@ Public Class ClsFlusso
     ''' <summary>
     ''' The optional ground and window areas default to 0, so their terms drop out of Psi.
     ''' </summary>
-    Public Sub New(ByVal DT As Double, ByVal fl As Double, ByVal a As Double, ByVal u As Double, ByVal btr As Double, Optional ByVal ax As Double = 0, Optional ByVal ux As Double = 0, Optional ByVal afin As Double = 0, Optional ufin As Double = 0)
+    Public Sub New(ByVal DT As Double, ByVal fl As Double, ByVal a As Double, ByVal u As Double, Optional ByVal btr As Double = 1, Optional ByVal ax As Double = 0, Optional ByVal ux As Double = 0, Optional ByVal afin As Double = 0, Optional ufin As Double = 0)
         mDeltaT = DT
         mFlusso = fl
         mArea = a

@@ -312,10 +312,11 @@ Partial Public MustInherit Class ClsPonte
     Public Function VisMenu(indOrizz As Integer, indVert As Integer) As Boolean()
         ' Element 0 enables row operations (inner rows only), element 1 column operations (node
         ' columns only), element 2 either.
-        VisMenu = {True, True, True}
-        VisMenu(0) = indVert <> 0 And indVert <> nodo.M + 1
-        VisMenu(1) = indOrizz <> 0 And indOrizz <> nodo.N + 1
-        VisMenu(2) = ((indVert <> 0 And indVert <> nodo.M + 1) Or (indOrizz <> 0 And indOrizz <> nodo.N + 1))
+        Dim vis As Boolean() = {True, True, True}
+        vis(0) = indVert <> 0 And indVert <> nodo.M + 1
+        vis(1) = indOrizz <> 0 And indOrizz <> nodo.N + 1
+        vis(2) = ((indVert <> 0 And indVert <> nodo.M + 1) Or (indOrizz <> 0 And indOrizz <> nodo.N + 1))
+        Return vis
     End Function
 
 

@@ -601,9 +601,9 @@ Public Class ClsProgIris
         ' table (indexes 0–2), in the same order as Te, Press and Urel below.
         For s As Integer = 1 To 3
             With r(s).AddParagraph
-                .AddFormattedText(dt(s - 1)("Simbolo").ToString, New Font(CType(dt(s - 1)("Font").ToString, String)))
-                .AddFormattedText(dt(s - 1)("Pedice").ToString, "ped")
-                .AddText($"{vbCrLf}[{dt(s - 1)("Unità di misura").ToString}]")
+                .AddFormattedText(dt.Rows(s - 1)("Simbolo").ToString, New Font(CType(dt.Rows(s - 1)("Font").ToString, String)))
+                .AddFormattedText(dt.Rows(s - 1)("Pedice").ToString, "ped")
+                .AddText($"{vbCrLf}[{dt.Rows(s - 1)("Unità di misura").ToString}]")
             End With
         Next
         ' Scrive il clima

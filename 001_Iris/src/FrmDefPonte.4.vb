@@ -219,7 +219,7 @@ Partial Public Class FrmDefPonte
             m.Colore = c
             ponte.Mtrl(p(0), p(1)) = m
         Next
-        grafica.DisegnaPonteMat(Wimg, Himg)
+        grafica.DisegnaPonteMat(Wimg, Himg, 1)
         PicGraf.Image = grafica.img
     End Sub
 
@@ -385,7 +385,7 @@ Partial Public Class FrmDefPonte
 
         If grafica.SelMat.Any = False Then Exit Sub
         EvidGrd()
-        grafica.DisegnaPonteMat(Wimg, Himg)
+        grafica.DisegnaPonteMat(Wimg, Himg, 1)
         For Each m In grafica.SelMat
             grafica.EvidMat(m(0), m(1))
         Next

@@ -136,7 +136,7 @@ Partial Public Class FrmDefPonte
     Private Sub TxtArea_KeyUp(sender As Object, e As EventArgs) Handles txtArea.KeyUp
         Dim terr As ClsTerra
         AddPonte()
-        terr = ponte.Terreno()
+        terr = ponte.Terreno
         terr.Pavimento.Area = Val(txtArea.Text)
         terr.CalcLs()
         AggiornaPonte()
@@ -145,7 +145,7 @@ Partial Public Class FrmDefPonte
     Private Sub TxtPerimetro_KeyUp(sender As Object, e As EventArgs) Handles txtPerimetro.KeyUp
         Dim terr As ClsTerra
         AddPonte()
-        terr = ponte.Terreno()
+        terr = ponte.Terreno
         terr.Muri(1).P = Val(txtPerimetro.Text)
         terr.CalcLs()
         AggiornaPonte()
@@ -153,7 +153,7 @@ Partial Public Class FrmDefPonte
 
     Private Sub AggiornaTerreno()
         Dim Terreno As ClsTerra
-        Terreno = ponte.Terreno()
+        Terreno = ponte.Terreno
         Terreno.CalcLs()
         ' The depth boxes are refreshed only when Bpianta = 0.
         If ponte.Bpianta = 0 Then

@@ -92,6 +92,16 @@ Friend Module Resources
     '''<summary>
     '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
     '''</summary>
+    Friend ReadOnly Property down() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("down", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
     Friend ReadOnly Property DspPar1() As System.Drawing.Bitmap
         Get
             Dim obj As Object = ResourceManager.GetObject("DspPar1", resourceCulture)
@@ -112,6 +122,16 @@ Friend Module Resources
     '''<summary>
     '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
     '''</summary>
+    Friend ReadOnly Property Edifici() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("Edifici", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
     Friend ReadOnly Property FormulaPsi() As System.Drawing.Bitmap
         Get
             Dim obj As Object = ResourceManager.GetObject("FormulaPsi", resourceCulture)
@@ -125,6 +145,46 @@ Friend Module Resources
     Friend ReadOnly Property gears() As System.Drawing.Bitmap
         Get
             Dim obj As Object = ResourceManager.GetObject("gears", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property Icona_finestre() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("Icona_finestre", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property Icona_opaco() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("Icona_opaco", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property Indoor() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("Indoor", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property info() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("info", resourceCulture)
             Return CType(obj, System.Drawing.Bitmap)
         End Get
     End Property
@@ -195,6 +255,16 @@ Friend Module Resources
     Friend ReadOnly Property redo() As System.Drawing.Bitmap
         Get
             Dim obj As Object = ResourceManager.GetObject("redo", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property Relazione() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("Relazione", resourceCulture)
             Return CType(obj, System.Drawing.Bitmap)
         End Get
     End Property
@@ -292,9 +362,49 @@ Friend Module Resources
     '''<summary>
     '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
     '''</summary>
+    Friend ReadOnly Property up() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("up", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
     Friend ReadOnly Property vespaio() As System.Drawing.Bitmap
         Get
             Dim obj As Object = ResourceManager.GetObject("vespaio", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property zenvozo() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("zenvozo", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property Zoom_Meno() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("Zoom_Meno", resourceCulture)
+            Return CType(obj, System.Drawing.Bitmap)
+        End Get
+    End Property
+
+    '''<summary>
+    '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+    '''</summary>
+    Friend ReadOnly Property Zoom_Piu() As System.Drawing.Bitmap
+        Get
+            Dim obj As Object = ResourceManager.GetObject("Zoom_Piu", resourceCulture)
             Return CType(obj, System.Drawing.Bitmap)
         End Get
     End Property
