@@ -319,6 +319,21 @@ Partial Public MustInherit Class ClsPonte
         Return vis
     End Function
 
+    ''' <summary>
+    ''' Prima colonna oltre il nodo: le colonne del nodo vanno da 1 a nodo.N
+    ''' </summary>
+    Public Function NodoX() As Integer
+        Return nodo.N + 1
+    End Function
+
+    ''' <summary>
+    ''' Prima riga del nodo nella colonna indicata: 1 per le colonne del nodo, oltre la griglia per
+    ''' le colonne dei lati, che non hanno celle del nodo
+    ''' </summary>
+    Public Function NodoY(indX As Integer) As Integer
+        Return If(indX >= 1 AndAlso indX <= nodo.N, 1, nodo.M + 2)
+    End Function
+
 
     ''' <summary>
     ''' Imposta il materiale agli indici assegnati
