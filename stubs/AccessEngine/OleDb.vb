@@ -2,7 +2,9 @@
 ' the OleDb types the program calls, declared in the global namespace so that they are found before
 ' System.Data's. It hands the work to SQLite: the file named by the connection string's Data Source
 ' is a SQLite database; Provider and password are accepted and not used. As with OleDb, parameters
-' bind by position, and the Access "&" joins strings.
+' bind by position, and the Access "&" joins strings. An Access-style file holds the SQLite database
+' after a 16-byte Access signature, so that, as on Windows, it does not begin with "SQLite": the
+' database is worked on in a temporary copy, written back when its last connection closes.
 Imports System.Data.SQLite
 Imports System.Text
 
@@ -13,6 +15,12 @@ Public Class OleDbConnection
     Inherits DbConnection
     Friend ReadOnly Cnn As New SQLiteConnection
     Private mConnStr As String
+    Private mFile As String
+
+    ''' <summary>Firma dei file Access (.accdb), seguita qui dall'archivio SQLite</summary>
+    Private Shared ReadOnly Firma As Byte() = Encoding.ASCII.GetBytes(ChrW(0) & ChrW(1) & ChrW(0) & ChrW(0) & "Standard ACE DB")
+    ''' <summary>File aperti: copia di lavoro e numero di connessioni aperte</summary>
+    Private Shared ReadOnly Aperti As New Dictionary(Of String, Tuple(Of String, Integer))
 
     Public Sub New()
     End Sub
@@ -32,7 +40,8 @@ Public Class OleDbConnection
             Dim csb As New DbConnectionStringBuilder With {.ConnectionString = value}
             Dim file As Object = ""
             csb.TryGetValue("Data Source", file)
-            Cnn.ConnectionString = New SQLiteConnectionStringBuilder With {.DataSource = If(file, "").ToString.Replace("\", "/")}.ToString
+            Dim percorso As String = If(file, "").ToString.Replace("\", "/")
+            mFile = If(percorso = "", "", IO.Path.GetFullPath(percorso))
         End Set
     End Property
 
@@ -46,10 +55,39 @@ Public Class OleDbConnection
         Return New OleDbCommand("", Me)
     End Function
     Public Overrides Sub Open()
+        If Cnn.State = ConnectionState.Open Then Exit Sub
+        SyncLock Aperti
+            Dim copia As Tuple(Of String, Integer) = Nothing
+            If Not Aperti.TryGetValue(mFile, copia) Then
+                copia = Tuple.Create(IO.Path.GetTempFileName(), 0)
+                Dim dati As Byte() = If(IO.File.Exists(mFile), IO.File.ReadAllBytes(mFile), New Byte() {})
+                If dati.Length >= Firma.Length AndAlso dati.Take(Firma.Length).SequenceEqual(Firma) Then
+                    dati = dati.Skip(Firma.Length).ToArray
+                End If
+                IO.File.WriteAllBytes(copia.Item1, dati)
+            End If
+            Aperti(mFile) = Tuple.Create(copia.Item1, copia.Item2 + 1)
+            Cnn.ConnectionString = New SQLiteConnectionStringBuilder With {.DataSource = copia.Item1, .Pooling = False}.ToString
+        End SyncLock
         Cnn.Open()
     End Sub
     Public Overrides Sub Close()
+        If Cnn.State = ConnectionState.Closed Then Exit Sub
         Cnn.Close()
+        SyncLock Aperti
+            Dim copia = Aperti(mFile)
+            If copia.Item2 > 1 Then
+                Aperti(mFile) = Tuple.Create(copia.Item1, copia.Item2 - 1)
+                Exit Sub
+            End If
+            Aperti.Remove(mFile)
+            Dim dati As Byte() = Firma.Concat(IO.File.ReadAllBytes(copia.Item1)).ToArray
+            ' si riscrive il file solo se l'archivio è cambiato
+            If Not (IO.File.Exists(mFile) AndAlso IO.File.ReadAllBytes(mFile).SequenceEqual(dati)) Then
+                IO.File.WriteAllBytes(mFile, dati)
+            End If
+            IO.File.Delete(copia.Item1)
+        End SyncLock
     End Sub
     Public Overrides Sub ChangeDatabase(databaseName As String)
         Cnn.ChangeDatabase(databaseName)
@@ -75,7 +113,7 @@ Public Class OleDbConnection
         End Get
     End Property
     Protected Overrides Sub Dispose(disposing As Boolean)
-        If disposing Then Cnn.Dispose()
+        If disposing Then Close() : Cnn.Dispose()
         MyBase.Dispose(disposing)
     End Sub
 End Class
