@@ -441,10 +441,10 @@ Partial Public Class FrmDefPonte
         modCom.Inizializza(form)
 
         ' ImlINA indices follow this A, B, C, D order.
-        ImlINA.Images.Add(Image.FromFile(My.Application.Info.DirectoryPath & "\Resources\Intercapedine_A.png"))
-        ImlINA.Images.Add(Image.FromFile(My.Application.Info.DirectoryPath & "\Resources\Intercapedine_B.png"))
-        ImlINA.Images.Add(Image.FromFile(My.Application.Info.DirectoryPath & "\Resources\Intercapedine_C.png"))
-        ImlINA.Images.Add(Image.FromFile(My.Application.Info.DirectoryPath & "\Resources\Intercapedine_D.png"))
+        ImlINA.Images.Add(Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Resources", "Intercapedine_A.png")))
+        ImlINA.Images.Add(Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Resources", "Intercapedine_B.png")))
+        ImlINA.Images.Add(Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Resources", "Intercapedine_C.png")))
+        ImlINA.Images.Add(Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Resources", "Intercapedine_D.png")))
         ' The image is drawn at Nzoom0 times the panel size. Example: a 400×300 panel gives an
         ' 800×600 image.
         Wimg = PnlGraf.Width * Nzoom0

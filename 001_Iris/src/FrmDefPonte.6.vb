@@ -160,6 +160,6 @@ Partial Public Class FrmDefPonte
         grafica.DisegnaPonteMat(200, 200, 4, Nothing)
         ' The file name is the bridge description, so saving again with the same name overwrites
         ' the earlier picture.
-        grafica.img.Save(My.Computer.FileSystem.SpecialDirectories.Desktop & "\" & ponte.Descr & ".png", Imaging.ImageFormat.Png)
+        grafica.img.Save(IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, ponte.Descr & ".png"), Imaging.ImageFormat.Png)
     End Sub
 End Class

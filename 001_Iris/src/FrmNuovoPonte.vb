@@ -30,7 +30,7 @@ Public Class FrmNuovoPonte
         lstImage.ImageSize = New Size(200, 200)
         lstImage.ColorDepth = ColorDepth.Depth32Bit
         lvwPonti.LargeImageList = lstImage
-        Dim percImg As String = My.Application.Info.DirectoryPath & "\Resources\ImmaginiPonti\" & cat
+        Dim percImg As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "Resources", "ImmaginiPonti", If(cat, ""))
         Dim dirImg As New IO.DirectoryInfo(percImg)
 
         ' Elenco voci:
@@ -46,7 +46,7 @@ Public Class FrmNuovoPonte
         Dim cont As Integer = 0
         Do While (dr1.Read())
             Try
-                lstImage.Images.Add(dr1("descr").ToString, Image.FromFile(percImg & "\" & dr1("descr").ToString & ".png"))
+                lstImage.Images.Add(dr1("descr").ToString, Image.FromFile(IO.Path.Combine(percImg, dr1("descr").ToString & ".png")))
                 ' cont counts only rows whose picture loaded, so each item's image index matches
                 ' its position in the ImageList. Rows without a readable .png are left out.
                 lvwPonti.Items.Add(dr1("descr").ToString, cont)

@@ -363,20 +363,20 @@ Module ModXml
         If fileN = "" Then Exit Sub
 
 
-        Dim di As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\IrisEC"
+        Dim di As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "IrisEC")
 
         ' The folder is reused between exports and CreateFromDirectory zips all of its contents,
         ' so earlier leftovers go into the archive too.
         If Not My.Computer.FileSystem.DirectoryExists(di) Then My.Computer.FileSystem.CreateDirectory(di)
 
-        Dim Fx = di & "\Iris.xml"
+        Dim Fx = IO.Path.Combine(di, "Iris.xml")
 
         ScriviXmlOut(po, Fx)
 
         gra.DisegnaRis(600, 600, 0, po.TMaxScala, po.TMinScala)
-        gra.img.Save(di & "\Iris_0.png")
+        gra.img.Save(IO.Path.Combine(di, "Iris_0.png"))
         gra.DisegnaRis(600, 600, 2, po.FMax, po.FMin)
-        gra.img.Save(di & "\Iris_1.png")
+        gra.img.Save(IO.Path.Combine(di, "Iris_1.png"))
 
         Try
             ' CreateFromDirectory throws if the target exists, so any previous archive is deleted
