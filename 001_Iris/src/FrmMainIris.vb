@@ -66,7 +66,7 @@ Public Class FrmMainIris
             ZenvozoIO.old_percorsoDb = ZenvozoIO.percorsoDb
             ' Only the folder is kept; it is written to percorsoDb.txt under percorsoUte so it is
             ' reused on the next start.
-            ZenvozoIO.percorsoDb = ofd.FileName.Replace("\zenvozoU.db", "")
+            ZenvozoIO.percorsoDb = Path.GetDirectoryName(ofd.FileName)
             File.WriteAllText(ZenvozoIO.percorsoUte + "\percorsoDb.txt", ZenvozoIO.percorsoDb)
             MessageBox.Show(String.Format("Selezionato il percorso '{0}'", ZenvozoIO.percorsoDb), "Modifica percorso archivio", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             ' The user connection is reopened on the new path before activation is checked again.

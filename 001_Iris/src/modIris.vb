@@ -90,12 +90,7 @@ Public Module modIris
         Dim cnn As New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, sFile, ZenvozoIO.psswd))
         cnn.Open()
         ' lo schema del file di progetto è spedito con i dati del programma
-        For Each istr In File.ReadAllText(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "progetto.sql")).Split(";"c)
-            If istr.Trim <> "" Then
-                Dim cmd As New OleDbCommand(istr, cnn)
-                cmd.ExecuteNonQuery()
-            End If
-        Next
+        ZenvozoIO.EseguiSql(cnn, Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "progetto.sql"))
         cnn.Close()
         Await Prog.SalvaAsync(cnn)
         FrmMainIris.Text = "IRIS 6 - " + sFile

@@ -1,0 +1,158 @@
+-- Schema di un file di progetto (.iris), creato vuoto da modIris.SalvaProgIris prima di salvare;
+-- ZenvozoIO.ApriConnUte lo usa anche per un nuovo archivio utente, prima di zenvozoU.sql.
+-- prog: dati del progetto, del clima (IndNorma, comune IDcom) e delle condizioni interne
+CREATE TABLE prog (
+    descr TEXT,
+    IDcom INTEGER DEFAULT 0,
+    alt DOUBLE DEFAULT 0,
+    sigla TEXT,
+    siglaRif TEXT,
+    indNorma INTEGER DEFAULT 0,
+    indGG INTEGER DEFAULT 0,
+    tipoCondInt INTEGER DEFAULT 0,
+    indClass INTEGER DEFAULT 0,
+    Tint DOUBLE DEFAULT 0,
+    PhiI DOUBLE DEFAULT 0,
+    prodVap DOUBLE DEFAULT 0,
+    ricAria DOUBLE DEFAULT 0,
+    vol DOUBLE DEFAULT 0,
+    nCost DOUBLE DEFAULT 0,
+    ricAria0 DOUBLE DEFAULT 0,
+    ricAria1 DOUBLE DEFAULT 0,
+    Bcc INTEGER DEFAULT 0,
+    tipoProg INTEGER DEFAULT 0,
+    bDetr INTEGER DEFAULT 0,
+    destUso INTEGER DEFAULT 0,
+    annoLim INTEGER DEFAULT 0);
+-- anagrafica: committente e luogo del progetto (ClsProg.Anagr)
+CREATE TABLE anagrafica (
+    committente TEXT,
+    indirizzo TEXT,
+    comune TEXT,
+    progettista TEXT);
+-- climaUte: clima mensile del progetto quando non è di una norma (IndNorma < 0), mese da 1 a 12
+CREATE TABLE climaUte (
+    mese INTEGER,
+    Te DOUBLE DEFAULT 0,
+    Press DOUBLE DEFAULT 0,
+    Urel DOUBLE DEFAULT 0);
+-- ponti: ponti termici e cassonetti (cat = 'SB'); indMese, bCliDefault, Test e URest sono di ClsClimaPonte
+CREATE TABLE ponti (
+    ID INTEGER DEFAULT 0,
+    cat TEXT,
+    descr TEXT,
+    indMese INTEGER DEFAULT 0,
+    bCliDefault TINYINT DEFAULT 0,
+    m INTEGER DEFAULT 0,
+    n INTEGER DEFAULT 0,
+    PsiInt DOUBLE DEFAULT 0,
+    PsiEst DOUBLE DEFAULT 0,
+    bCond TINYINT DEFAULT 0,
+    bMuffa TINYINT DEFAULT 0,
+    Rse DOUBLE DEFAULT 0,
+    RsiV DOUBLE DEFAULT 0,
+    RsiOa DOUBLE DEFAULT 0,
+    RsiOb DOUBLE DEFAULT 0,
+    Test DOUBLE DEFAULT 0,
+    URest DOUBLE DEFAULT 0,
+    descrParInf TEXT,
+    descrParSup TEXT,
+    descrSolSx TEXT,
+    descrSolDx TEXT,
+    bPosIso TINYINT DEFAULT 0,
+    bSb TINYINT DEFAULT 0,
+    descrSb TEXT,
+    Area DOUBLE DEFAULT 0,
+    U DOUBLE DEFAULT 0,
+    potenza DOUBLE DEFAULT 0,
+    nota TEXT);
+-- matPonti: strati delle pareti (tipo par, sol, par2, sol2; n da 1) e celle del nodo (tipo nodo; m, n da 0)
+CREATE TABLE matPonti (
+    ID INTEGER DEFAULT 0,
+    tipo TEXT,
+    n INTEGER DEFAULT 0,
+    m INTEGER DEFAULT 0,
+    cat TEXT,
+    descr TEXT,
+    lambda DOUBLE DEFAULT 0,
+    mu DOUBLE DEFAULT 0,
+    spess DOUBLE DEFAULT 0,
+    colR INTEGER DEFAULT 255,
+    colG INTEGER DEFAULT 255,
+    colB INTEGER DEFAULT 255);
+-- condContorno: i quattro ambienti del ponte (nAmb da 0 a 3) di ClsClimaPonte
+CREATE TABLE condContorno (
+    ID INTEGER DEFAULT 0,
+    nAmb INTEGER DEFAULT 0,
+    bint INTEGER DEFAULT 0,
+    T DOUBLE DEFAULT 0,
+    UR DOUBLE DEFAULT 0,
+    btr DOUBLE DEFAULT 0,
+    bAmbNrisc INTEGER DEFAULT 0);
+-- terreno: terreno del ponte (ClsTerra), una riga per elemento: nr 0 il terreno e il pavimento
+-- (Z è ClsTerra.Z), nr da 1 i muri (Muri(nr - 1))
+CREATE TABLE terreno (
+    IDponte INTEGER DEFAULT 0,
+    nr INTEGER DEFAULT 0,
+    tipoTerr INTEGER DEFAULT 0,
+    lambda DOUBLE DEFAULT 0,
+    mu DOUBLE DEFAULT 0,
+    B DOUBLE DEFAULT 0,
+    BB DOUBLE DEFAULT 0,
+    Ubf DOUBLE DEFAULT 0,
+    Ubw DOUBLE DEFAULT 0,
+    Z DOUBLE DEFAULT 0,
+    area DOUBLE DEFAULT 0,
+    P DOUBLE DEFAULT 0,
+    D DOUBLE DEFAULT 0,
+    Ub DOUBLE DEFAULT 0);
+CREATE TABLE cavita (
+    ID INTEGER DEFAULT 0,
+    nr INTEGER DEFAULT 0,
+    nAmb BYTE DEFAULT 0,
+    T DOUBLE DEFAULT 0,
+    P DOUBLE DEFAULT 0,
+    Rs DOUBLE DEFAULT 0,
+    Apert DOUBLE DEFAULT 0);
+-- pareti e paretiMat: pareti del progetto (ClsPareteIris) e i loro strati (n da 1)
+CREATE TABLE pareti (
+    ID INTEGER DEFAULT 0,
+    descr TEXT,
+    orient INTEGER DEFAULT 0,
+    Rse DOUBLE DEFAULT 0,
+    Rsi DOUBLE DEFAULT 0,
+    U DOUBLE DEFAULT 0);
+CREATE TABLE paretiMat (
+    ID INTEGER DEFAULT 0,
+    n INTEGER DEFAULT 0,
+    cat TEXT,
+    descr TEXT,
+    lambda DOUBLE DEFAULT 0,
+    mu DOUBLE DEFAULT 0,
+    spess DOUBLE DEFAULT 0,
+    rho DOUBLE DEFAULT 0,
+    c DOUBLE DEFAULT 0,
+    colR INTEGER DEFAULT 255,
+    colG INTEGER DEFAULT 255,
+    colB INTEGER DEFAULT 255);
+-- finestre: serramenti; ClsFinestraIris scrive nel progetto ID, descr, Uw, spess, mu e area, le
+-- altre colonne sono dei serramenti dell'archivio utente (ClsFinestra)
+CREATE TABLE finestre (
+    ID INTEGER DEFAULT 0,
+    descr TEXT,
+    tipo TINYINT DEFAULT 0,
+    tipoDato TINYINT DEFAULT 0,
+    Lg DOUBLE DEFAULT 0,
+    Hg DOUBLE DEFAULT 0,
+    Hg2 DOUBLE DEFAULT 0,
+    nrAnte INTEGER DEFAULT 0,
+    area DOUBLE DEFAULT 0,
+    Uw DOUBLE DEFAULT 0,
+    Ff DOUBLE DEFAULT 0,
+    spess DOUBLE DEFAULT 0,
+    mu DOUBLE DEFAULT 0,
+    Ug DOUBLE DEFAULT 0,
+    nrVetri TINYINT DEFAULT 0,
+    indEps TINYINT DEFAULT 0,
+    indSpess TINYINT DEFAULT 0,
+    indGas TINYINT DEFAULT 0);

@@ -1,0 +1,29 @@
+Public Class ArchivioTests
+
+    Private Shared Function NuovaCartella() As String
+        Dim d = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    <Fact>
+    Public Sub ImpostaDBSuCartellaVuota()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", NuovaCartella())
+        ZenvozoIO.ImpostaDB()
+        Assert.True(File.Exists(Path.Combine(ZenvozoIO.percorsoUte, "zenvozoU.db")))
+        Assert.Equal(ConnectionState.Open, ZenvozoIO.connUte.State)
+        Assert.Equal(ConnectionState.Open, ZenvozoIO.conn.State)
+        Assert.Equal(25, ZenvozoIO.dsZenvozo.Tables("legenda").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CambioPercorsoArchivio()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", NuovaCartella())
+        ZenvozoIO.ImpostaDB()
+        Dim altra = NuovaCartella()
+        File.WriteAllText(Path.Combine(ZenvozoIO.percorsoUte, "percorsoDb.txt"), altra)
+        ZenvozoIO.ImpostaDB()
+        Assert.Equal(ConnectionState.Open, ZenvozoIO.connUte.State)
+        Assert.Equal(Path.Combine(altra, "zenvozoU.db"), ZenvozoIO.connUte.FileName)
+    End Sub
+End Class
