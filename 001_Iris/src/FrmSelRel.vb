@@ -73,7 +73,7 @@ Public Class FrmSelRel
         ' Keys are control names without "chk" in TabIndex order, e.g. chkGrafTemp gives
         ' "GrafTemp".
         For Each ck As CheckBox In pnlBSelRel.Controls.OfType(Of CheckBox).Union(GrpGraf.Controls.OfType(Of CheckBox)).OrderBy(Function(x) x.TabIndex).Where(Function(x) x.Enabled AndAlso x.Checked)
-            Prog.bSelRel.Add(ck.Name.Replace("chk", ""))
+            Prog.bSelRel.Add(ck.Name.Replace("chk", "").Replace("GrafUR", "GrafUr"))
         Next
 
         Dim xTxt = ""

@@ -1,0 +1,38 @@
+''' <summary>
+''' Trasmittanze limite del progetto secondo il DM 26/06/2015 (Appendici A e B) e le detrazioni fiscali
+''' </summary>
+Public Class ProgTests
+
+    Private Shared Function Progetto(tipo As ClsProg.TipoIntervento, priv As Byte, periodo As Byte) As Iris.ClsProgIris
+        Dim p As New Iris.ClsProgIris With {.TipoInterv = tipo, .DestUsoIsPriv = priv, .AnnoLim = periodo}
+        p.Clima.ZC = "E"
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' Zona E, edificio privato, titolo dal 2021: coperture, pareti e pavimenti
+    ''' </summary>
+    <Fact>
+    Public Sub LimitiZonaEDal2021()
+        Dim p = Progetto(ClsProg.TipoIntervento.Ristrutt2, 1, 1)
+        Assert.False(p.Brif)
+        Assert.True(p.Bdetrlim)
+        ' Appendice A (2019/2021), Appendice B (2021), DM 06/08/2020 Allegato E
+        Assert.Equal({0.22, 0.26, 0.26}, {p.Urif(0), p.Urif(1), p.Urif(2)})
+        Assert.Equal({0.24, 0.28, 0.29}, {p.Ulim(0), p.Ulim(1), p.Ulim(2)})
+        Assert.Equal({0.2, 0.23, 0.25}, {p.Udetr(0), p.Udetr(1), p.Udetr(2)})
+    End Sub
+
+    ''' <summary>
+    ''' Edificio pubblico, titolo del 2019-2020: l'edificio di riferimento ha già i valori 2019,
+    ''' i limiti dell'Appendice B restano quelli del 2015
+    ''' </summary>
+    <Fact>
+    Public Sub PubblicoDal2019()
+        Dim p = Progetto(ClsProg.TipoIntervento.NuovaCons, 0, 1)
+        Assert.Equal(3, p.PeriodoLim.Length)
+        Assert.True(p.Brif)
+        Assert.Equal(0.26, p.Urif(1))
+        Assert.Equal(0.3, p.Ulim(1))
+    End Sub
+End Class
