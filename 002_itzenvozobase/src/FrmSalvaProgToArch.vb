@@ -1,7 +1,25 @@
-' SKELETON: declarations only, to be written for real.
+''' <summary>
+''' Chiede se sovrascrivere un elemento dell'archivio con la stessa descrizione. DR riporta la
+''' risposta: Sì dà domanda (si chiede di nuovo al prossimo elemento), Sì a tutti dà forza, No o
+''' la chiusura della finestra danno un valore negativo e l'elemento non viene salvato.
+''' </summary>
 Public Class FrmSalvaProgToArch
-    Inherits System.Windows.Forms.Form
 
-    Public lblSalva As Label
-    Public DR As ZenvozoIO.Salva
+    Public DR As ZenvozoIO.Salva = CType(-1, ZenvozoIO.Salva)
+
+    Private Sub BtnSi_Click(sender As Object, e As EventArgs) Handles btnSi.Click
+        DR = ZenvozoIO.Salva.domanda
+        Close()
+    End Sub
+
+    Private Sub BtnSiTutti_Click(sender As Object, e As EventArgs) Handles btnSiTutti.Click
+        DR = ZenvozoIO.Salva.forza
+        Close()
+    End Sub
+
+    Private Sub BtnNo_Click(sender As Object, e As EventArgs) Handles btnNo.Click
+        DR = CType(-1, ZenvozoIO.Salva)
+        Close()
+    End Sub
+
 End Class
