@@ -621,7 +621,7 @@ Public Class ClsGiunto
         bPosIso INTEGER DEFAULT 0,
         psi DOUBLE DEFAULT 0,
         lungh DOUBLE DEFAULT 0,
-        perc DOUBLE DEFAULT 0,
+        perc DOUBLE DEFAULT 1,
         bMiglio BYTE DEFAULT 0,
         R byte DEFAULT 0,
         G byte DEFAULT 0,
