@@ -108,8 +108,7 @@ Public Module ZenvozoIO
         Try
             connUte.Open()
             If bNuovo Then
-                ' l'archivio utente ha le tabelle di un file di progetto e le sue
-                EseguiSql(connUte, Path.Combine(percorsoAppl, "DATI", "progetto.sql"))
+                ' le tabelle di ponti, pareti e serramenti si creano al primo salvataggio
                 EseguiSql(connUte, Path.Combine(percorsoAppl, "DATI", "zenvozoU.sql"))
             End If
         Catch ex As Exception

@@ -114,45 +114,38 @@ CREATE TABLE cavita (
     P DOUBLE DEFAULT 0,
     Rs DOUBLE DEFAULT 0,
     Apert DOUBLE DEFAULT 0);
--- pareti e paretiMat: pareti del progetto (ClsPareteIris) e i loro strati (n da 1)
+-- pareti e paretiMat: pareti del progetto (ClsPareteIris) e i loro strati (n da 1); IDzona è la
+-- zona dell'edificio (0 senza zone)
 CREATE TABLE pareti (
-    ID INTEGER DEFAULT 0,
+    ID INTEGER,
+    IDzona INTEGER DEFAULT 0,
     descr TEXT,
     orient INTEGER DEFAULT 0,
-    Rse DOUBLE DEFAULT 0,
-    Rsi DOUBLE DEFAULT 0,
-    U DOUBLE DEFAULT 0);
+    Rse DOUBLE DEFAULT 0.04,
+    Rsi DOUBLE DEFAULT 0.13,
+    U DOUBLE DEFAULT 0,
+    spess DOUBLE DEFAULT 0,
+    area DOUBLE DEFAULT 0);
 CREATE TABLE paretiMat (
-    ID INTEGER DEFAULT 0,
-    n INTEGER DEFAULT 0,
+    ID INTEGER,
+    IDzona INTEGER DEFAULT 0,
+    n INTEGER,
     cat TEXT,
     descr TEXT,
     lambda DOUBLE DEFAULT 0,
     mu DOUBLE DEFAULT 0,
-    spess DOUBLE DEFAULT 0,
     rho DOUBLE DEFAULT 0,
     c DOUBLE DEFAULT 0,
+    spess DOUBLE DEFAULT 0,
+    res DOUBLE DEFAULT 0,
     colR INTEGER DEFAULT 255,
     colG INTEGER DEFAULT 255,
     colB INTEGER DEFAULT 255);
--- finestre: serramenti; ClsFinestraIris scrive nel progetto ID, descr, Uw, spess, mu e area, le
--- altre colonne sono dei serramenti dell'archivio utente (ClsFinestra)
+-- finestre: serramenti del progetto (ClsFinestraIris)
 CREATE TABLE finestre (
     ID INTEGER DEFAULT 0,
     descr TEXT,
-    tipo TINYINT DEFAULT 0,
-    tipoDato TINYINT DEFAULT 0,
-    Lg DOUBLE DEFAULT 0,
-    Hg DOUBLE DEFAULT 0,
-    Hg2 DOUBLE DEFAULT 0,
-    nrAnte INTEGER DEFAULT 0,
-    area DOUBLE DEFAULT 0,
     Uw DOUBLE DEFAULT 0,
-    Ff DOUBLE DEFAULT 0,
     spess DOUBLE DEFAULT 0,
     mu DOUBLE DEFAULT 0,
-    Ug DOUBLE DEFAULT 0,
-    nrVetri TINYINT DEFAULT 0,
-    indEps TINYINT DEFAULT 0,
-    indSpess TINYINT DEFAULT 0,
-    indGas TINYINT DEFAULT 0);
+    area DOUBLE DEFAULT 0);

@@ -1,5 +1,5 @@
 -- Archivio utente (zenvozoU.db, SQLite), creato da ZenvozoIO.ApriConnUte quando manca nella
--- cartella percorsoDb, con le tabelle di progetto.sql (ponti, pareti, finestre...) e queste.
+-- cartella percorsoDb; le tabelle di ponti, pareti e serramenti si creano al primo salvataggio.
 -- materiali: materiali dell'utente (azienda 'UTE' o vuota, categoria CPT per le correzioni dei
 -- ponti termici) e delle aziende (azienda = nome); colonne come nell'archivio del programma
 CREATE TABLE materiali (
@@ -18,10 +18,3 @@ CREATE TABLE materiali (
 -- attivazione: data del primo avvio (ZenvozoAttiv)
 CREATE TABLE attivazione (
     primoAvvio TEXT);
--- finTelai: telai dei serramenti dell'archivio (ID del serramento)
-CREATE TABLE finTelai (
-    ID INTEGER DEFAULT 0,
-    spess DOUBLE DEFAULT 0,
-    Uf DOUBLE DEFAULT 0,
-    indMat TINYINT DEFAULT 0,
-    tipoMat TINYINT DEFAULT 0);
