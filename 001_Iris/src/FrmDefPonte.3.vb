@@ -278,8 +278,8 @@ Partial Public Class FrmDefPonte
     End Sub
 
     Private Sub TxtLambda_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtLambda.KeyUp
-        ' Runs on every key release. Val reads only the leading number with '.' as the decimal
-        ' separator, so empty or non-numeric text gives 0.
+        ' Runs on every key release. Val (ZenvozoUtil.Val) reads a comma or a point as the
+        ' decimal separator; empty or non-numeric text gives 0.
         mtrl.Lambda = Val(TxtLambda.Text)
     End Sub
 

@@ -6,9 +6,8 @@ Partial Public Class FrmDefPonte
 
     Private Sub TxtRse_KeyUp(sender As Object, e As EventArgs) Handles TxtRse.KeyUp
         AddPonte()
-        ' AddPonte runs before the value is written and AggiornaPonte after it. Val reads only up
-        ' to the first character it cannot parse and always uses '.' as the decimal separator, so
-        ' empty text or "0,25" stores 0.
+        ' AddPonte runs before the value is written and AggiornaPonte after it. Val is
+        ' ZenvozoUtil.Val: "0,25" stores 0.25, empty text stores 0.
         ponte.Rse = Val(TxtRse.Text)
         AggiornaPonte()
     End Sub
