@@ -36,16 +36,6 @@ Public Class UtilTests
     End Sub
 
     <Fact>
-    Public Sub CodiciPontiSostituitiDaUnaCategoriaValida()
-        For Each cat In ZenvozoStringhe.categoriePonti.Where(Function(c) c.Value.Item2 < 0).Select(Function(c) c.Key).ToList
-            Dim g As New ClsGiunto With {.Cat = cat}
-            Dim tipo = g.Tipo
-            Assert.Equal(-ZenvozoStringhe.categoriePonti(cat).Item2, ZenvozoStringhe.categoriePonti(g.Cat).Item2)
-            Assert.StartsWith(g.Cat & " - ", tipo)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub PressioneDiSaturazioneSuAcquaEGhiaccio()
         ' Valori tabulati: 2337 Pa a 20 °C, 610,5 Pa a 0 °C, 259,9 Pa a -10 °C sul ghiaccio (286 sull'acqua)
         Assert.InRange(ZenvozoUtil.PressSat(20, 0), 2336, 2338)

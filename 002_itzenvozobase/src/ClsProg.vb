@@ -194,8 +194,8 @@ Public Class ClsProg
     ''' <summary>
     ''' Psi tabellari per posizione dell'isolante (0 esterno, 1 interno, 2 in intercapedine), con
     ''' una riga per tipo di ponte (|Item2| - 1 di categoriePonti) e una colonna per zona
-    ''' climatica da A a F. Nessuna norma pubblicata dà questi valori per zona climatica: ogni
-    ''' voce vale 0, il valore che i ponti danno per una zona senza colonna.
+    ''' climatica da A a F. Nessuna norma pubblicata dà questi valori per zona climatica: le
+    ''' categorie hanno tutte tipo 0 (nessun valore limite) e le tabelle non hanno righe.
     ''' </summary>
     Public ReadOnly Property PsiLim As List(Of Double(,))
         Get

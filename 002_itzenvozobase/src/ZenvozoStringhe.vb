@@ -15,40 +15,40 @@ Public Module ZenvozoStringhe
         "Edifici particolari, per esempio lavanderie, distillerie, piscine"}
 
     ''' <summary>
-    ''' Categorie dei ponti termici: codice, descrizione e tipo. Il tipo n > 0 è la riga n - 1 delle
-    ''' tabelle dei valori limite di Psi (ClsProg.PsiLim); 0 indica una categoria senza valore
-    ''' limite né posizione dell'isolante (strutture non omogenee, cassonetti); -n indica un codice
-    ''' che vale come la categoria di tipo n, che lo sostituisce (ClsGiunto.Tipo).
+    ''' Categorie dei ponti termici: codice, descrizione e tipo. Il tipo n > 0 sarebbe la riga n - 1
+    ''' delle tabelle dei valori limite di Psi (ClsProg.PsiLim) e -n un codice che vale come la
+    ''' categoria di tipo n (ClsGiunto.Tipo); nessuna norma pubblicata dà valori limite di Psi per
+    ''' tipo di ponte e zona climatica, quindi ogni categoria ha tipo 0: nessun valore limite.
     ''' </summary>
     Public categoriePonti As New Dictionary(Of String, Tuple(Of String, Integer)) From {
-        {"Aa", Tuple.Create("Nodi a croce (sez. vert.)", 1)},
-        {"Ab", Tuple.Create("Nodi a croce (sez. orizz.)", 2)},
-        {"B", Tuple.Create("Balconi", 3)},
-        {"Bw", Tuple.Create("Balconi con serramento", 4)},
-        {"BW", Tuple.Create("Balconi con serramento", -4)},
-        {"BW1", Tuple.Create("Balconi con serramento", -4)},
-        {"BW2", Tuple.Create("Balconi con serramento", -4)},
-        {"Ca", Tuple.Create("Angoli convessi", 5)},
-        {"Cb", Tuple.Create("Angoli concavi", 6)},
-        {"C", Tuple.Create("Angoli", -5)},
-        {"GF", Tuple.Create("Pavimenti controterra", 7)},
-        {"GWa", Tuple.Create("Pareti controterra (sez. vert.)", 8)},
-        {"GWb", Tuple.Create("Pareti controterra (sez. orizz.)", 9)},
-        {"IF", Tuple.Create("Solai interpiano", 10)},
-        {"NF", Tuple.Create("Solai verso ambienti non riscaldati", -10)},
-        {"SF", Tuple.Create("Solai verso ambienti non riscaldati", -10)},
-        {"IWa", Tuple.Create("Nodi parete interna/solaio", 11)},
-        {"IWb", Tuple.Create("Nodi parete interna/parete esterna", 12)},
-        {"P", Tuple.Create("Pilastri", 13)},
-        {"PP", Tuple.Create("Piani pilotis", 14)},
-        {"R", Tuple.Create("Coperture", 15)},
-        {"S", Tuple.Create("Cambiamenti di spessore o materiale", 16)},
-        {"T", Tuple.Create("Terrazze", 17)},
-        {"Wa", Tuple.Create("Serramenti: davanzali", 18)},
-        {"W", Tuple.Create("Serramenti", -18)},
-        {"Wb", Tuple.Create("Serramenti: spalle", 19)},
-        {"Wc", Tuple.Create("Serramenti: architravi", 20)},
-        {"Wd", Tuple.Create("Serramenti: architravi con cassonetto", -20)},
+        {"Aa", Tuple.Create("Nodi a croce (sez. vert.)", 0)},
+        {"Ab", Tuple.Create("Nodi a croce (sez. orizz.)", 0)},
+        {"B", Tuple.Create("Balconi", 0)},
+        {"Bw", Tuple.Create("Balconi con serramento", 0)},
+        {"BW", Tuple.Create("Balconi con serramento", 0)},
+        {"BW1", Tuple.Create("Balconi con serramento", 0)},
+        {"BW2", Tuple.Create("Balconi con serramento", 0)},
+        {"Ca", Tuple.Create("Angoli convessi", 0)},
+        {"Cb", Tuple.Create("Angoli concavi", 0)},
+        {"C", Tuple.Create("Angoli", 0)},
+        {"GF", Tuple.Create("Pavimenti controterra", 0)},
+        {"GWa", Tuple.Create("Pareti controterra (sez. vert.)", 0)},
+        {"GWb", Tuple.Create("Pareti controterra (sez. orizz.)", 0)},
+        {"IF", Tuple.Create("Solai interpiano", 0)},
+        {"NF", Tuple.Create("Solai verso ambienti non riscaldati", 0)},
+        {"SF", Tuple.Create("Solai verso ambienti non riscaldati", 0)},
+        {"IWa", Tuple.Create("Nodi parete interna/solaio", 0)},
+        {"IWb", Tuple.Create("Nodi parete interna/parete esterna", 0)},
+        {"P", Tuple.Create("Pilastri", 0)},
+        {"PP", Tuple.Create("Piani pilotis", 0)},
+        {"R", Tuple.Create("Coperture", 0)},
+        {"S", Tuple.Create("Cambiamenti di spessore o materiale", 0)},
+        {"T", Tuple.Create("Terrazze", 0)},
+        {"Wa", Tuple.Create("Serramenti: davanzali", 0)},
+        {"W", Tuple.Create("Serramenti", 0)},
+        {"Wb", Tuple.Create("Serramenti: spalle", 0)},
+        {"Wc", Tuple.Create("Serramenti: architravi", 0)},
+        {"Wd", Tuple.Create("Serramenti: architravi con cassonetto", 0)},
         {"SN", Tuple.Create("Strutture non omogenee", 0)},
         {"SNr", Tuple.Create("Strutture non omogenee orizzontali", 0)},
         {"SNw", Tuple.Create("Strutture non omogenee verticali", 0)},
