@@ -1,0 +1,118 @@
+Imports System.Data.SQLite
+
+Public Class ClimaTests
+
+    ''' <summary>
+    ''' Archivio climatico fatto da DATI/clima.sql col sostituto OleDb (ZenvozoIO.ImpostaDB, che lo
+    ''' crea all'avvio, è ancora uno scheletro)
+    ''' </summary>
+    Private Shared Function ArchivioClima() As OleDbConnection
+        Dim cnn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".mdb"))
+        cnn.Open()
+        For Each s As String In File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DATI", "clima.sql")).Split(";"c)
+            If s.Trim <> "" Then Call New OleDbCommand(s, cnn).ExecuteNonQuery()
+        Next
+        cnn.Close()
+        Return cnn
+    End Function
+
+    Private Shared Function NuovoProg() As Iris.ClsProgIris
+        Iris.modIris.Prog = New Iris.ClsProgIris
+        Return Iris.modIris.Prog
+    End Function
+
+    <Fact>
+    Public Sub ProgettoConComuneScelto()
+        Dim prog = NuovoProg()
+        prog.Clima.ConnCli = ArchivioClima()
+        ' riga prog come la scrive ClsProgIris.SalvaAsync
+        Dim nomi = {"descr", "IDcom", "alt", "sigla", "siglaRif", "indNorma", "indGG", "tipoCondInt", "indClass", "Tint", "PhiI", "prodVap", "ricAria", "vol", "nCost", "ricAria0", "ricAria1", "Bcc"}
+        Dim valori As Object() = {"Prova", 15146, 122.0, "MI", "MI", 0, 0, 0, 3, 20.0, 65.0, 0.0, 0.5, 0.0, 1, 0.0, 0.0, 0}
+        Dim riga As New DataTable
+        For i As Integer = 0 To nomi.Length - 1
+            riga.Columns.Add(nomi(i), valori(i).GetType)
+        Next
+        riga.Rows.Add(valori)
+        Using dr = riga.CreateDataReader
+            dr.Read()
+            prog.Apri(dr)
+        End Using
+        With prog.Clima
+            Assert.Equal("Milano", .Comune)
+            Assert.Equal("015146", .Istat)
+            Assert.Equal(2404, .GG)
+            Assert.Equal("E", .ZC)
+            Assert.Equal(183, .Drisc)
+            Assert.Equal(1.7, .Mesi(1).Te)
+            ' media dal 15 ottobre al 15 aprile pesata sui giorni: 1236,6 / 183
+            Assert.Equal(6.7574, .TmeRisc, 4)
+        End With
+        Assert.Equal(3, prog.CondInt.IndClass)
+    End Sub
+
+    <Fact>
+    Public Sub CondizioniInterneClasse3()
+        Dim prog = NuovoProg()
+        For m As Integer = 1 To 12
+            prog.Clima.Mesi(m) = New ClsClimaMese With {.Te = 20, .Press = 1000}
+        Next
+        prog.Clima.Mesi(1) = New ClsClimaMese With {.Te = 0, .Press = 500}
+        prog.Clima.Mesi(2) = New ClsClimaMese With {.Te = 5, .Press = 700}
+        With prog.CondInt
+            .TipoCalcSup = 0
+            .IndClass = 3
+            ' gennaio a mano (UNI EN ISO 13788, app. A ed E): pi = 500 + 1,10 x 810 = 1391 Pa,
+            ' psat(20) = 2336,95 Pa, θsi,min = θ(1391 / 0,8) = 15,310 °C, θsc = θ(1391) = 11,883 °C
+            Assert.Equal(20, .Ti(1))
+            Assert.Equal(0.81900, .URe(1), 4)
+            Assert.Equal(0.59522, .URi(1), 4)
+            ' febbraio: fRsi = 0,670 < 0,766 di gennaio
+            Assert.Equal(1, .IndMese80)
+            Assert.Equal(1, .IndMese100)
+            Assert.Equal(0.76551, .FrsiMax80, 4)
+            Assert.Equal(1.06616, .ResMin80, 4)
+            Assert.Equal(0.25 / (1 - 0.59413), .ResMin100, 3)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub TerrenoUNIENISO13370()
+        Dim t As New ClsTerra(0)
+        t.Pavimento.Area = 100
+        t.Pavimento.P = 40
+        t.Pavimento.FromPar(New ClsPareteIris With {.materiali = New List(Of ClsMateriale) From {New ClsMateriale With {.Spess = 0.1, .Lambda = 2}}})
+        t.Muri.Add(New ClsElemTerra With {.Z = 2})
+        t.Muri(0).FromPar(New ClsPareteIris With {.materiali = New List(Of ClsMateriale) From {New ClsMateriale With {.Spess = 0.3, .Lambda = 1}}})
+        ' a mano: B' = 100 / 20 = 5; dt = 0,1 + 2 (0,17 + 0,05 + 0,04) = 0,62; dw = 2 (0,13 + 0,3 + 0,04) = 0,94
+        Assert.Equal(5, t.B, 6)
+        Assert.Equal(0.62, t.Pavimento.D, 6)
+        Assert.Equal(0.94, t.Muri(0).D, 6)
+        ' pavimento interrato a z = 2: 2λ/(πB' + dt + z/2) ln(πB'/(dt + z/2) + 1)
+        Assert.Equal(0.54707, t.Ubf, 4)
+        ' parete: 2λ/(πz) (1 + 0,5 dt/(dt + z)) ln(z/dw + 1)
+        Assert.Equal(0.81182, t.Ubw, 4)
+    End Sub
+
+    <Fact>
+    Public Sub CondizioniAlContornoSalvateERilette()
+        NuovoProg()
+        Dim cli As New ClsClimaPonte With {.IndMese = 1, .Test = -5, .UrEst = 0.9, .Bdefault = 0}
+        cli.Bint = {0, 1, 2, -2}
+        cli.Temper(2) = 20
+        cli.Btr(1) = 0.8
+        Using cnn As New SQLiteConnection("Data Source=:memory:")
+            cnn.Open()
+            cli.Salva(cnn, 7)
+            Dim letto As New ClsClimaPonte
+            letto.ApriCondCont(cnn, 7)
+            Assert.Equal(cli.Bint, letto.Bint)
+            Assert.Equal(cli.Btr, letto.Btr)
+            Assert.Equal(-5, letto.Test)
+            Assert.Equal(0, letto.Bdefault)
+            ' 20 °C e 65 %: p = 1519,0 Pa; rugiada di p / 0,8 = 16,689 °C e di p = 13,224 °C
+            letto.CalcTsiMin(2)
+            Assert.Equal(16.689, letto.TemperSupMin80, 2)
+            Assert.Equal(13.224, letto.TemperSupMin100, 2)
+        End Using
+    End Sub
+End Class
