@@ -7,7 +7,10 @@ Imports System.Data.OleDb
 ''' Salvate nella tabella condContorno, una riga per ponte.
 ''' </summary>
 Public Class ClsClimaPonte
-    Public Bint As Integer() = {2, 2, 2, 2}
+    ''' <summary>
+    ''' Di partenza: ambiente 0 esterno, 1 riscaldato, 2 e 3 assenti (ogni tipo di ponte cambia i suoi)
+    ''' </summary>
+    Public Bint As Integer() = {0, 2, -1, -1}
     Public Temper As Double() = {20, 20, 20, 20}
     Public UR As Double() = {0.65, 0.65, 0.65, 0.65}
     Public Btr As Double() = {0.5, 0.5, 0.5, 0.5}
