@@ -34,6 +34,18 @@ Namespace My
                 Me("BShow") = value
             End Set
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/")>
+        Public Property UrlServer() As String
+            Get
+                Return CType(Me("UrlServer"), String)
+            End Get
+            Set(value As String)
+                Me("UrlServer") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
