@@ -2,20 +2,6 @@ Imports System.Data.SQLite
 
 Public Class ClimaTests
 
-    ''' <summary>
-    ''' Archivio climatico fatto da DATI/clima.sql col sostituto OleDb (ZenvozoIO.ImpostaDB, che lo
-    ''' crea all'avvio, è ancora uno scheletro)
-    ''' </summary>
-    Private Shared Function ArchivioClima() As OleDbConnection
-        Dim cnn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".mdb"))
-        cnn.Open()
-        For Each s As String In File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DATI", "clima.sql")).Split(";"c)
-            If s.Trim <> "" Then Call New OleDbCommand(s, cnn).ExecuteNonQuery()
-        Next
-        cnn.Close()
-        Return cnn
-    End Function
-
     Private Shared Function NuovoProg() As Iris.ClsProgIris
         Iris.modIris.Prog = New Iris.ClsProgIris
         Return Iris.modIris.Prog
@@ -23,20 +9,8 @@ Public Class ClimaTests
 
     <Fact>
     Public Sub ProgettoConComuneScelto()
-        Dim prog = NuovoProg()
-        prog.Clima.ConnCli = ArchivioClima()
-        ' riga prog come la scrive ClsProgIris.SalvaAsync
-        Dim nomi = {"descr", "IDcom", "alt", "sigla", "siglaRif", "indNorma", "indGG", "tipoCondInt", "indClass", "Tint", "PhiI", "prodVap", "ricAria", "vol", "nCost", "ricAria0", "ricAria1", "Bcc"}
-        Dim valori As Object() = {"Prova", 15146, 122.0, "MI", "MI", 0, 0, 0, 3, 20.0, 65.0, 0.0, 0.5, 0.0, 1, 0.0, 0.0, 0}
-        Dim riga As New DataTable
-        For i As Integer = 0 To nomi.Length - 1
-            riga.Columns.Add(nomi(i), valori(i).GetType)
-        Next
-        riga.Rows.Add(valori)
-        Using dr = riga.CreateDataReader
-            dr.Read()
-            prog.Apri(dr)
-        End Using
+        ' provincia e comune scelti come in FrmClimaEst
+        Dim prog = NuovoProgetto()
         With prog.Clima
             Assert.Equal("Milano", .Comune)
             Assert.Equal("015146", .Istat)
@@ -47,7 +21,6 @@ Public Class ClimaTests
             ' media dal 15 ottobre al 15 aprile pesata sui giorni: 1236,6 / 183
             Assert.Equal(6.7574, .TmeRisc, 4)
         End With
-        Assert.Equal(3, prog.CondInt.IndClass)
     End Sub
 
     <Fact>

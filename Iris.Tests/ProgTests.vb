@@ -4,8 +4,8 @@
 Public Class ProgTests
 
     Private Shared Function Progetto(tipo As ClsProg.TipoIntervento, priv As Byte, periodo As Byte) As Iris.ClsProgIris
-        Dim p As New Iris.ClsProgIris With {.TipoInterv = tipo, .DestUsoIsPriv = priv, .AnnoLim = periodo}
-        p.Clima.ZC = "E"
+        Dim p = NuovoProgetto()
+        p.TipoInterv = tipo : p.DestUsoIsPriv = priv : p.AnnoLim = periodo
         Return p
     End Function
 

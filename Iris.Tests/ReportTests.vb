@@ -26,8 +26,8 @@ Public Class ReportTests
 
     <Fact>
     Public Sub RelazioneDiProgettoInPdf()
-        Dim p As New Iris.ClsProgIris With {.Descr = "Villa Rossi", .TipoInterv = ClsProg.TipoIntervento.Ristrutt2, .AnnoLim = 1, .Bdetr = True}
-        p.Clima.ZC = "E"
+        Dim p = NuovoProgetto()
+        p.Descr = "Villa Rossi" : p.TipoInterv = ClsProg.TipoIntervento.Ristrutt2 : p.AnnoLim = 1 : p.Bdetr = True
         p.Anagr.Committente = "Mario Bianchi"
         p.bSelRel = New List(Of String) From {"DatiProg", "DatiEdif"}
         Dim file As String = IO.Path.GetTempFileName()

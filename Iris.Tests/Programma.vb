@@ -1,0 +1,19 @@
+''' <summary>
+''' Stato del programma come lo prepara l'avvio (FrmSplash): archivi aperti e progetto nuovo
+''' </summary>
+Friend Module Programma
+
+    ''' <summary>
+    ''' Apre gli archivi (ZenvozoIO.ImpostaDB) e crea un progetto nuovo, a Milano se richiesto
+    ''' </summary>
+    Friend Function NuovoProgetto(Optional bMilano As Boolean = True) As Iris.ClsProgIris
+        ZenvozoIO.ImpostaDB()
+        Iris.modIris.Prog = New Iris.ClsProgIris
+        If bMilano Then
+            Iris.modIris.Prog.Clima.Sigla = "MI"
+            Iris.modIris.Prog.Clima.ID = 15146
+        End If
+        Return Iris.modIris.Prog
+    End Function
+
+End Module
