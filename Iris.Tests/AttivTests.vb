@@ -9,6 +9,7 @@ Public Class AttivTests
     Private ReadOnly dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
 
     Public Sub New()
+        ZenvozoIO.percorsoUte = dir
         ZenvozoIO.connUte = New SQLiteConnection("Data Source=" & Path.Combine(dir, "zenvozoU.db"))
         ZenvozoIO.connUte.Open()
         Sql("CREATE TABLE attivazione (primoAvvio TEXT)")
@@ -34,7 +35,7 @@ Public Class AttivTests
         Dim porta = CType(tcp.LocalEndpoint, Net.IPEndPoint).Port
         tcp.Stop()
         File.WriteAllLines(Path.Combine(dir, "aggiornamento.txt"), {versione, "http://127.0.0.1/SetupIris.zip"})
-        it.zenvozo.base.My.MySettings.Default.UrlServer = String.Format("http://127.0.0.1:{0}/", porta)
+        it.zenvozo.base.My.MySettings.Default("UrlServer") = String.Format("http://127.0.0.1:{0}/", porta)
         Return WebServer.Avvia(porta, Path.Combine(dir, "aggiornamento.txt"))
     End Function
 
@@ -42,6 +43,16 @@ Public Class AttivTests
     Public Sub NuovoArchivioDaProvaIntera()
         Assert.Equal(ZenvozoAttiv.GiorniProva, ZenvozoAttiv.VerifAttiv(True))
         Assert.Equal(Date.Today.ToString("yyyy-MM-dd"), Sql("SELECT primoAvvio FROM attivazione"))
+    End Sub
+
+    <Fact>
+    Public Sub AltroArchivioNonRiapreLaProva()
+        Sql("INSERT INTO attivazione (primoAvvio) VALUES (@v)", Date.Today.AddDays(-ZenvozoAttiv.GiorniProva - 1).ToString("yyyy-MM-dd"))
+        ' Archivio > "Modifica percorso archivio" su una cartella senza archivio: ne nasce uno nuovo
+        ZenvozoIO.percorsoAppl = AppDomain.CurrentDomain.BaseDirectory
+        ZenvozoIO.percorsoDb = Directory.CreateDirectory(Path.Combine(dir, "altro")).FullName
+        ZenvozoIO.ApriConnUte()
+        Assert.True(ZenvozoAttiv.VerifAttiv(True) <= 0)
     End Sub
 
     <Fact>

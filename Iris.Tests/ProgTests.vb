@@ -35,4 +35,21 @@ Public Class ProgTests
         Assert.Equal(0.26, p.Urif(1))
         Assert.Equal(0.3, p.Ulim(1))
     End Sub
+
+    ''' <summary>
+    ''' Dati dell'edificio aperti nella finestra principale: la form tiene l'ambito del progetto
+    ''' e ne mostra i limiti (zona E, Appendice B dal 2021)
+    ''' </summary>
+    <Fact>
+    Public Sub DatiEdificioNellaFinestra()
+        it.zenvozo.base.My.MySettings.Default.BShow = False
+        Dim p = Progetto(ClsProg.TipoIntervento.Riqualif, 1, 1)
+        Using main As New Form With {.IsMdiContainer = True}, f As New Iris.FrmDatiEdif With {.MdiParent = main}
+            main.Show()
+            f.Show()
+            Assert.Equal(ClsProg.TipoIntervento.Riqualif, CType(p.TipoInterv, ClsProg.TipoIntervento))
+            Dim grd = CType(f.Controls.Find("GrdUlim", True)(0), DataGridView)
+            Assert.Equal({0.24, 0.28, 0.29}, {CDbl(grd(0, 1).Value), CDbl(grd(1, 1).Value), CDbl(grd(2, 1).Value)})
+        End Using
+    End Sub
 End Class

@@ -16,6 +16,11 @@ Public Class FrmDatiEdif
       .Rows(0).Tag = "Urif"
       .Rows(1).Tag = "Ulim"
     End With
+    ' Each work-type radio button's TabIndex doubles as the stored TipoInterv code. First throws
+    ' if no button has that index. It is checked before the form is shown: a child window takes
+    ' the focus as it is made (Mono), and a radio button taking the focus with none checked checks
+    ' itself, which would write its kind into Prog.TipoInterv before Load.
+    GrpTipoProg.Controls.OfType(Of RadioButton).Where(Function(rbt) CByte(rbt.TabIndex) = Prog.TipoInterv).First.Checked = True
 
   End Sub
     Private Sub FrmDatiEdif_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -30,9 +35,6 @@ Public Class FrmDatiEdif
         ' pnlNorma and pnlUte share the same bounds, so this decides which one shows.
         pnlNorma.BringToFront()
 
-    ' Each work-type radio button's TabIndex doubles as the stored TipoInterv code. First throws
-    ' if no button has that index.
-    GrpTipoProg.Controls.OfType(Of RadioButton).Where(Function(rbt) CByte(rbt.TabIndex) = Prog.TipoInterv).First.Checked = True
     ChkDetr.Checked = Prog.Bdetr
     ' The Tag is "1" for private use and "0" for public. Checking a button here runs
     ' RbtDest_CheckedChanged, which fills cboPeriodo, so this line must come before the period is

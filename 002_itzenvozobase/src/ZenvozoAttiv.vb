@@ -97,12 +97,18 @@ Public Module ZenvozoAttiv
 
     ''' <summary>
     ''' Giorni rimanenti del periodo di prova, contati dal primo avvio registrato nella tabella
-    ''' attivazione dell'archivio utente (ZenvozoIO.connUte).
+    ''' attivazione dell'archivio utente della cartella dell'utente (ZenvozoIO.percorsoUte): un
+    ''' archivio nuovo in un'altra cartella (percorsoDb) non riapre la prova.
     ''' </summary>
     ''' <param name="b">True: se il primo avvio non è registrato, registra oggi</param>
     ''' <returns>Giorni rimanenti: 0 o meno a prova scaduta</returns>
     Public Function VerifAttiv(b As Boolean) As Integer
-        Using cmd As New SQLiteCommand("SELECT MIN(primoAvvio) FROM attivazione", ZenvozoIO.connUte)
+        Dim sFile = Path.Combine(ZenvozoIO.percorsoUte, "zenvozoU.db")
+        Dim bNuovo = Not File.Exists(sFile)
+        Using cnn As New SQLiteConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.SQLite, sFile, "")),
+              cmd As New SQLiteCommand("SELECT MIN(primoAvvio) FROM attivazione", cnn)
+            cnn.Open()
+            If bNuovo Then ZenvozoIO.EseguiSql(cnn, Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "zenvozoU.sql"))
             Dim v = cmd.ExecuteScalar()
             If v Is Nothing OrElse IsDBNull(v) Then
                 If b Then

@@ -35,16 +35,13 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(),
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/")>
-        Public Property UrlServer() As String
+        Public ReadOnly Property UrlServer() As String
             Get
                 Return CType(Me("UrlServer"), String)
             End Get
-            Set(value As String)
-                Me("UrlServer") = value
-            End Set
         End Property
     End Class
 End Namespace
