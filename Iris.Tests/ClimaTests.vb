@@ -88,4 +88,62 @@ Public Class ClimaTests
             Assert.Equal(13.224, letto.TemperSupMin100, 2)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PonteControterraConTerreno()
+        NuovoProgetto()
+        Dim pon = DirectCast(Iris.modIris.NuovoPonte("GF", 0), Iris.ClsPonteA)
+        ' calcestruzzo armato dell'archivio (UNI EN ISO 10456: λ 2,3, μ 130) in ogni strato e nel nodo
+        Dim mats = {pon.ParInf, pon.ParSup, pon.SolDx, pon.SolSx}.SelectMany(Function(p) p.materiali).Concat(pon.nodo.mat.SelectMany(Function(r) r))
+        For Each m In mats
+            m.Lambda = 2.3 : m.Mu = 130
+        Next
+        ' pavimento di 100 m² e 40 m di perimetro, come li scrive FrmDefPonte
+        pon.TempDefault()
+        pon.DefCondInt() : pon.CalcLungh() : pon.DefRs()
+        pon.Terreno.Pavimento.Area = 100
+        pon.Terreno.Muri(1).P = 40
+        pon.Terreno.CalcLs()
+        Assert.Equal({-1, -1, -1}, pon.VerificaPonte)
+        pon.Calcola()
+        ' lato del pavimento: Ubf di UNI EN ISO 13370 dagli strati del solaio (0,1 + 0,3 + 0,1 m):
+        ' B' = 100 / 20 = 5, dt = 0,5 + 2 (0,17 + 0,5 / 2,3 + 0,04) = 1,3548, Ubf = 4 / (5π + dt) ln(5π / dt + 1)
+        Dim fl = pon.FlInt1
+        Dim dt = pon.cli.Temper(2) - pon.cli.Test
+        Assert.Equal(0.59387, fl.U, 4)
+        Assert.Equal(fl.Flusso / dt - fl.Area * pon.Terreno.Ubf * fl.mBtr, fl.Psi, 9)
+        Assert.Equal(fl.Psi + pon.FlInt2.Psi, pon.PsiInt, 9)
+    End Sub
+
+    <Fact>
+    Public Sub FrmClimaIntNeiTreModi()
+        Dim prog = NuovoProgetto()
+        Using frm As New Iris.FrmClimaInt
+            ' figlia della finestra principale (modCom.Inizializza), che l'attiva
+            frm.MdiParent.Show()
+            frm.Show()
+            Application.DoEvents()
+            Dim grd = DirectCast(frm.Controls.Find("grdFattTemp", True).Single, DataGridView)
+            Dim mese80 = frm.Controls.Find("lblMese80", True).Single
+            ' gennaio (θe 1,7 °C): Δp = pi - pe dalla riga della tabella
+            Dim dp = Function() CDbl(grd.Rows(0).Cells(5).Value) - CDbl(grd.Rows(0).Cells(1).Value)
+            ' condizioni costanti 20 °C e 65 %: pi = 0,65 psat(20) = 1519 Pa, θsm = 16,7 °C
+            frm._optDati_1.Checked = True
+            Assert.Equal(1, prog.CondInt.TipoCalcSup)
+            Assert.Equal("1519", grd.Rows(0).Cells(5).Value)
+            Assert.Equal("16.7", grd.Rows(0).Cells(9).Value)
+            Assert.Equal("gennaio", mese80.Text)
+            ' 0,3 kg/h in 150 m³ con n = 0,5: Δp = 1,1 x 0,3 / 75 x 461,5 x (10,85 + 273,15) = 577 Pa
+            frm._optDati_2.Checked = True
+            frm.txtProdVap.Text = "0.3"
+            frm.txtVolume.Text = "150"
+            Assert.Equal(2, prog.CondInt.TipoCalcSup)
+            Assert.Equal(577, dp(), 0)
+            ' condizioni di legge, classe 3: Δp = 1,1 x 810 x (20 - 1,7) / 20 = 815 Pa
+            frm.cmdStandard.PerformClick()
+            Assert.Equal(0, prog.CondInt.TipoCalcSup)
+            Assert.Equal(815, dp(), 0)
+            frm.MdiParent.Hide()
+        End Using
+    End Sub
 End Class

@@ -65,7 +65,7 @@ Public Class FrmClimaEst
                 ' FindString matches the start of "sigla - prov", so the sigla finds its province.
                 cboProv.SelectedIndex = cboProv.FindString(.Sigla.Trim)
                 cboComune.SelectedValue = .ID
-                cboProv2.SelectedItem = cboProv2.FindString(.Sigla)
+                cboProv2.SelectedIndex = cboProv2.FindString(.Sigla)
             End If
         End With
         bSyncing = False
@@ -97,6 +97,8 @@ Public Class FrmClimaEst
             .DisplayMember = "comune"
             .ValueMember = "ID"
             .DataSource = ds
+            ' Binding selects the first row: cleared so that preselecting it raises the event too.
+            .SelectedIndex = -1
             ' Re-attached before SelectedIndex, so a preselection fills coordinates and season
             ' data; when no name matches, the index is -1 and the handler exits.
             AddHandler .SelectedIndexChanged, AddressOf CboComune_SelectedIndexChanged

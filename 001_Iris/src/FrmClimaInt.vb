@@ -164,7 +164,6 @@ Public Class FrmClimaInt
 
 	Private Sub RbtN_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbtNcost.CheckedChanged, rbtNtemp.CheckedChanged
 
-		If bLoading Then Return
 		Dim rbt As RadioButton = CType(sender, RadioButton)
 		If Not rbt.Checked Then Exit Sub
 		' Hides both panels and the info button first, so only the one matching the Tag is shown
@@ -181,6 +180,8 @@ Public Class FrmClimaInt
 			pnlNtemp.Visible = True
 			BtnInfo.Visible = True
 		End If
+		' The panels follow the option while Carica fills the form too; only the recalculation waits.
+		If bLoading Then Return
 		ScriviRis()
 	End Sub
 

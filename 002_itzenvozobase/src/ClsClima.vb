@@ -399,23 +399,16 @@ Public Class ClsClimaMese
     ''' </summary>
     Public ReadOnly Property Urel As Double
         Get
-            Return 100 * Press / ZenvozoClima.PressSat(Te)
+            Return 100 * Press / ZenvozoUtil.PressSat(Te, 0)
         End Get
     End Property
 End Class
 
 ''' <summary>
-''' Relazioni del vapore d'acqua (UNI EN ISO 13788, appendice E) e lettura dei campi di una riga
+''' Temperatura di saturazione, inversa di ZenvozoUtil.PressSat (UNI EN ISO 13788, appendice E), e
+''' lettura dei campi di una riga
 ''' </summary>
 Friend Module ZenvozoClima
-    ''' <summary>
-    ''' Pressione di saturazione [Pa] alla temperatura t [°C]
-    ''' </summary>
-    Public Function PressSat(t As Double) As Double
-        If t >= 0 Then Return 610.5 * Math.Exp(17.269 * t / (237.3 + t))
-        Return 610.5 * Math.Exp(21.875 * t / (265.5 + t))
-    End Function
-
     ''' <summary>
     ''' Temperatura [°C] alla quale p [Pa] è la pressione di saturazione (temperatura di rugiada)
     ''' </summary>

@@ -46,7 +46,7 @@ Public Class ClsClimaPonte
     ''' </summary>
     Public ReadOnly Property Press(i As Integer) As Double
         Get
-            Return UR(i) * ZenvozoClima.PressSat(Temper(i))
+            Return UR(i) * ZenvozoUtil.PressSat(Temper(i), 0)
         End Get
     End Property
 

@@ -81,7 +81,7 @@ Public Class ClsCondSup
     Public ReadOnly Property URe As Double()
         Get
             Calcola()
-            Return Enumerable.Range(0, 13).Select(Function(m) mPe(m) / ZenvozoClima.PressSat(mTe(m))).ToArray
+            Return Enumerable.Range(0, 13).Select(Function(m) mPe(m) / ZenvozoUtil.PressSat(mTe(m), 0)).ToArray
         End Get
     End Property
     ''' <summary>
@@ -90,7 +90,7 @@ Public Class ClsCondSup
     Public ReadOnly Property URi As Double()
         Get
             Calcola()
-            Return Enumerable.Range(0, 13).Select(Function(m) mPi(m) / ZenvozoClima.PressSat(mTi(m))).ToArray
+            Return Enumerable.Range(0, 13).Select(Function(m) mPi(m) / ZenvozoUtil.PressSat(mTi(m), 0)).ToArray
         End Get
     End Property
     ''' <summary>
@@ -158,7 +158,7 @@ Public Class ClsCondSup
             mTe(m) = te : mTi(m) = ti : mPe(m) = mesi(m).Press
             Select Case TipoCalcSup
                 Case 1
-                    mPi(m) = PhiI / 100 * ZenvozoClima.PressSat(ti)
+                    mPi(m) = PhiI / 100 * ZenvozoUtil.PressSat(ti, 0)
                 Case 2
                     ' Δv = G / (n V), Δp = Δv Rv T con T media assoluta fra interno ed esterno
                     Dim n As Double = If(Nconst = 1, RicAria, RicAria0 + RicAria1 * te)
@@ -206,10 +206,10 @@ Public Class ClsCondSup
         If grd.Rows.Count < 12 Then grd.Rows.Add(12 - grd.Rows.Count)
         For m As Integer = 1 To 12
             Dim pe As Double = mPe(m), pi As Double = mPi(m)
-            Dim psm As Double = If(Bcc >= 1, ZenvozoClima.PressSat(mTsm(m)), pi / 0.8)
-            Dim valori As String() = {mTe(m).ToString("0.0"), pe.ToString("0"), (100 * pe / ZenvozoClima.PressSat(mTe(m))).ToString("0.0"),
+            Dim psm As Double = If(Bcc >= 1, ZenvozoUtil.PressSat(mTsm(m), 0), pi / 0.8)
+            Dim valori As String() = {mTe(m).ToString("0.0"), pe.ToString("0"), (100 * pe / ZenvozoUtil.PressSat(mTe(m), 0)).ToString("0.0"),
                 (622 * pe / (101325 - pe)).ToString("0.0"), mTi(m).ToString("0.0"), pi.ToString("0"),
-                (100 * pi / ZenvozoClima.PressSat(mTi(m))).ToString("0.0"), (622 * pi / (101325 - pi)).ToString("0.0"),
+                (100 * pi / ZenvozoUtil.PressSat(mTi(m), 0)).ToString("0.0"), (622 * pi / (101325 - pi)).ToString("0.0"),
                 psm.ToString("0"), mTsm(m).ToString("0.0"), mTsc(m).ToString("0.0"),
                 If(Double.IsNaN(mFrsm(m)), "", mFrsm(m).ToString("0.000")), If(Double.IsNaN(mFrsc(m)), "", mFrsc(m).ToString("0.000"))}
             With grd.Rows(m - 1)

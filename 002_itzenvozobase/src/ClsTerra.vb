@@ -22,8 +22,8 @@ Public Class ClsTerra
 
     Public Sub New(x As Integer)
         TipoTerr = x
-        ' conduttività del terreno quando non è noto il tipo (UNI EN ISO 13370)
-        Terra = New ClsMateriale With {.cat = "TRN", .Descr = "Terreno", .Lambda = 2.0}
+        ' sabbia o ghiaia (UNI EN ISO 13370) quando non è noto il tipo, con il μ dell'archivio
+        Terra = New ClsMateriale With {.cat = "TRN", .Descr = "Terreno", .Lambda = 2.0, .Mu = 50}
         Pavimento = New ClsElemTerra
     End Sub
 

@@ -6,10 +6,7 @@ Public Class UcClima
 
     Public Sub New()
         InitializeComponent()
-        grdIrr.Rows.Add(12)
-        For m As Integer = 1 To 12
-            grdIrr.Rows(m - 1).HeaderCell.Value = MonthName(m)
-        Next
+        ZenvozoForm.MesiGrd(grdIrr, 0)
         AddHandler ClsClima.Aggiornato, AddressOf Clima_Aggiornato
     End Sub
 
