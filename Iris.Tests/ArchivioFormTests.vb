@@ -9,14 +9,15 @@ Public Class ArchivioFormTests
     Private Shared Sub Scegli(frm As Form, descr As String, pulsante As String)
         frm.Show()
         Dim grd = frm.Controls.OfType(Of DataGridView).Single
-        grd.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(1).Value.ToString = descr).Cells(0).Value = True
+        Dim riga = grd.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(1).Value.ToString = descr)
+        riga.Cells(0).Value = True
+        grd.CurrentCell = riga.Cells(1)
         frm.Controls.OfType(Of Button).Single(Function(b) b.Text = pulsante).PerformClick()
     End Sub
 
     <Fact>
     Public Sub PonteSalvatoInArchivioRiapertoDaFrmApriPon()
-        ZenvozoIO.ImpostaDB()
-        Iris.modIris.Prog = New Iris.ClsProgIris
+        NuovoProgetto()
         Dim descr = "Balcone " & Guid.NewGuid.ToString("N")
         Dim pon = Iris.modIris.NuovoPonte("B", 0)
         pon.Descr = descr
@@ -34,6 +35,73 @@ Public Class ArchivioFormTests
         Dim letto = Assert.IsType(Of Iris.ClsPonteB)(aperti.Single)
         Assert.Equal(descr, letto.Descr)
         Assert.Equal("B", letto.Cat)
+    End Sub
+
+    <Fact>
+    Public Sub CassonettoDaArchivioConTrasmittanzaEArea()
+        NuovoProgetto()
+        Dim cass As New Iris.ClsPonteSB("SB", 2) With {.Descr = "Cassonetto " & Guid.NewGuid.ToString("N"), .Um = 0.9, .Area = 0.25}
+        Dim s As ZenvozoIO.Salva = ZenvozoIO.Salva.nulla
+        cass.Salva(ZenvozoIO.connUte, s)
+
+        Dim aperti As New List(Of ClsInvolucro)
+        Using frm As New FrmApriPon With {.cat = "SB"}
+            frm.CallNewPonte = Function() New Iris.ClsPonteSB("SB", 0)
+            frm.CallAddPonte = Sub(p As ClsInvolucro) aperti.Add(p)
+            Scegli(frm, cass.Descr, "Aggiungi al progetto")
+        End Using
+
+        Dim letto = Assert.IsType(Of Iris.ClsPonteSB)(aperti.Single)
+        Assert.Equal(0.9, letto.Um)
+        Assert.Equal(0.25, letto.Area)
+    End Sub
+
+    <Fact>
+    Public Sub FinestraSalvataInArchivioERiaperta()
+        NuovoProgetto()
+        Dim fi As New ClsFinestra With {.Descr = "Finestra " & Guid.NewGuid.ToString("N"), .TipoDato = 1, .Area = 1.5}
+        fi.Telaio.IndMat = 4 : fi.Telaio.Spess = 0.068                           ' legno duro: Uf 2,3
+        fi.Trasp.NrVetri = 2 : fi.Trasp.IndSpess = 4 : fi.Trasp.IndGas = 1 : fi.Trasp.IndEps = 4   ' 4-16-4 argon ≤ 0,05: Ug 1,2
+        fi.GiuntoTrasp.LunghTot = 4.4
+        Dim s As ZenvozoIO.Salva = ZenvozoIO.Salva.nulla
+        fi.Salva(ZenvozoIO.connUte, s)
+
+        Using frm As New FrmApriFin
+            frm.btnApri1.Visible = True
+            frm.CallNewFinestra = Function() New ClsFinestra
+            Scegli(frm, fi.Descr, "Apri")
+            Dim letta = Assert.IsType(Of ClsFinestra)(frm.Tag)
+            ' (0,8 · 1,5 · 1,2 + 0,2 · 1,5 · 2,3 + 4,4 · 0,08) / 1,5
+            Assert.Equal(2.482 / 1.5, letta.U, 9)
+            Assert.Equal(0.068, letta.Telaio.Spess)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParetiImportateDaFilePan()
+        NuovoProgetto()
+        Using cn As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Path.GetTempFileName)
+            cn.Open()
+            Dim cmd As New OleDbCommand("", cn)
+            For Each testo In ClsPareteIris.TabellePareti.Concat({
+                "INSERT INTO pareti (ID, descr, U, spess) VALUES (4, 'Laterizio PAN', 0.9, 0.32)",
+                "INSERT INTO paretiMat (ID, n, cat, descr, lambda, spess) VALUES (4, 1, 'INT', 'Intonaco', 0.9, 0.02)",
+                "INSERT INTO paretiMat (ID, n, cat, descr, lambda, spess) VALUES (4, 2, 'MUR', 'Laterizio forato', 0.3, 0.3)"})
+                cmd.CommandText = testo
+                cmd.ExecuteNonQuery()
+            Next
+
+            Dim importate As New List(Of ClsInvolucro)
+            Using frm As New FrmImporta With {.item = New ClsPareteIris, .cmd = cmd}
+                frm.CallAddItem = Sub(x) importate.Add(x)
+                Scegli(frm, "Laterizio PAN", "Importa")
+            End Using
+
+            Dim par = Assert.IsType(Of ClsPareteIris)(importate.Single)
+            Assert.Equal({"Intonaco", "Laterizio forato"}, par.materiali.Select(Function(m) m.Descr))
+            ' RT = 0,13 + 0,02/0,9 + 0,3/0,3 + 0,04
+            Assert.Equal(1 / (1.17 + 0.02 / 0.9), par.U, 9)
+        End Using
     End Sub
 
     <Fact>

@@ -121,12 +121,14 @@ Class FrmFinestra
             ' Resetting to -1 first makes the next assignment raise SelectedIndexChanged even when
             ' the index has not changed.
             cboNrVetri.SelectedIndex = -1
+            ' The NrVetri handler clears IndSpess and IndEps, so they are read before it runs.
+            Dim indSpess As Byte = .Trasp.IndSpess, indEps As Byte = .Trasp.IndEps
             ' This must run before cboSpessF is selected, because the NrVetri handler rebuilds
             ' cboSpessF's items.
             cboNrVetri.SelectedIndex = .Trasp.NrVetri - 1
             If .TipoDato = 1 Then
                 cboSpessF.SelectedIndex = -1
-                cboSpessF.SelectedIndex = finestra.Trasp.IndSpess - 1
+                cboSpessF.SelectedIndex = indSpess - 1
                 cboGas.SelectedIndex = -1
                 cboGas.SelectedIndex = finestra.Trasp.IndGas
                 ' While detached, clearing the box cannot reach ChkEmiss_CheckedChanged, which
@@ -136,7 +138,8 @@ Class FrmFinestra
                 AddHandler chkEmiss.CheckedChanged, AddressOf ChkEmiss_CheckedChanged
                 ' Because the box was just forced off, a stored IndEps above 0 turns it on and
                 ' raises CheckedChanged with the handler attached again.
-                chkEmiss.Checked = .Trasp.IndEps > 0
+                cboEmiss.SelectedIndex = indEps - 1
+                chkEmiss.Checked = indEps > 0
                 txtUg.Text = .Trasp.U.ToString("0.000")
 
                 Dim tipoMat As Byte = finestra.Telaio.TipoMat

@@ -51,7 +51,7 @@ Partial Public MustInherit Class ClsPonte
             Me.Bsb = CByte(DR("bSb"))
             ' DescrSb, Area and U are read only when bSb is at least 1. With bSb at 0 the soil
             ' button fields keep their current values.
-            If Me.Bsb >= 1 AndAlso colName.Contains("DescrSb") Then
+            If Me.Bsb >= 1 AndAlso colName.Contains("descrSb") Then
                 Me.DescrSb = DR("DescrSb").ToString
                 ' With category "SB" the shared Area and U columns hold the element's own area and
                 ' transmittance. For any other category they hold the soil button's values. Salva
@@ -157,8 +157,9 @@ Partial Public MustInherit Class ClsPonte
                         .ShowDialog()
                         bSalva = .DR
                     End With
-                    ' A negative dialog result means the user declined, and nothing is written.
-                    If bSalva < 0 Then Exit Sub
+                    ' A negative dialog result means the user declined: nothing is written, and the
+                    ' next element of the batch is asked about again.
+                    If bSalva < 0 Then bSalva = ZenvozoIO.Salva.domanda : Exit Sub
                 ElseIf bSalva = ZenvozoIO.Salva.nulla Then
                     Dim sc = MessageBox.Show($"Elemento '{Descr}' già presente, sovrascrivere?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If sc = System.Windows.Forms.DialogResult.No Then
@@ -376,8 +377,8 @@ Partial Public MustInherit Class ClsPonte
                 .Clear()
                 .AddWithValue("@Bsb", Bsb)
                 .AddWithValue("@descrSb", DescrSb)
-                .AddWithValue("@area", AreaSb)
-                .AddWithValue("@U", Usb)
+                .AddWithValue("@area", If(mCat = "SB", Area, AreaSb))
+                .AddWithValue("@U", If(mCat = "SB", Um, Usb))
                 .AddWithValue("@ID", ID)
             End With
 

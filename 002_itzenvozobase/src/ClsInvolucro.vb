@@ -109,7 +109,7 @@ Public Class ClsInvolucro
                     frm.ShowDialog()
                     bSalva = frm.DR
                 End Using
-                If bSalva < 0 Then Exit Sub
+                If bSalva < 0 Then bSalva = ZenvozoIO.Salva.domanda : Exit Sub
             End If
             Elimina(cnn, CInt(ID))
             Salva(cnn, CInt(ID))

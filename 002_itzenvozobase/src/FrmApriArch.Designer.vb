@@ -95,7 +95,7 @@ Partial Class FrmApriArch
         'btnApri1
         '
         Me.btnApri1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnApri1.Location = New System.Drawing.Point(280, 404)
+        Me.btnApri1.Location = New System.Drawing.Point(250, 404)
         Me.btnApri1.Name = "btnApri1"
         Me.btnApri1.Size = New System.Drawing.Size(100, 30)
         Me.btnApri1.TabIndex = 1
@@ -106,9 +106,9 @@ Partial Class FrmApriArch
         'btnApriMany
         '
         Me.btnApriMany.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnApriMany.Location = New System.Drawing.Point(384, 404)
+        Me.btnApriMany.Location = New System.Drawing.Point(354, 404)
         Me.btnApriMany.Name = "btnApriMany"
-        Me.btnApriMany.Size = New System.Drawing.Size(100, 30)
+        Me.btnApriMany.Size = New System.Drawing.Size(130, 30)
         Me.btnApriMany.TabIndex = 2
         Me.btnApriMany.Text = "Aggiungi selezionati"
         Me.btnApriMany.UseVisualStyleBackColor = True
@@ -138,8 +138,6 @@ Partial Class FrmApriArch
         '
         'FrmApriArch
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnChiudi
         Me.ClientSize = New System.Drawing.Size(584, 446)
         Me.Controls.Add(Me.btnChiudi)

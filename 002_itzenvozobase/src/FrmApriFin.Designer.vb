@@ -29,7 +29,7 @@ Partial Class FrmApriFin
         '
         'colVal1
         '
-        Me.colVal1.DataPropertyName = "Uw"
+        Me.colVal1.DataPropertyName = "U"
         DataGridViewCellStyle1.Format = "F3"
         Me.colVal1.DefaultCellStyle = DataGridViewCellStyle1
         Me.colVal1.HeaderText = "Uw" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "[W/m²K]"
@@ -44,6 +44,7 @@ Partial Class FrmApriFin
         'FrmApriFin
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(584, 446)
         Me.Name = "FrmApriFin"
         Me.Text = "Serramenti in archivio"

@@ -44,6 +44,7 @@ Partial Class FrmApriPar
         'FrmApriPar
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(584, 446)
         Me.Name = "FrmApriPar"
         Me.Text = "Strutture opache in archivio"

@@ -82,6 +82,7 @@ Partial Class FrmApriPon
         'FrmApriPon
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(584, 446)
         Me.Controls.Add(Me.CboCat)
         Me.Controls.Add(Me.lblCat)

@@ -279,11 +279,11 @@ Partial Class UcArchMat
         '
         'colDescr
         '
-        Me.colDescr.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.colDescr.HeaderText = "Descrizione"
         Me.colDescr.MinimumWidth = 100
         Me.colDescr.Name = "colDescr"
         Me.colDescr.ReadOnly = True
+        Me.colDescr.Width = 370
         '
         'colSpess
         '
@@ -502,8 +502,6 @@ Partial Class UcArchMat
         '
         'UcArchMat
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.Controls.Add(Me.GrpUte)
         Me.Controls.Add(Me.GrdMat)

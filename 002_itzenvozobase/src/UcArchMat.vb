@@ -95,8 +95,7 @@ Public Class UcArchMat
 
     Private Sub GrdMat_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles GrdMat.CellClick
         If e.RowIndex < 0 Then Exit Sub
-        ' L'ID del materiale è nell'intestazione della riga.
-        IDmat = CInt(GrdMat.Rows(e.RowIndex).HeaderCell.Value)
+        IDmat = CInt(CType(GrdMat.Rows(e.RowIndex).DataBoundItem, DataRowView)("ID"))
         If provDato <> "ute" Then Exit Sub
         Dim cmd As New SQLiteCommand("SELECT * FROM materiali WHERE ID=@ID", ZenvozoIO.connUte)
         cmd.Parameters.AddWithValue("@ID", IDmat)

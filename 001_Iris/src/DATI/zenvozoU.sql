@@ -18,3 +18,6 @@ CREATE TABLE materiali (
 -- attivazione: data del primo avvio (ZenvozoAttiv)
 CREATE TABLE attivazione (
     primoAvvio TEXT);
+-- cavita: cavità dei ponti termici (ClsCavita), creata qui perché ClsPonte.Elimina la svuota
+-- anche quando nessun ponte salvato ne ha
+CREATE TABLE cavita (ID INTEGER DEFAULT 0, nr INTEGER DEFAULT 0, Namb BYTE DEFAULT 0, T DOUBLE DEFAULT 0, P DOUBLE DEFAULT 0, Rs DOUBLE DEFAULT 0, Apert DOUBLE DEFAULT 0);
