@@ -33,7 +33,7 @@ Public Module ZenvozoUtil
     ''' Raddoppia gli apostrofi, per scrivere il testo tra apici in un'istruzione SQL
     ''' </summary>
     Public Function Apo2(s As String) As String
-        Return s.Replace("'", "''")
+        Return If(s, "").Replace("'", "''")
     End Function
 
     ''' <summary>
