@@ -2473,7 +2473,6 @@ Partial Class FrmRis
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.AutoScroll = True
-        Me.AutoSize = True
         Me.ClientSize = New System.Drawing.Size(1161, 910)
         Me.ControlBox = False
         Me.Controls.Add(Me.TabRis)

@@ -210,9 +210,9 @@ INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG,
 INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (100, 0, 1, 0, 0.8, 0, 2, -1, -1, 0, 20, 20, 20, 0.65, 0.65, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
 INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (101, 0, 1, 0, 0.8, 0, 2, -1, -1, 0, 20, 20, 20, 0.65, 0.65, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
 INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (102, 0, 1, 0, 0.8, 0, 2, -1, -1, 0, 20, 20, 20, 0.65, 0.65, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
-INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (100, 0, 0, 2, 0, 0, 0, 0, 0);
-INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (101, 0, 0, 2, 0, 0, 0, 0, 0);
-INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (102, 0, 0, 2, 0, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (100, 0, 0, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (101, 0, 0, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (102, 0, 0, 2, 50, 0, 0, 0, 0);
 -- casi di validazione: i due casi bidimensionali di UNI EN ISO 10211, appendice A, di cui FrmVal contiene
 -- i valori di riferimento (categoria SNr, bVal = 1). Caso 1: mezza colonna quadrata di lato 1 m (0,5 x 1 m,
 -- lambda 1 W/mK) a temperature superficiali imposte, 20 °C sul lato inferiore e 0 °C sugli altri, lato destro
@@ -296,5 +296,5 @@ INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG,
 INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (111, 'nodo', 7, 4, 'VAR', 'Alluminio (EN ISO 10211, caso 2, materiale 4)', 230, 1000000, 0.3, 160, 200, 150);
 INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (110, 0, 0, 0, 0.65, 2, 0, -1, -1, 20, 0, 20, 20, 0.65, 0.65, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
 INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (111, 0, 0, 0, 0.65, 2, 0, -1, -1, 20, 0, 20, 20, 0.65, 0.65, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
-INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (110, 0, 0, 2, 0, 0, 0, 0, 0);
-INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (111, 0, 0, 2, 0, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (110, 0, 0, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (111, 0, 0, 2, 50, 0, 0, 0, 0);
