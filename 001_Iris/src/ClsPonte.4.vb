@@ -475,8 +475,9 @@ Partial Public MustInherit Class ClsPonte
         ' Clear/SetMat numbering, of the first cell with zero conductivity but positive thickness.
         ' Unset elements stay -1.
         VerificaPonte = {-1, -1, -1}
+        Dim ver As Integer() = VerificaPonte
         If CalcPonte(0) = 1 Then
-            VerificaPonte(0) = 6
+            ver(0) = 6
             Return VerificaPonte
         End If
         Dim bAllT As Boolean = True
@@ -497,7 +498,7 @@ Partial Public MustInherit Class ClsPonte
             End If
         Next
         If bAllT Then
-            VerificaPonte(0) = 7
+            ver(0) = 7
             Return VerificaPonte
         End If
 
@@ -521,16 +522,16 @@ Partial Public MustInherit Class ClsPonte
         ' Without at least one interior and one exterior ambient, code 0 is returned and the
         ' material checks are skipped.
         If Not bInt Or Not bExt Then
-            VerificaPonte(0) = 0
+            ver(0) = 0
             Return VerificaPonte
         End If
         ' Code 5 is returned when interior ambients face each other on opposite sides and both
         ' remaining sides are 0 or 1.
         If cli.Bint(0) = 2 And cli.Bint(2) = 2 And (cli.Bint(1) = 0 Or cli.Bint(1) = 1) And (cli.Bint(3) = 0 Or cli.Bint(3) = 1) Then
-            VerificaPonte(0) = 5
+            ver(0) = 5
             Return VerificaPonte
         ElseIf cli.Bint(1) = 2 And cli.Bint(3) = 2 And (cli.Bint(0) = 0 Or cli.Bint(0) = 1) And (cli.Bint(2) = 0 Or cli.Bint(2) = 1) Then
-            VerificaPonte(0) = 5
+            ver(0) = 5
             Return VerificaPonte
         End If
 
@@ -539,13 +540,13 @@ Partial Public MustInherit Class ClsPonte
             ' A wall with a length whose SpessMat(1) is zero gives the discontinuity code for that
             ' side.
             If mParInf.SpessMat(1) = 0 Then
-                VerificaPonte(0) = 1
+                ver(0) = 1
                 Return VerificaPonte
             End If
             For i = 0 To mParInf.materiali.Count - 1
                 If mParInf.materiali(i).Lambda = 0 And mParInf.materiali(i).Spess > 0 Then
-                    VerificaPonte(1) = nodo.M + 1
-                    VerificaPonte(2) = i + 1
+                    ver(1) = nodo.M + 1
+                    ver(2) = i + 1
                     Return VerificaPonte
                 End If
             Next
@@ -553,26 +554,26 @@ Partial Public MustInherit Class ClsPonte
         If mSolDx.Lungh > 0 Then
             ' The right side is checked only when ambients 0 and 1 are both active.
             If mSolDx.SpessMat(1) = 0 And cli.Bint(0) >= 0 And cli.Bint(1) >= 0 Then
-                VerificaPonte(0) = 2
+                ver(0) = 2
                 Return VerificaPonte
             End If
             For i = 0 To mSolDx.materiali.Count - 1
                 If mSolDx.materiali(i).Lambda = 0 And mSolDx.materiali(i).Spess > 0 Then
-                    VerificaPonte(1) = i + 1
-                    VerificaPonte(2) = nodo.N + 1
+                    ver(1) = i + 1
+                    ver(2) = nodo.N + 1
                     Return VerificaPonte
                 End If
             Next
         End If
         If mParSup.Lungh > 0 Then
             If mParSup.SpessMat(1) = 0 Then
-                VerificaPonte(0) = 3
+                ver(0) = 3
                 Return VerificaPonte
             End If
             For i = 0 To mParSup.materiali.Count - 1
                 If mParSup.materiali(i).Lambda = 0 And mParSup.materiali(i).Spess > 0 Then
-                    VerificaPonte(1) = 0
-                    VerificaPonte(2) = i + 1
+                    ver(1) = 0
+                    ver(2) = i + 1
                     Return VerificaPonte
                 End If
             Next
@@ -580,13 +581,13 @@ Partial Public MustInherit Class ClsPonte
         If mSolSx.Lungh > 0 Then
             ' The left side is checked only when ambient 0 is active.
             If mSolSx.SpessMat(1) = 0 And (cli.Bint(0) >= 0) Then
-                VerificaPonte(0) = 4
+                ver(0) = 4
                 Return VerificaPonte
             End If
             For i = 0 To mSolSx.materiali.Count - 1
                 If mSolSx.materiali(i).Lambda = 0 And mSolSx.materiali(i).Spess > 0 Then
-                    VerificaPonte(1) = i + 1
-                    VerificaPonte(2) = 0
+                    ver(1) = i + 1
+                    ver(2) = 0
                     Return VerificaPonte
                 End If
             Next
@@ -596,8 +597,8 @@ Partial Public MustInherit Class ClsPonte
                 ' A node cell is flagged only when both its column (mParInf) and its row (mSolDx)
                 ' have positive thickness.
                 If nodo.mat(i)(ii).Lambda = 0 And mParInf.materiali(ii).Spess * mSolDx.materiali(i).Spess > 0 Then
-                    VerificaPonte(1) = i + 1
-                    VerificaPonte(2) = ii + 1
+                    ver(1) = i + 1
+                    ver(2) = ii + 1
                     Return VerificaPonte
                 End If
             Next

@@ -118,7 +118,7 @@ Partial Public MustInherit Class ClsPonte
         ' operand. So these categories need Bint to hold at least three entries, and "A", "Aa",
         ' "Ab" at least four, or the indexing throws.
         Select Case Cat
-            Case "B", "If", "NF", "SF", "BW1", "BW2", "IW"
+            Case "B", "IF", "NF", "SF", "BW1", "BW2", "IWa", "IWb"
                 If cli.Bint(1) = cli.Bint(2) Then
                     txt1 = "Attraverso struttura 1"
                     txt2 = "Attraverso struttura 3"

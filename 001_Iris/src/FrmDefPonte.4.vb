@@ -68,7 +68,7 @@ Partial Public Class FrmDefPonte
                     TabPonte.SelectedIndex = 3
                 Case 1
                     MessageBox.Show("Inserisci la parete.", "!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Case 2
+                Case 2, 4
                     MessageBox.Show("Inserisci il solaio.", "!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Case 3
                     MessageBox.Show("Lo spessore non può essere nullo.", "!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -315,16 +315,16 @@ Partial Public Class FrmDefPonte
                 SelectColor()
             End If
             ' Runs when exactly one cell is selected, whatever other modifiers are held. H and E
-            ' split only when VisMenu entries 2 and 3 allow it.
+            ' split only when VisMenu entries 1 (columns) and 0 (rows) allow it, as in the menu.
             If grafica.SelMat.Count = 1 Then
                 Dim vmenu() As Boolean = ponte.VisMenu(grafica.SelMat.First.ElementAt(0), grafica.SelMat.First.ElementAt(1))
                 Dim ControlAltKeys As New Dictionary(Of Keys, Action) From {
                 {Keys.C, Sub() Copy()},
                     {Keys.H, Sub()
-                                 If vmenu(2) Then SplitCol()
+                                 If vmenu(1) Then SplitCol()
                              End Sub},
                     {Keys.E, Sub()
-                                 If vmenu(3) Then SplitRow()
+                                 If vmenu(0) Then SplitRow()
                              End Sub}
                 }
                 If ControlAltKeys.ContainsKey(e.KeyCode) Then

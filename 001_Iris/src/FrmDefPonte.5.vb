@@ -242,7 +242,7 @@ Partial Public Class FrmDefPonte
 
     Private Sub TxtUr_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtUr3.KeyUp, TxtUr2.KeyUp, TxtUr1.KeyUp, TxtUr0.KeyUp
         Dim txt As TextBox = CType(sender, TextBox)
-        ponte.cli.UR(txt.Tag) = Val(txt.Text)
+        ponte.cli.UR(txt.Tag) = Val(txt.Text) / 100
         For Each cvt As ClsCavita In ponte.Cavita
             If cvt.Namb = CInt(txt.Tag) + 1 Then
                 ' UR is written before Press is read, so linked cavities take the pressure for the

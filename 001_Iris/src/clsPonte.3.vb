@@ -241,7 +241,7 @@ Partial Public MustInherit Class ClsPonte
             With cmd.Parameters
                 .Clear()
                 .AddWithValue("@Bsb", Bsb)
-                .AddWithValue("@descrSb", ZenvozoUtil.Apo2(DescrSb))
+                .AddWithValue("@descrSb", DescrSb)
                 If mCat = "SB" Then
                     .AddWithValue("@area", Area)
                     .AddWithValue("@U", Um)
