@@ -308,7 +308,7 @@ Partial Class FrmNuovoPonte
         '
         Me.cboCat.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboCat.FormattingEnabled = True
-        Me.cboCat.Items.AddRange(New Object() {"Aa - Nodi a croce (sez. vert.)", "Ab - Nodi a croce (sez. orizz.)", "B - Balconi", "Bw - Balconi con serramento", "Ca - Angoli convessi", "Cb - Angoli concavi", "GF - Pavimenti controterra", "GWa - Pareti controterra (sez. vert.)", "GWb - Pareti controterra (sez. orizz.)", "IF - Solai interpiano", "IWa - Nodi parete interna/solaio", "IWb - Nodi parete interna/parete esterna", "P - Pilastri", "PP - Piani pilotis", "R - Coperture", "S - Cambiamenti di spessore o materiale", "T - Terrazze", "SNr - Strutture non omogenee orizzontali", "SNw - Strutture non omogenee verticali", "Wa - Serramenti: davanzali ", "Wb - Serramenti: spalle", "Wc - Serramenti: architravi"})
+        Me.cboCat.Items.AddRange(New Object() {"Aa - Nodi a croce (sez. vert.)", "Ab - Nodi a croce (sez. orizz.)", "B - Balconi", "BW - Balconi con serramento", "Ca - Angoli convessi", "Cb - Angoli concavi", "GF - Pavimenti controterra", "GWa - Pareti controterra (sez. vert.)", "GWb - Pareti controterra (sez. orizz.)", "IF - Solai interpiano", "IWa - Nodi parete interna/solaio", "IWb - Nodi parete interna/parete esterna", "P - Pilastri", "PP - Piani pilotis", "R - Coperture", "S - Cambiamenti di spessore o materiale", "T - Terrazze", "SNr - Strutture non omogenee orizzontali", "SNw - Strutture non omogenee verticali", "Wa - Serramenti: davanzali ", "Wb - Serramenti: spalle", "Wc - Serramenti: architravi"})
         Me.cboCat.Location = New System.Drawing.Point(3, 28)
         Me.cboCat.Name = "cboCat"
         Me.cboCat.Size = New System.Drawing.Size(250, 21)

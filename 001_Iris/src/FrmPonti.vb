@@ -18,6 +18,10 @@ Public Class FrmPonti
         Next
     End Sub
     Private Sub BtnAgg_Click(sender As Object, e As EventArgs) Handles BtnAgg.Click
+        ' Mono non azzera DialogResult in ShowDialog, ricrea la lista con la voce scelta la volta prima e
+        ' può non dare Activated: senza questo la finestra riusata si chiuderebbe subito
+        FrmNuovoPonte.DialogResult = DialogResult.None
+        FrmNuovoPonte.lvwPonti.Items.Clear()
         If FrmNuovoPonte.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
         ' genera ponte generico

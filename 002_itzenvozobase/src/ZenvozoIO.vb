@@ -138,6 +138,8 @@ Public Module ZenvozoIO
             File.Delete(mdb)
             Using cnn As New OleDbConnection(StringaConn(TipoConn.Access, mdb, psswd))
                 cnn.Open()
+                ' i modelli dei ponti stanno nelle tabelle di un file di progetto
+                If nome = "iris" Then EseguiSql(cnn, Path.Combine(dati, "progetto.sql"))
                 EseguiSql(cnn, sql)
             End Using
         Next

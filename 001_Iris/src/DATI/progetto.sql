@@ -1,5 +1,5 @@
 -- Schema di un file di progetto (.iris), creato vuoto da modIris.SalvaProgIris prima di salvare;
--- ZenvozoIO.ApriConnUte lo usa anche per un nuovo archivio utente, prima di zenvozoU.sql.
+-- ZenvozoIO.ImpostaDB lo usa anche per DATI\iris.mdb (i modelli dei ponti), prima di iris.sql.
 -- prog: dati del progetto, del clima (IndNorma, comune IDcom) e delle condizioni interne
 CREATE TABLE prog (
     descr TEXT,
@@ -80,32 +80,15 @@ CREATE TABLE matPonti (
     colR INTEGER DEFAULT 255,
     colG INTEGER DEFAULT 255,
     colB INTEGER DEFAULT 255);
--- condContorno: i quattro ambienti del ponte (nAmb da 0 a 3) di ClsClimaPonte
-CREATE TABLE condContorno (
-    ID INTEGER DEFAULT 0,
-    nAmb INTEGER DEFAULT 0,
-    bint INTEGER DEFAULT 0,
-    T DOUBLE DEFAULT 0,
-    UR DOUBLE DEFAULT 0,
-    btr DOUBLE DEFAULT 0,
-    bAmbNrisc INTEGER DEFAULT 0);
--- terreno: terreno del ponte (ClsTerra), una riga per elemento: nr 0 il terreno e il pavimento
--- (Z è ClsTerra.Z), nr da 1 i muri (Muri(nr - 1))
-CREATE TABLE terreno (
-    IDponte INTEGER DEFAULT 0,
-    nr INTEGER DEFAULT 0,
-    tipoTerr INTEGER DEFAULT 0,
-    lambda DOUBLE DEFAULT 0,
-    mu DOUBLE DEFAULT 0,
-    B DOUBLE DEFAULT 0,
-    BB DOUBLE DEFAULT 0,
-    Ubf DOUBLE DEFAULT 0,
-    Ubw DOUBLE DEFAULT 0,
-    Z DOUBLE DEFAULT 0,
-    area DOUBLE DEFAULT 0,
-    P DOUBLE DEFAULT 0,
-    D DOUBLE DEFAULT 0,
-    Ub DOUBLE DEFAULT 0);
+-- condContorno: i quattro ambienti del ponte (ClsClimaPonte), una riga per ponte
+CREATE TABLE condContorno (ID INTEGER, indMese INTEGER, bCliDefault TINYINT, Test DOUBLE, URest DOUBLE,
+    bInt0 INTEGER, bInt1 INTEGER, bInt2 INTEGER, bInt3 INTEGER,
+    temper0 DOUBLE, temper1 DOUBLE, temper2 DOUBLE, temper3 DOUBLE,
+    UR0 DOUBLE, UR1 DOUBLE, UR2 DOUBLE, UR3 DOUBLE,
+    btr0 DOUBLE, btr1 DOUBLE, btr2 DOUBLE, btr3 DOUBLE,
+    bAmbNrisc0 INTEGER, bAmbNrisc1 INTEGER, bAmbNrisc2 INTEGER, bAmbNrisc3 INTEGER);
+-- terreno: terreno del ponte (ClsTerra), una riga per ponte
+CREATE TABLE terreno (IDponte INTEGER, x INTEGER, tipoTerr INTEGER, lambda DOUBLE, mu DOUBLE, area DOUBLE, perimetro DOUBLE, z DOUBLE, z1 DOUBLE);
 CREATE TABLE cavita (
     ID INTEGER DEFAULT 0,
     nr INTEGER DEFAULT 0,

@@ -1,0 +1,106 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Ponti termici: archivi Access (cavità, file di progetto) e modelli di DATI\iris.mdb
+''' </summary>
+Public Class PontiTests
+
+    Private Shared Function Conn(file As String) As OleDbConnection
+        Return New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, file, ZenvozoIO.psswd))
+    End Function
+
+    ''' <summary> Apre il modello ID di iris.mdb come FrmPonti "Aggiungi nuovo" </summary>
+    Private Shared Function Modello(cnn As OleDbConnection, cat As String, id As Integer) As Iris.ClsPonte
+        Dim pon = Iris.modIris.NuovoPonte(cat, 0)
+        pon.Apri(cnn, id)
+        pon.TempDefault()
+        Return pon
+    End Function
+
+    ''' <summary> Attende il compito elaborando i messaggi, come il ciclo della finestra principale </summary>
+    Private Shared Sub Attendi(t As Task)
+        While Not t.IsCompleted
+            Application.DoEvents()
+        End While
+        t.GetAwaiter.GetResult()
+    End Sub
+
+    <Fact>
+    Public Sub CavitaSalvataERiaperta()
+        NuovoProgetto()
+        Dim file = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".mdb")
+        Using cnn = Conn(file)
+            cnn.Open()
+            ZenvozoIO.EseguiSql(cnn, Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "progetto.sql"))
+            Dim cav As New Iris.ClsCavita With {.Namb = 2, .T = 7.5, .P = 812.4, .Rs = 0.18, .Apert = 0.003}
+            cav.Salva(cnn, 4, 1)
+        End Using
+        Dim letta As New Iris.ClsCavita
+        Using cnn = Conn(file)
+            cnn.Open()
+            letta.Apri(cnn, 4, 1)
+        End Using
+        Assert.Equal({2, 7.5, 812.4, 0.18, 0.003}, {letta.Namb, letta.T, letta.P, letta.Rs, letta.Apert})
+    End Sub
+
+    <Fact>
+    Public Sub ProgettoSalvatoERiaperto()
+        Dim prog = NuovoProgetto()
+        Dim pon As Iris.ClsPonte
+        Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
+            cnn.Open()
+            pon = Modello(cnn, "R", 15)
+        End Using
+        prog.Ponti.Add(pon)
+        Dim par As New ClsPareteIris With {.Descr = "Muratura con cappotto"}
+        par.materiali.Add(New ClsMateriale With {.Descr = "EPS", .Lambda = 0.04, .Spess = 0.1})
+        par.materiali.Add(New ClsMateriale With {.Descr = "Mattoni pieni", .Lambda = 0.72, .Spess = 0.3})
+        prog.ParProg.Add(par)
+        prog.FinProg.Add(New Iris.ClsFinestraIris With {.Descr = "Finestra in legno", .U = 1.4})
+
+        ' SalvaAsync aggiorna la barra della finestra principale con Invoke, dal suo thread
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+        Dim forms = GetType(Iris.ClsProgIris).Assembly.GetType("Iris.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim h = CType(forms.FrmMainIris, Form).Handle
+        Iris.modIris.sFile = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".iris")
+        Attendi(Iris.modIris.SalvaProgIris())
+        Attendi(Iris.modIris.ApriProgIris())
+
+        Dim aperto = Iris.modIris.Prog
+        Assert.NotSame(prog, aperto)
+        Dim letto = Assert.IsType(Of Iris.ClsPonteR)(aperto.Ponti.Single)
+        Assert.Equal("R - modello", letto.Descr)
+        Assert.Equal(pon.PsiInt, letto.PsiInt, 6)
+        Assert.Equal(pon.SolDx.materiali.Select(Function(m) m.Descr), letto.SolDx.materiali.Select(Function(m) m.Descr))
+        Assert.Equal({"EPS", "Mattoni pieni"}, aperto.ParProg.Single.materiali.Select(Function(m) m.Descr))
+        Assert.Equal(1.4, aperto.FinProg.Single.U)
+        Assert.Equal("Milano", aperto.Clima.Comune)
+    End Sub
+
+    ''' <summary>
+    ''' Ogni modello di FrmNuovoPonte si apre completo e ricalcolato dà la Ψ con cui è stato salvato
+    ''' </summary>
+    <Fact>
+    Public Sub ModelliDeiPontiSiCalcolano()
+        NuovoProgetto()
+        Dim modelli As New List(Of Tuple(Of Integer, String, Double))
+        Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
+            cnn.Open()
+            Using dr = New OleDbCommand("SELECT ID, cat, PsiInt FROM ponti WHERE ID < 100 ORDER BY ID", cnn).ExecuteReader
+                While dr.Read
+                    modelli.Add(Tuple.Create(CInt(dr("ID")), dr("cat").ToString, CDbl(dr("PsiInt"))))
+                End While
+            End Using
+            Assert.Equal(22, modelli.Count)
+            For Each m In modelli
+                Dim pon = Modello(cnn, m.Item2, m.Item1)
+                Assert.Equal($"{m.Item2} - modello", pon.Descr)
+                Assert.Equal({-1, -1, -1}, pon.VerificaPonte)
+                pon.Calcola()
+                Assert.Equal(m.Item3, pon.PsiInt, 3)
+            Next
+        End Using
+    End Sub
+
+End Class
