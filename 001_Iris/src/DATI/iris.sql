@@ -1,69 +1,566 @@
 -- Archivio dei ponti termici del programma (DATI\iris.mdb, Access): modelli letti da FrmNuovoPonte,
--- FrmPonti e FrmNuovoCass con l'Apri(OleDbConnection, ID) di ogni ponte; tabelle come le scrivono
--- i Salva(OleDbConnection, ID) dei ponti (ponti, matPonti, condContorno, terreno, cavita).
--- ponti: come nel file di progetto, più bVal (1 per i casi di validazione aperti in FrmVal)
-CREATE TABLE ponti (
-    ID INTEGER DEFAULT 0,
-    cat TEXT,
-    descr TEXT,
-    indMese INTEGER DEFAULT 0,
-    bCliDefault TINYINT DEFAULT 0,
-    m INTEGER DEFAULT 0,
-    n INTEGER DEFAULT 0,
-    PsiInt DOUBLE DEFAULT 0,
-    PsiEst DOUBLE DEFAULT 0,
-    bCond TINYINT DEFAULT 0,
-    bMuffa TINYINT DEFAULT 0,
-    Rse DOUBLE DEFAULT 0,
-    RsiV DOUBLE DEFAULT 0,
-    RsiOa DOUBLE DEFAULT 0,
-    RsiOb DOUBLE DEFAULT 0,
-    Test DOUBLE DEFAULT 0,
-    URest DOUBLE DEFAULT 0,
-    descrParInf TEXT,
-    descrParSup TEXT,
-    descrSolSx TEXT,
-    descrSolDx TEXT,
-    bPosIso TINYINT DEFAULT 0,
-    bSb TINYINT DEFAULT 0,
-    descrSb TEXT,
-    Area DOUBLE DEFAULT 0,
-    U DOUBLE DEFAULT 0,
-    potenza DOUBLE DEFAULT 0,
-    nota TEXT,
-    bVal TINYINT DEFAULT 0);
--- matPonti: strati delle pareti (tipo par, sol, par2, sol2; n da 1) e celle del nodo (tipo nodo; m, n da 0)
-CREATE TABLE matPonti (
-    ID INTEGER DEFAULT 0,
-    tipo TEXT,
-    n INTEGER DEFAULT 0,
-    m INTEGER DEFAULT 0,
-    cat TEXT,
-    descr TEXT,
-    lambda DOUBLE DEFAULT 0,
-    mu DOUBLE DEFAULT 0,
-    spess DOUBLE DEFAULT 0,
-    colR INTEGER DEFAULT 255,
-    colG INTEGER DEFAULT 255,
-    colB INTEGER DEFAULT 255);
--- condContorno: i quattro ambienti del ponte (ClsClimaPonte), una riga per ponte
-CREATE TABLE condContorno (ID INTEGER, indMese INTEGER, bCliDefault TINYINT, Test DOUBLE, URest DOUBLE,
-    bInt0 INTEGER, bInt1 INTEGER, bInt2 INTEGER, bInt3 INTEGER,
-    temper0 DOUBLE, temper1 DOUBLE, temper2 DOUBLE, temper3 DOUBLE,
-    UR0 DOUBLE, UR1 DOUBLE, UR2 DOUBLE, UR3 DOUBLE,
-    btr0 DOUBLE, btr1 DOUBLE, btr2 DOUBLE, btr3 DOUBLE,
-    bAmbNrisc0 INTEGER, bAmbNrisc1 INTEGER, bAmbNrisc2 INTEGER, bAmbNrisc3 INTEGER);
--- terreno: terreno del ponte (ClsTerra), una riga per ponte
-CREATE TABLE terreno (IDponte INTEGER, x INTEGER, tipoTerr INTEGER, lambda DOUBLE, mu DOUBLE, area DOUBLE, perimetro DOUBLE, z DOUBLE, z1 DOUBLE);
--- cavita: cavità dei ponti (ClsCavita, nr da 1)
-CREATE TABLE cavita (
-    ID INTEGER DEFAULT 0,
-    nr INTEGER DEFAULT 0,
-    nAmb BYTE DEFAULT 0,
-    T DOUBLE DEFAULT 0,
-    P DOUBLE DEFAULT 0,
-    Rs DOUBLE DEFAULT 0,
-    Apert DOUBLE DEFAULT 0);
+-- FrmPonti e FrmNuovoCass con l'Apri(OleDbConnection, ID) di ogni ponte. ZenvozoIO.ImpostaDB crea
+-- prima le tabelle di un file di progetto (progetto.sql), come le scrivono i Salva dei ponti.
+-- bVal: 1 per i casi di validazione aperti in FrmVal
+ALTER TABLE ponti ADD bVal TINYINT DEFAULT 0;
+-- modelli dei ponti termici per categoria
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (1, 'Aa', 'Aa - modello', 0, 0, 3, 3, 0.158150909411989, -0.08026831130177103, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (2, 'Ab', 'Ab - modello', 0, 0, 3, 3, 0.17516818948494367, -0.09478360483751291, 0, 0, 0.04, 0.13, 0.13, 0.13, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (3, 'B', 'B - modello', 0, 0, 3, 4, 0.9755539760118876, 0.8727151972221199, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (4, 'BW', 'BW - modello', 0, 0, 3, 6, 1.3480713730102167, 1.0929301422832247, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (5, 'Ca', 'Ca - modello', 0, 0, 3, 3, 0.18815657513843387, -0.08179521918409649, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (6, 'Cb', 'Cb - modello', 0, 0, 3, 3, -0.24998844298754502, 0.019963351334799262, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (7, 'GF', 'GF - modello', 0, 0, 3, 3, -0.060756207345894764, -0.31934667445068743, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (8, 'GWa', 'GWa - modello', 0, 0, 3, 3, 0.1414677379906965, -0.057111183517025266, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (9, 'GWb', 'GWb - modello', 0, 0, 3, 3, 0.7565390635469813, 0.8240270121276041, 0, 0, 0.04, 0.13, 0.13, 0.13, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (10, 'IF', 'IF - modello', 0, 0, 3, 3, 0.11852770164461429, 0.015688922854966425, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (11, 'IWa', 'IWa - modello', 0, 0, 3, 3, 0.08770929126262428, -0.0014677927672074875, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (12, 'IWb', 'IWb - modello', 0, 0, 3, 3, 0.10409000589764644, 0.010892362619645934, 0, 0, 0.04, 0.13, 0.13, 0.13, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (13, 'P', 'P - modello', 0, 0, 3, 3, 0.017697601139847696, 0.0176976011397873, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (14, 'PP', 'PP - modello', 0, 0, 3, 3, 0.18971676222256267, -0.08523971368936767, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (15, 'R', 'R - modello', 0, 0, 3, 3, 0.16589813364096284, -0.07252108707282495, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (16, 'S', 'S - modello', 0, 0, 3, 3, 0.004788590229497847, 0.004788590229111822, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (17, 'SNr', 'SNr - modello', 0, 0, 3, 3, -3.081840936174748, -3.0818409361748262, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', 0, 0, NULL, 0.6799999999999999, 0.22978573811836714, 4.205079007566119, NULL, 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (18, 'SNw', 'SNw - modello', 0, 0, 3, 3, -7.21625695734194, -7.216256957342731, 0, 0, 0.04, 0.13, 0.13, 0.13, 0, 0, '', '', '', '', 0, 0, NULL, 1.3, 0.33138605091343876, 6.06436473171593, NULL, 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (19, 'T', 'T - modello', 0, 0, 3, 3, 0.10156737911117192, 0.00047613934139817404, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (20, 'Wa', 'Wa - modello', 0, 0, 2, 5, 0.3162813148756595, 0.3162813148756623, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (21, 'Wb', 'Wb - modello', 0, 0, 5, 2, 0.28494832205180587, 0.28494832205183607, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO ponti (ID, cat, descr, indMese, bCliDefault, m, n, PsiInt, PsiEst, bCond, bMuffa, Rse, RsiV, RsiOa, RsiOb, Test, URest, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, bSb, descrSb, Area, U, potenza, nota, bVal) VALUES (22, 'Wc', 'Wc - modello', 0, 0, 2, 5, 0.5181685763957075, 0.5181685763957444, 0, 0, 0.04, 0.13, 0.1, 0.17, 0, 0, '', '', '', '', -1, 0, NULL, 0, 0, 0, '', 0);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'par', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'par', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.12, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.2, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'par2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'par2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'sol2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.12, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'sol2', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.2, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'sol2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (1, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'par', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'par', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'sol', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'par2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'par2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'sol2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'sol2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'sol2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (2, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par', 1, 0, '', '', -1, -1, 1.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par', 3, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par', 4, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'sol', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.05, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.25, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par2', 1, 0, '', '', -1, -1, 1.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par2', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par2', 3, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'par2', 4, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'sol2', 1, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'sol2', 2, 0, '', '', -1, -1, 0.25, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'sol2', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 0, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 3, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 3, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 0, 2, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 1, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (3, 'nodo', 3, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par', 1, 0, '', '', -1, -1, 1.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par', 3, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.1, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par', 4, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.08, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par', 5, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.12, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par', 6, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'sol', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.05, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.25, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par2', 1, 0, '', '', -1, -1, 1.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par2', 2, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par2', 3, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par2', 4, 0, 'VAR', 'Legno di conifera', 0.13, 50, 0.08, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par2', 5, 0, '', '', -3, -3, 0.12, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'par2', 6, 0, '', '', -3, -3, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'sol2', 1, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'sol2', 2, 0, '', '', -1, -1, 0.25, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'sol2', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 0, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 3, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 4, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 5, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 3, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 4, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 5, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 0, 2, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 1, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 3, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 4, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (4, 'nodo', 5, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'par', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'par', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'sol', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'par2', 1, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'par2', 2, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'par2', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'sol2', 1, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'sol2', 2, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'sol2', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (5, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'par', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'par', 3, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'sol', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'sol', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'sol', 3, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'par2', 1, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'par2', 2, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'par2', 3, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'sol2', 1, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'sol2', 2, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'sol2', 3, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 0, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 2, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 1, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (6, 'nodo', 2, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'par', 1, 0, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'par', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.3, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'par', 3, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.02, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'sol', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.06, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'sol', 2, 0, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0.08, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'sol', 3, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.2, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'par2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'par2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'sol2', 1, 0, 'TRN', 'Terreno', 2, 50, 0.06, 150, 110, 70);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'sol2', 2, 0, 'TRN', 'Terreno', 2, 50, 0.08, 150, 110, 70);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'sol2', 3, 0, 'TRN', 'Terreno', 2, 50, 0.2, 150, 110, 70);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 0, 0, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 0, 1, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 1, 1, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 2, 1, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 0, 2, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (7, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'par', 1, 0, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'par', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.3, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'par', 3, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.02, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'sol', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.05, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.25, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'sol', 3, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'par2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'par2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'sol2', 1, 0, 'TRN', 'Terreno', 2, 50, 0.05, 150, 110, 70);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'sol2', 2, 0, 'TRN', 'Terreno', 2, 50, 0.25, 150, 110, 70);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'sol2', 3, 0, 'TRN', 'Terreno', 2, 50, 0.1, 150, 110, 70);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 0, 0, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 0, 1, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 0, 2, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 1, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (8, 'nodo', 2, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'par', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.1, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'par', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.3, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'par', 3, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.02, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'sol', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.3, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'sol', 3, 0, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'par2', 1, 0, '', '', -3, -3, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'par2', 2, 0, '', '', -3, -3, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'par2', 3, 0, '', '', -3, -3, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'sol2', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'sol2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'sol2', 3, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 0, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 0, 2, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 1, 2, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (9, 'nodo', 2, 2, 'ISO', 'Polistirene espanso estruso', 0.035, 150, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'par', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'par', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'sol', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.05, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.25, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'par2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'par2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'sol2', 1, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'sol2', 2, 0, '', '', -1, -1, 0.25, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'sol2', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (10, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'par', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.25, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'par', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.12, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.2, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'par2', 1, 0, '', '', -3, -3, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'par2', 2, 0, '', '', -3, -3, 0.25, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'par2', 3, 0, '', '', -3, -3, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'sol2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.12, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'sol2', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.2, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'sol2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 0, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (11, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'par', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.25, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'par', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'sol', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'par2', 1, 0, '', '', -3, -3, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'par2', 2, 0, '', '', -3, -3, 0.25, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'par2', 3, 0, '', '', -3, -3, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'sol2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'sol2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'sol2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 0, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (12, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'par', 1, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'par', 2, 0, '', '', -1, -1, 0.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'par', 3, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'sol', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'par2', 1, 0, '', '', -2, -2, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'par2', 2, 0, '', '', -2, -2, 0.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'par2', 3, 0, '', '', -2, -2, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'sol2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'sol2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'sol2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 0, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (13, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'par', 1, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'par', 2, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'par', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'sol', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.05, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.25, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'sol', 3, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'par2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'par2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'sol2', 1, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'sol2', 2, 0, '', '', -1, -1, 0.25, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'sol2', 3, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 1, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (14, 'nodo', 2, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'par', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'par', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.12, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.2, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'par2', 1, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'par2', 2, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'par2', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'sol2', 1, 0, '', '', -1, -1, 0.12, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'sol2', 2, 0, '', '', -1, -1, 0.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'sol2', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (15, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'par', 1, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'par', 2, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'par', 3, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'sol', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.3, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'sol', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'par2', 1, 0, '', '', -2, -2, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'par2', 2, 0, '', '', -2, -2, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'par2', 3, 0, '', '', -2, -2, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'sol2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'sol2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.3, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'sol2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 2, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 0, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 1, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (16, 'nodo', 2, 2, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'par', 1, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'par', 2, 0, '', '', -1, -1, 0.08, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'par', 3, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'sol', 1, 0, '', '', 0, 0, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'sol', 2, 0, '', '', 0, 0, 0.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'sol', 3, 0, '', '', 0, 0, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'par2', 1, 0, '', '', -2, -2, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'par2', 2, 0, '', '', -2, -2, 0.08, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'par2', 3, 0, '', '', -2, -2, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'sol2', 1, 0, '', '', 0, 0, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'sol2', 2, 0, '', '', 0, 0, 0.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'sol2', 3, 0, '', '', 0, 0, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 0, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 2, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 0, 1, 'ISO', 'Pannelli di lana di roccia', 0.04, 1, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 1, 1, 'VAR', 'Legno di conifera', 0.13, 50, 0, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 2, 1, 'ISO', 'Pannelli di lana di roccia', 0.04, 1, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 0, 2, 'VAR', 'Pannello di compensato', 0.13, 200, 0, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 1, 2, 'VAR', 'Pannello di compensato', 0.13, 200, 0, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (17, 'nodo', 2, 2, 'VAR', 'Pannello di compensato', 0.13, 200, 0, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'par', 1, 0, '', '', -1, -1, 0.5, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'par', 2, 0, '', '', -1, -1, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'par', 3, 0, '', '', -1, -1, 0.5, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'sol', 1, 0, '', '', 0, 0, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'sol', 2, 0, '', '', 0, 0, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'sol', 3, 0, '', '', 0, 0, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'par2', 1, 0, '', '', -2, -2, 0.5, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'par2', 2, 0, '', '', -2, -2, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'par2', 3, 0, '', '', -2, -2, 0.5, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'sol2', 1, 0, '', '', 0, 0, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'sol2', 2, 0, '', '', 0, 0, 0.3, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'sol2', 3, 0, '', '', 0, 0, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 0, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 2, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 0, 1, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 2, 1, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 1, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (18, 'nodo', 2, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'par', 1, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'par', 2, 0, '', '', -1, -1, 0.25, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'par', 3, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'sol', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.05, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'sol', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.25, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'sol', 3, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'par2', 1, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.25, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'par2', 3, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'sol2', 1, 0, 'SOL', 'Massetto di cemento e sabbia', 1, 10, 0.05, 215, 165, 120);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'sol2', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0.25, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'sol2', 3, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 0, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 0, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 2, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 0, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 1, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (19, 'nodo', 2, 2, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.1, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par', 3, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.08, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par', 4, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.12, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par', 5, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'sol', 1, 0, '', '', -2, -2, 0.03, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'sol', 2, 0, '', '', -2, -2, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par2', 1, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par2', 2, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par2', 3, 0, 'VAR', 'Legno di conifera', 0.13, 50, 0.08, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par2', 4, 0, '', '', -2, -2, 0.12, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'par2', 5, 0, '', '', -2, -2, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'sol2', 1, 0, '', '', -1, -1, 0.03, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'sol2', 2, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 0, 0, 'MUR', 'Pietra calcarea dura', 1.7, 200, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 1, 0, 'MUR', 'Pietra calcarea dura', 1.7, 200, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 2, 0, 'VAR', 'Legno di conifera', 0.13, 50, 0, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 3, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 4, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 1, 1, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 2, 1, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 3, 1, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (20, 'nodo', 4, 1, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'par', 1, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'par', 2, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol', 1, 0, '', '', -2, -2, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol', 2, 0, '', '', -2, -2, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol', 3, 0, 'VAR', 'Legno di conifera', 0.13, 50, 0.08, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol', 4, 0, '', '', -1, -1, 0.12, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol', 5, 0, '', '', -1, -1, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'par2', 1, 0, '', '', -2, -2, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'par2', 2, 0, '', '', -2, -2, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.1, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol2', 3, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.08, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol2', 4, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.12, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'sol2', 5, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 0, 1, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 1, 1, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 0, 2, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 1, 2, 'VAR', 'Legno di conifera', 0.13, 50, 0, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 0, 3, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 1, 3, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 0, 4, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (21, 'nodo', 1, 4, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par', 1, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par', 2, 0, '', '', -1, -1, 0.1, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par', 3, 0, 'VAR', 'Legno di conifera', 0.13, 50, 0.08, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par', 4, 0, '', '', -2, -2, 0.12, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par', 5, 0, '', '', -2, -2, 0.02, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'sol', 1, 0, '', '', -2, -2, 0.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'sol', 2, 0, '', '', -2, -2, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par2', 1, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0.1, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par2', 2, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.1, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par2', 3, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.08, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par2', 4, 0, 'MUR', 'Mattoni pieni di laterizio', 0.72, 7, 0.12, 205, 110, 80);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'par2', 5, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0.02, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'sol2', 1, 0, '', '', -1, -1, 0.2, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'sol2', 2, 0, '', '', -1, -1, 0.05, 255, 255, 255);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 0, 0, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 1, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 2, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 3, 0, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 4, 0, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 0, 1, 'ISO', 'Polistirene espanso sinterizzato in lastre', 0.04, 60, 0, 255, 230, 110);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 1, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 2, 1, 'VAR', 'Legno di conifera', 0.13, 50, 0, 160, 200, 150);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 3, 1, 'CLS', 'Calcestruzzo armato (1% di acciaio)', 2.3, 130, 0, 165, 165, 165);
+INSERT INTO matPonti (ID, tipo, n, m, cat, descr, lambda, mu, spess, colR, colG, colB) VALUES (22, 'nodo', 4, 1, 'INT', 'Intonaco di calce e sabbia', 0.8, 10, 0, 240, 228, 200);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (1, 1, 1, 1.7, 0, 0, 2, 0, 0, 1.7, 20, 1.7, 1.7, 0, 0.34885838420803317, 0, 0, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (2, 1, 1, 1.7, 0, 0, 2, 0, 0, 1.7, 20, 1.7, 1.7, 0, 0.34885838420803317, 0, 0, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (3, 1, 1, 1.7, 0, 0, 2, 2, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.34885838420803317, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (4, 1, 1, 1.7, 0, 0, 2, 2, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.34885838420803317, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (5, 1, 1, 1.7, 0, 0, 2, -1, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (6, 1, 1, 1.7, 0, 2, 0, -1, -1, 20, 1.7, 20, 20, 0.34885838420803317, 0, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (7, 1, 1, 1.7, 0, -2, -2, 2, 0, 20, 20, 20, 1.7, 0.65, 0.65, 0.34885838420803317, 0, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (8, 1, 1, 1.7, 0, -2, 1, 2, 0, 20, 10.85, 20, 1.7, 0.65, 0.17442919210401658, 0.34885838420803317, 0, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (9, 1, 1, 1.7, 0, 0, -2, 2, -1, 1.7, 20, 20, 20, 0, 0.65, 0.34885838420803317, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (10, 1, 1, 1.7, 0, 0, 2, 2, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.34885838420803317, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (11, 1, 1, 1.7, 0, 2, 2, 0, -1, 20, 20, 1.7, 20, 0.34885838420803317, 0.34885838420803317, 0, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (12, 1, 1, 1.7, 0, 2, 2, 0, -1, 20, 20, 1.7, 20, 0.34885838420803317, 0.34885838420803317, 0, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (13, 1, 1, 1.7, 0, 2, 0, -1, -1, 20, 1.7, 20, 20, 0.34885838420803317, 0, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (14, 1, 1, 1.7, 0, 0, 2, -1, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (15, 1, 1, 1.7, 0, 0, 2, -1, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (16, 1, 1, 1.7, 0, 2, 0, -1, -1, 20, 1.7, 20, 20, 0.34885838420803317, 0, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (17, 1, 1, 1.7, 0, 0, 2, -1, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (18, 1, 1, 1.7, 0, 0, 2, -1, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (19, 1, 1, 1.7, 0, 0, 2, 2, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.34885838420803317, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (20, 1, 1, 1.7, 0, 0, 2, -1, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (21, 1, 1, 1.7, 0, 2, 0, -1, -1, 20, 1.7, 20, 20, 0.34885838420803317, 0, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO condContorno (ID, indMese, bCliDefault, Test, URest, bInt0, bInt1, bInt2, bInt3, temper0, temper1, temper2, temper3, UR0, UR1, UR2, UR3, btr0, btr1, btr2, btr3, bAmbNrisc0, bAmbNrisc1, bAmbNrisc2, bAmbNrisc3) VALUES (22, 1, 1, 1.7, 0, 0, 2, -1, -1, 1.7, 20, 20, 20, 0, 0.34885838420803317, 0.65, 0.65, 0.5, 0.5, 0.5, 0.5, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (1, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (2, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (3, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (4, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (5, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (6, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (7, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (8, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (9, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (10, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (11, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (12, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (13, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (14, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (15, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (16, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (17, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (18, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (19, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (20, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (21, 0, 2, 2, 50, 0, 0, 0, 0);
+INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (22, 0, 2, 2, 50, 0, 0, 0, 0);
 -- cassonetti: i modelli SB0 (compilazione libera), SB1 (non isolato) e SB2 (isolato) che FrmNuovoCass
 -- apre in un ClsPonteSB; sezione verticale, esterno a sinistra e interno a destra, cassa in pannelli di
 -- compensato (UNI EN ISO 10456) aperta verso l'esterno dalla feritoia del telo, SB2 con lastre di

@@ -1,5 +1,5 @@
 -- Schema di un file di progetto (.iris), creato vuoto da modIris.SalvaProgIris prima di salvare;
--- ZenvozoIO.ApriConnUte lo usa anche per un nuovo archivio utente, prima di zenvozoU.sql.
+-- ZenvozoIO.ImpostaDB lo usa anche per DATI\iris.mdb (i modelli dei ponti), prima di iris.sql.
 -- prog: dati del progetto, del clima (IndNorma, comune IDcom) e delle condizioni interne
 CREATE TABLE prog (
     descr TEXT,
