@@ -18,6 +18,17 @@ Public Class PontiTests
         Return pon
     End Function
 
+    ''' <summary> Modello ID di iris.mdb aggiunto a un progetto nuovo e calcolato, come da "Calcola tutti" </summary>
+    Friend Shared Function Calcolato(cat As String, id As Integer) As Iris.ClsPonte
+        NuovoProgetto()
+        Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
+            cnn.Open()
+            Calcolato = Modello(cnn, cat, id)
+        End Using
+        Iris.modIris.Prog.Ponti.Add(Calcolato)
+        Calcolato.Calcola()
+    End Function
+
     ''' <summary> Attende il compito elaborando i messaggi, come il ciclo della finestra principale </summary>
     Private Shared Sub Attendi(t As Task)
         While Not t.IsCompleted

@@ -16,4 +16,13 @@ Friend Module Programma
         Return Iris.modIris.Prog
     End Function
 
+    ''' <summary>
+    ''' Clic sulla casella di spunta della cella, come dell'utente: la cella diventa corrente e la
+    ''' griglia ne riceve il clic sul contenuto
+    ''' </summary>
+    Friend Sub Spunta(grd As DataGridView, colonna As Integer, riga As Integer)
+        grd.CurrentCell = grd(colonna, riga)
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {New DataGridViewCellEventArgs(colonna, riga)})
+    End Sub
+
 End Module

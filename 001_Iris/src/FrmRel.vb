@@ -37,10 +37,11 @@ Public Class FrmRel
         End With
         grdPonti.CurrentCell = Nothing
     End Sub
-    Private Sub GrdImp_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles grdPonti.CurrentCellDirtyStateChanged
+    Private Sub GrdImp_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles grdPonti.CurrentCellDirtyStateChanged, grdPonti.CellContentClick
         ' Only column 4, the tick box, is editable; the other columns are read-only text.
         If grdPonti.CurrentCell.RowIndex < 0 OrElse grdPonti.CurrentCell.ColumnIndex < 4 Then Exit Sub
-        If grdPonti.IsCurrentCellDirty AndAlso grdPonti.CurrentCell.ColumnIndex = 4 Then
+        ' Mono never marks a checkbox cell dirty: the click on it (CellContentClick) commits too.
+        If (grdPonti.IsCurrentCellDirty OrElse grdPonti.IsCurrentCellInEditMode) AndAlso grdPonti.CurrentCell.ColumnIndex = 4 Then
             ' Commits the click at once, so Value already holds the new tick state when it is read
             ' below.
             grdPonti.CommitEdit(DataGridViewDataErrorContexts.Commit)

@@ -201,6 +201,10 @@ Partial Public Class FrmRis
         picEstInt.Image = grafica.img
 
         grafica.DisegnaRis(PicTemp.Width, PicTemp.Height, 0, ponte.TMaxScala, ponte.TMinScala)
+        ' Shown here as well: under Mono Activated runs before tabGraf has a handle, so the
+        ' SelectedIndexChanged that would show it does not fire.
+        PicTemp.Image = grafica.img
+        grafica.ColLegenda(0, grdTemp)
 
     End Sub
 

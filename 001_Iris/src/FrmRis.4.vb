@@ -156,10 +156,11 @@ Partial Public Class FrmRis
         picEstInt.Image = grafica.img
     End Sub
 
-    Private Sub GrdTempSup_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles GrdTempSup.CurrentCellDirtyStateChanged
+    Private Sub GrdTempSup_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles GrdTempSup.CurrentCellDirtyStateChanged, GrdTempSup.CellContentClick
         ' CellValueChanged below depends on this commit; without it a checkbox click raises no
-        ' event until the cell loses focus.
-        If GrdTempSup.IsCurrentCellDirty Then        'necessario x catturare il cambio stato del checkbox nella griglia
+        ' event until the cell loses focus. Mono never marks a checkbox cell dirty, so the click
+        ' on it commits too.
+        If GrdTempSup.IsCurrentCellDirty OrElse GrdTempSup.IsCurrentCellInEditMode Then        'necessario x catturare il cambio stato del checkbox nella griglia
             GrdTempSup.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
     End Sub

@@ -61,7 +61,8 @@ Public Class FrmRtfRep
     ''' Salva la relazione nel file PDF indicato
     ''' </summary>
     Public Sub SalvaPdf(file As String)
-        Dim pdf As New PdfDocumentRenderer(False) With {.Document = doc}
+        ' Unicode: i simboli greci della legenda (θ, φ, λ, ψ) non stanno nella codifica WinAnsi
+        Dim pdf As New PdfDocumentRenderer(True) With {.Document = doc}
         pdf.RenderDocument()
         pdf.Save(file)
     End Sub
