@@ -62,6 +62,8 @@ Public Class PontiTests
         Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
             cnn.Open()
             pon = Modello(cnn, "R", 15)
+            ' il cassonetto si rilegge nel thread del pool di ApriAsync
+            prog.Cassonetti.Add(Modello(cnn, "SB", 101))
         End Using
         prog.Ponti.Add(pon)
         Dim par As New ClsPareteIris With {.Descr = "Muratura con cappotto"}
@@ -86,6 +88,7 @@ Public Class PontiTests
         Assert.Equal(pon.SolDx.materiali.Select(Function(m) m.Descr), letto.SolDx.materiali.Select(Function(m) m.Descr))
         Assert.Equal({"EPS", "Mattoni pieni"}, aperto.ParProg.Single.materiali.Select(Function(m) m.Descr))
         Assert.Equal(1.4, aperto.FinProg.Single.U)
+        Assert.Equal("SB1", aperto.Cassonetti.Single.Descr)
         Assert.Equal("Milano", aperto.Clima.Comune)
     End Sub
 

@@ -68,7 +68,7 @@ Public Class SvistaTests
         End Using
     End Sub
 
-    ''' <summary> Ctrl+H e Ctrl+E su una cella dividono strato e colonna solo dove il menu lo consente </summary>
+    ''' <summary> Ctrl+H divide lo strato in orizzontale, Ctrl+E in verticale, come mostra il menu e dove lo consente </summary>
     <Fact>
     Public Sub DividiStratoDaTastiera()
         Using f = Apri(Ponte("W"))
@@ -78,12 +78,12 @@ Public Class SvistaTests
                             f.ActiveControl = f.Controls.Find("PicGraf", True).Single
                             Tasto(f, "KeyDown", Keys.Control Or k)
                         End Sub
-            premi({1, 1}, Keys.E)
-            Assert.Equal({4, 4}, {f.ponte.nodo.M, f.ponte.SolDx.materiali.Count})
-            premi({1, 0}, Keys.E)
-            premi({0, 1}, Keys.H)
-            Assert.Equal({4, 3}, {f.ponte.nodo.M, f.ponte.nodo.N})
             premi({1, 1}, Keys.H)
+            Assert.Equal({4, 4}, {f.ponte.nodo.M, f.ponte.SolDx.materiali.Count})
+            premi({1, 0}, Keys.H)
+            premi({0, 1}, Keys.E)
+            Assert.Equal({4, 3}, {f.ponte.nodo.M, f.ponte.nodo.N})
+            premi({1, 1}, Keys.E)
             Assert.Equal({4, 4}, {f.ponte.nodo.N, f.ponte.ParInf.materiali.Count})
         End Using
     End Sub

@@ -315,16 +315,18 @@ Partial Public Class FrmDefPonte
                 SelectColor()
             End If
             ' Runs when exactly one cell is selected, whatever other modifiers are held. H and E
-            ' split only when VisMenu entries 1 (columns) and 0 (rows) allow it, as in the menu.
+            ' split only when VisMenu entries 0 (rows) and 1 (columns) allow it, as in the menu,
+            ' which shows Ctrl+H on "Dividi strato in orizzontale" (SplitRow) and Ctrl+E on "in
+            ' verticale" (SplitCol).
             If grafica.SelMat.Count = 1 Then
                 Dim vmenu() As Boolean = ponte.VisMenu(grafica.SelMat.First.ElementAt(0), grafica.SelMat.First.ElementAt(1))
                 Dim ControlAltKeys As New Dictionary(Of Keys, Action) From {
                 {Keys.C, Sub() Copy()},
                     {Keys.H, Sub()
-                                 If vmenu(1) Then SplitCol()
+                                 If vmenu(0) Then SplitRow()
                              End Sub},
                     {Keys.E, Sub()
-                                 If vmenu(0) Then SplitRow()
+                                 If vmenu(1) Then SplitCol()
                              End Sub}
                 }
                 If ControlAltKeys.ContainsKey(e.KeyCode) Then
