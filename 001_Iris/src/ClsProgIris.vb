@@ -282,7 +282,9 @@ Public Class ClsProgIris
     Sub Cassonetti_CollectionChanged(sender As Object, e As System.Collections.Specialized.NotifyCollectionChangedEventArgs)
 
         ' chiamato ogni qualvolta si variano i cassonetti
-        Dim trAss As TreeNode = FrmMainIris.TrvProg.Nodes(0).Nodes("ndComp").Nodes("ndCompSB")
+        ' The tree is read when used, on the main form's thread: ApriAsync adds boxes from a pool
+        ' thread, where FrmMainIris would be a new hidden form of that thread.
+        Dim trAss As Func(Of TreeNode) = Function() FrmMainIris.TrvProg.Nodes(0).Nodes("ndComp").Nodes("ndCompSB")
 
         Try
             Select Case e.Action
@@ -292,7 +294,7 @@ Public Class ClsProgIris
                         pon.Descr = ZenvozoStringhe.GetUniqueName(Cassonetti, pon.Descr)
                     End If
                     ' The node text is taken after the rename, so the tree shows the unique name.
-                    trAss.Nodes.Add(New TreeNode() With {.Text = pon.Descr, .Name = "ndPonte", .Tag = "SB"})
+                    SafeInvoke(Sub() trAss().Nodes.Add(New TreeNode() With {.Text = pon.Descr, .Name = "ndPonte", .Tag = "SB"}))
                     AddHandler pon.PropertyChanged, AddressOf Cas_PropertyChanged
                 Case Specialized.NotifyCollectionChangedAction.Replace
                     Dim casN As ClsPonteSB = e.NewItems(0)
@@ -346,8 +348,8 @@ Public Class ClsProgIris
                             ' removed index is also the node index. Added boxes are appended at
                             ' 247 to keep the two in step. Restores never remove a node, so no
                             ' node is re-added for them.
-                            trAss.Nodes.RemoveAt(e.OldStartingIndex)
-                            FrmMainIris.TrvProg.SelectedNode = trAss
+                            trAss().Nodes.RemoveAt(e.OldStartingIndex)
+                            FrmMainIris.TrvProg.SelectedNode = trAss()
                         Else
                             ripristina = True
                         End If
