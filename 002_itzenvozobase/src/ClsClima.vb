@@ -49,7 +49,7 @@ Public Class ClsClima
     Public Property ConnCli As OleDbConnection
         Get
             If mConnCli Is Nothing Then
-                mConnCli = New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, ZenvozoIO.percorsoAppl & "\DATI\clima.mdb", ZenvozoIO.psswd))
+                mConnCli = New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, IO.Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "clima.mdb"), ZenvozoIO.psswd))
             End If
             Return mConnCli
         End Get
@@ -362,12 +362,8 @@ Public Class ClsClima
     ''' Salva nel progetto i dati mensili del clima dell'utente (tabella climaUte)
     ''' </summary>
     Public Sub SalvaUte(cnn As OleDbConnection)
-        Dim cmd As New OleDbCommand("CREATE TABLE climaUte (mese INTEGER, Te DOUBLE, press DOUBLE)", cnn)
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            ' tabella già presente
-        End Try
+        Dim cmd As New OleDbCommand("", cnn)
+        ZenvozoIO.CreaTabelle(cmd, "CREATE TABLE climaUte (mese INTEGER, Te DOUBLE, press DOUBLE)")
         cmd.CommandText = "INSERT INTO climaUte (mese, Te, press) VALUES (@mese, @Te, @press)"
         For m As Integer = 1 To 12
             With cmd.Parameters

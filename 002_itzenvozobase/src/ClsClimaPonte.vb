@@ -125,9 +125,7 @@ Public Class ClsClimaPonte
     ''' Legge la prima riga del comando; senza tabella o senza riga i valori restano
     ''' </summary>
     Private Sub Leggi(cmd As IDbCommand, ID As Integer)
-        Dim p As IDbDataParameter = cmd.CreateParameter
-        p.ParameterName = "@ID" : p.Value = ID
-        cmd.Parameters.Add(p)
+        ZenvozoIO.AggiungiPar(cmd, "@ID", ID)
         Try
             Using DR As IDataReader = cmd.ExecuteReader
                 If DR.Read Then Apri(DR)
@@ -150,26 +148,15 @@ Public Class ClsClimaPonte
     ''' </summary>
     Private Sub Scrivi(cmd As IDbCommand, ID As Integer)
         Dim amb = Enumerable.Range(0, 4)
-        cmd.CommandText = "CREATE TABLE condContorno (ID INTEGER, indMese INTEGER, bCliDefault TINYINT, Test DOUBLE, URest DOUBLE, " &
-            String.Join(", ", Colonne.SelectMany(Function(c) amb.Select(Function(i) c & i & If(c = "bInt" OrElse c = "bAmbNrisc", " INTEGER", " DOUBLE")))) & ")"
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            ' tabella già presente
-        End Try
+        ZenvozoIO.CreaTabelle(cmd, "CREATE TABLE condContorno (ID INTEGER, indMese INTEGER, bCliDefault TINYINT, Test DOUBLE, URest DOUBLE, " &
+            String.Join(", ", Colonne.SelectMany(Function(c) amb.Select(Function(i) c & i & If(c = "bInt" OrElse c = "bAmbNrisc", " INTEGER", " DOUBLE")))) & ")")
         Dim nomi As New List(Of String) From {"ID", "indMese", "bCliDefault", "Test", "URest"}
         nomi.AddRange(Colonne.SelectMany(Function(c) amb.Select(Function(i) c & i)))
         Dim valori As New List(Of Object) From {ID, IndMese, Bdefault, Test, UrEst}
         For Each a As Array In {Bint, Temper, UR, Btr, BambNrisc}
             valori.AddRange(a.Cast(Of Object))
         Next
-        cmd.CommandText = $"INSERT INTO condContorno ({String.Join(", ", nomi)}) VALUES ({String.Join(", ", nomi.Select(Function(n) "@" & n))})"
-        For i As Integer = 0 To nomi.Count - 1
-            Dim p As IDbDataParameter = cmd.CreateParameter
-            p.ParameterName = "@" & nomi(i) : p.Value = valori(i)
-            cmd.Parameters.Add(p)
-        Next
-        cmd.ExecuteNonQuery()
+        ZenvozoIO.Inserisci(cmd, "condContorno", nomi, valori)
     End Sub
 #End Region
 End Class

@@ -185,19 +185,13 @@ Public Class ClsFinestra
         GiuntoTrasp.Apri(cnn, ID)
     End Sub
     Public Overrides Sub Salva(cnn As SQLiteConnection, ID As Integer)
-        Dim cmd As New SQLiteCommand("INSERT INTO finestre (ID, descr, tipo, opa, Lw, Hw, Lg, Hg, Hg2, area, U, tipoDato, Ff, nrAnte) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", cnn)
-        Dim esegui = Sub(valori As Object())
-                         cmd.Parameters.Clear()
-                         For Each v In valori
-                             cmd.Parameters.Add(New SQLiteParameter With {.Value = v})
-                         Next
-                         cmd.ExecuteNonQuery()
-                     End Sub
-        esegui({ID, Descr, Tipo, BOpa, Lw, Hw, Lg, Hg, Hg2, Area, U, TipoDato, Ff, NrAnte})
-        cmd.CommandText = "INSERT INTO finTelai (ID, spess, U, indMat, tipoMat, bCalcU) VALUES (?, ?, ?, ?, ?, ?)"
-        esegui({ID, Telaio.Spess, Telaio.U, Telaio.IndMat, Telaio.TipoMat, Telaio.BcalcU})
-        cmd.CommandText = "INSERT INTO finTrasp (ID, U, nrVetri, indSpess, indGas, indEps, bCalcU, bCalcG) VALUES (?, ?, ?, ?, ?, ?, ?, ?)"
-        esegui({ID, Trasp.U, Trasp.NrVetri, Trasp.IndSpess, Trasp.IndGas, Trasp.IndEps, Trasp.BcalcU, Trasp.BcalcG})
+        Dim cmd As New SQLiteCommand("", cnn)
+        ZenvozoIO.Inserisci(cmd, "finestre", {"ID", "descr", "tipo", "opa", "Lw", "Hw", "Lg", "Hg", "Hg2", "area", "U", "tipoDato", "Ff", "nrAnte"},
+                            {ID, Descr, Tipo, BOpa, Lw, Hw, Lg, Hg, Hg2, Area, U, TipoDato, Ff, NrAnte})
+        ZenvozoIO.Inserisci(cmd, "finTelai", {"ID", "spess", "U", "indMat", "tipoMat", "bCalcU"},
+                            {ID, Telaio.Spess, Telaio.U, Telaio.IndMat, Telaio.TipoMat, Telaio.BcalcU})
+        ZenvozoIO.Inserisci(cmd, "finTrasp", {"ID", "U", "nrVetri", "indSpess", "indGas", "indEps", "bCalcU", "bCalcG"},
+                            {ID, Trasp.U, Trasp.NrVetri, Trasp.IndSpess, Trasp.IndGas, Trasp.IndEps, Trasp.BcalcU, Trasp.BcalcG})
         GiuntoTrasp.Salva(cnn, ID, 1, "finGiunti")
     End Sub
     ''' <summary>
@@ -227,7 +221,7 @@ Public Class ClsFinestra
     ''' Crea le tabelle del serramento e dei giunti; una tabella già presente resta com'è
     ''' </summary>
     Public Overrides Sub CreaTabella(cnn As SQLiteConnection, Optional tabella As String = "")
-        CreaTabelle(cnn, TabelleFinestre)
+        ZenvozoIO.CreaTabelle(cnn.CreateCommand, TabelleFinestre)
         Try
             GiuntoTrasp.CreaTabella(cnn, "finGiunti")
         Catch

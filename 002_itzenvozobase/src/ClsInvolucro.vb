@@ -121,18 +121,6 @@ Public Class ClsInvolucro
         ID = cmd.ExecuteScalar
         Salva(cnn, If(IsDBNull(ID), 1, CInt(ID) + 1))
     End Sub
-    ''' <summary>
-    ''' Esegue le istruzioni CREATE TABLE; una tabella già presente resta com'è
-    ''' </summary>
-    Protected Shared Sub CreaTabelle(cnn As SQLiteConnection, testi As IEnumerable(Of String))
-        For Each testo In testi
-            Try
-                Dim cmd As New SQLiteCommand(testo, cnn)
-                cmd.ExecuteNonQuery()
-            Catch
-            End Try
-        Next
-    End Sub
 #End Region
 
     ''' <summary>

@@ -203,11 +203,10 @@ Public Class ClsMateriale
     ''' lambda = spess / res. Un colore assente, nero o bianco lascia il colore della categoria.
     ''' </summary>
     Friend Sub Leggi(dr As IDataReader)
-        Dim col As HashSet(Of String) = Enumerable.Range(0, dr.FieldCount).Select(Function(i) dr.GetName(i)).ToHashSet
-        Dim num = Function(nome As String) If(col.Contains(nome) AndAlso Not IsDBNull(dr(nome)), CDbl(dr(nome)), 0.0)
+        Dim num = Function(nome As String) ZenvozoClima.Campo(dr, nome, 0)
         Descr = dr("descr").ToString
         cat = dr("cat").ToString
-        If col.Contains("azienda") Then azienda = dr("azienda").ToString
+        If Enumerable.Range(0, dr.FieldCount).Any(Function(i) dr.GetName(i) = "azienda") Then azienda = dr("azienda").ToString
         mSpess = num("spess") : mRes = num("res") : mLambda = num("lambda")
         If mLambda = 0 AndAlso mRes > 0 Then mLambda = mSpess / mRes
         Mu = num("mu") : Rho = num("rho") : C = num("c")

@@ -270,24 +270,19 @@ Public Class ClsPareteIris
     ''' Crea le tabelle pareti e paretiMat; una tabella già presente resta com'è
     ''' </summary>
     Public Overrides Sub CreaTabella(cnn As SQLiteConnection, Optional tabella As String = "")
-        CreaTabelle(cnn, TabellePareti)
+        ZenvozoIO.CreaTabelle(cnn.CreateCommand, TabellePareti)
     End Sub
 
-    Private Shared Sub Par(cmd As IDbCommand, nome As String, valore As Object)
-        Dim p As IDbDataParameter = cmd.CreateParameter
-        p.ParameterName = nome : p.Value = valore
-        cmd.Parameters.Add(p)
-    End Sub
     Private Sub ApriDb(cnn As IDbConnection, tabPar As String, tabMat As String, ID As Integer, x As Integer, s As String)
         Dim cmd As IDbCommand = cnn.CreateCommand
         If s = "" Then
             cmd.CommandText = $"SELECT * FROM {tabPar} WHERE ID=@ID AND IDzona=@IDzona"
-            Par(cmd, "@ID", ID)
+            ZenvozoIO.AggiungiPar(cmd, "@ID", ID)
         Else
             cmd.CommandText = $"SELECT * FROM {tabPar} WHERE descr=@descr AND IDzona=@IDzona"
-            Par(cmd, "@descr", s)
+            ZenvozoIO.AggiungiPar(cmd, "@descr", s)
         End If
-        Par(cmd, "@IDzona", x)
+        ZenvozoIO.AggiungiPar(cmd, "@IDzona", x)
         Using dr = cmd.ExecuteReader
             If Not dr.Read Then Exit Sub
             ID = CInt(dr("ID"))
@@ -297,7 +292,7 @@ Public Class ClsPareteIris
         End Using
         cmd.Parameters.Clear()
         cmd.CommandText = $"SELECT * FROM {tabMat} WHERE ID=@ID AND IDzona=@IDzona ORDER BY n"
-        Par(cmd, "@ID", ID) : Par(cmd, "@IDzona", x)
+        ZenvozoIO.AggiungiPar(cmd, "@ID", ID) : ZenvozoIO.AggiungiPar(cmd, "@IDzona", x)
         materiali.Clear()
         Using dr = cmd.ExecuteReader
             While dr.Read
@@ -311,19 +306,12 @@ Public Class ClsPareteIris
     Private Sub SalvaDb(cnn As IDbConnection, tabPar As String, tabMat As String, ID As Integer, x As Integer)
         CalcU()
         Dim cmd As IDbCommand = cnn.CreateCommand
-        cmd.CommandText = $"INSERT INTO {tabPar} (ID, IDzona, descr, orient, Rse, Rsi, U, spess, area) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)"
-        For Each v In {ID, x, Descr, Orient, mRse, mRsi, mU, mSpess, mArea}
-            Par(cmd, Nothing, v)
-        Next
-        cmd.ExecuteNonQuery()
-        cmd.CommandText = $"INSERT INTO {tabMat} (ID, IDzona, n, cat, descr, lambda, mu, rho, c, spess, res, colR, colG, colB) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
+        ZenvozoIO.Inserisci(cmd, tabPar, {"ID", "IDzona", "descr", "orient", "Rse", "Rsi", "U", "spess", "area"},
+                            {ID, x, Descr, Orient, mRse, mRsi, mU, mSpess, mArea})
         For n As Integer = 1 To materiali.Count
             Dim m As ClsMateriale = materiali(n - 1)
-            cmd.Parameters.Clear()
-            For Each v In {ID, x, n, m.cat, m.Descr, m.Lambda, m.Mu, m.Rho, m.C, m.Spess, m.Res, m.Colore.R, m.Colore.G, m.Colore.B}
-                Par(cmd, Nothing, v)
-            Next
-            cmd.ExecuteNonQuery()
+            ZenvozoIO.Inserisci(cmd, tabMat, {"ID", "IDzona", "n", "cat", "descr", "lambda", "mu", "rho", "c", "spess", "res", "colR", "colG", "colB"},
+                                {ID, x, n, m.cat, m.Descr, m.Lambda, m.Mu, m.Rho, m.C, m.Spess, m.Res, m.Colore.R, m.Colore.G, m.Colore.B})
         Next
     End Sub
 #End Region

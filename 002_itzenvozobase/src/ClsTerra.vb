@@ -140,22 +140,10 @@ Public Class ClsTerra
     End Sub
 
     Private Sub Scrivi(cmd As IDbCommand, ID As Integer, x As Integer)
-        cmd.CommandText = TabSql
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            ' tabella già presente
-        End Try
-        cmd.CommandText = "INSERT INTO terreno (IDponte, x, tipoTerr, lambda, mu, area, perimetro, z, z1) VALUES (@ID, @x, @tipoTerr, @lambda, @mu, @area, @perimetro, @z, @z1)"
-        Dim valori As Object() = {ID, x, TipoTerr, Terra.Lambda, Terra.Mu, Pavimento.Area,
-            If(Muri.Count > 1, Muri(1).P, 0), If(Muri.Count > 0, Muri(0).Z, 0), If(Muri.Count > 1, Muri(1).Z, 0)}
-        Dim nomi As String() = {"@ID", "@x", "@tipoTerr", "@lambda", "@mu", "@area", "@perimetro", "@z", "@z1"}
-        For i As Integer = 0 To nomi.Length - 1
-            Dim p As IDbDataParameter = cmd.CreateParameter
-            p.ParameterName = nomi(i) : p.Value = valori(i)
-            cmd.Parameters.Add(p)
-        Next
-        cmd.ExecuteNonQuery()
+        ZenvozoIO.CreaTabelle(cmd, TabSql)
+        ZenvozoIO.Inserisci(cmd, "terreno", {"IDponte", "x", "tipoTerr", "lambda", "mu", "area", "perimetro", "z", "z1"},
+                            {ID, x, TipoTerr, Terra.Lambda, Terra.Mu, Pavimento.Area,
+                             If(Muri.Count > 1, Muri(1).P, 0), If(Muri.Count > 0, Muri(0).Z, 0), If(Muri.Count > 1, Muri(1).Z, 0)})
     End Sub
 #End Region
 End Class

@@ -31,7 +31,6 @@ Public Class FrmParete
     End Sub
 
     Private Sub Ricalcola()
-        Parete.CalcTot()
         Parete.CalcU()
         TxtU.Text = Parete.U.ToString("0.000")
     End Sub

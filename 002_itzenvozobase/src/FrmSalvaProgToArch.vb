@@ -5,7 +5,7 @@
 ''' </summary>
 Public Class FrmSalvaProgToArch
 
-    Public DR As ZenvozoIO.Salva = CType(-1, ZenvozoIO.Salva)
+    Public DR As ZenvozoIO.Salva = ZenvozoIO.Salva.annulla
 
     Private Sub BtnSi_Click(sender As Object, e As EventArgs) Handles btnSi.Click
         DR = ZenvozoIO.Salva.domanda
@@ -18,7 +18,7 @@ Public Class FrmSalvaProgToArch
     End Sub
 
     Private Sub BtnNo_Click(sender As Object, e As EventArgs) Handles btnNo.Click
-        DR = CType(-1, ZenvozoIO.Salva)
+        DR = ZenvozoIO.Salva.annulla
         Close()
     End Sub
 

@@ -89,7 +89,6 @@ Public Class UcArchMat
             mtrl.bUte = 0
         End If
         mtrl.ID = IDmat
-        mtrl.Colore = ZenvozoGraf.Colore(mtrl.cat)
         Return mtrl
     End Function
 

@@ -104,11 +104,9 @@ Public Module ZenvozoAttiv
     ''' <returns>Giorni rimanenti: 0 o meno a prova scaduta</returns>
     Public Function VerifAttiv(b As Boolean) As Integer
         Dim sFile = Path.Combine(ZenvozoIO.percorsoUte, "zenvozoU.db")
-        Dim bNuovo = Not File.Exists(sFile)
         Using cnn As New SQLiteConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.SQLite, sFile, "")),
               cmd As New SQLiteCommand("SELECT MIN(primoAvvio) FROM attivazione", cnn)
-            cnn.Open()
-            If bNuovo Then ZenvozoIO.EseguiSql(cnn, Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "zenvozoU.sql"))
+            ZenvozoIO.ApriArchivioUte(cnn, sFile)
             Dim v = cmd.ExecuteScalar()
             If v Is Nothing OrElse IsDBNull(v) Then
                 If b Then

@@ -60,9 +60,7 @@ Public Module ZenvozoForm
         cmd.CommandText &= " AND descr LIKE ? ORDER BY ID"
         valori.Add("%" & filtro & "%")
         For Each v In valori
-            Dim p As IDbDataParameter = cmd.CreateParameter
-            p.Value = v
-            cmd.Parameters.Add(p)
+            ZenvozoIO.AggiungiPar(cmd, Nothing, v)
         Next
         Dim dt As New DataTable
         Using rd As IDataReader = cmd.ExecuteReader

@@ -97,20 +97,60 @@ Public Module ZenvozoIO
     End Sub
 
     ''' <summary>
+    ''' Aggiunge al comando il parametro con nome (Nothing per un segnaposto "?") e valore
+    ''' </summary>
+    Friend Sub AggiungiPar(cmd As IDbCommand, nome As String, valore As Object)
+        Dim p As IDbDataParameter = cmd.CreateParameter
+        p.ParameterName = nome : p.Value = valore
+        cmd.Parameters.Add(p)
+    End Sub
+
+    ''' <summary>
+    ''' Esegue con il comando le istruzioni CREATE TABLE; una tabella già presente resta com'è
+    ''' </summary>
+    Friend Sub CreaTabelle(cmd As IDbCommand, ParamArray testi As String())
+        For Each testo In testi
+            cmd.CommandText = testo
+            Try
+                cmd.ExecuteNonQuery()
+            Catch ex As Exception
+                ' tabella già presente
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Inserisce nella tabella una riga con i valori delle colonne, nello stesso ordine
+    ''' </summary>
+    Friend Sub Inserisci(cmd As IDbCommand, tabella As String, colonne As IList(Of String), valori As IList(Of Object))
+        cmd.CommandText = $"INSERT INTO {tabella} ({String.Join(", ", colonne)}) VALUES ({String.Join(", ", colonne.Select(Function(c) "?"))})"
+        cmd.Parameters.Clear()
+        For Each v In valori
+            AggiungiPar(cmd, Nothing, v)
+        Next
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>
+    ''' Apre la connessione all'archivio utente sFile; un archivio nuovo riceve le tabelle di
+    ''' zenvozoU.sql (quelle di ponti, pareti e serramenti si creano al primo salvataggio)
+    ''' </summary>
+    Friend Sub ApriArchivioUte(cnn As SQLiteConnection, sFile As String)
+        Dim bNuovo = Not File.Exists(sFile)
+        cnn.Open()
+        If bNuovo Then EseguiSql(cnn, Path.Combine(percorsoAppl, "DATI", "zenvozoU.sql"))
+    End Sub
+
+    ''' <summary>
     ''' Riapre l'archivio utente della cartella percorsoDb, creandolo vuoto se manca;
     ''' se non si apre la connessione resta chiusa
     ''' </summary>
     Public Sub ApriConnUte()
         If connUte IsNot Nothing Then connUte.Close()
         Dim sFile = Path.Combine(percorsoDb, "zenvozoU.db")
-        Dim bNuovo = Not File.Exists(sFile)
         connUte = New SQLiteConnection(StringaConn(TipoConn.SQLite, sFile, ""))
         Try
-            connUte.Open()
-            If bNuovo Then
-                ' le tabelle di ponti, pareti e serramenti si creano al primo salvataggio
-                EseguiSql(connUte, Path.Combine(percorsoAppl, "DATI", "zenvozoU.sql"))
-            End If
+            ApriArchivioUte(connUte, sFile)
         Catch ex As Exception
             connUte.Close()
             MessageBox.Show($"Impossibile aprire l'archivio utente '{sFile}': {ex.Message}", "Archivio utente", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -3,7 +3,7 @@
 ' System.Data's. It hands the work to SQLite: the file named by the connection string's Data Source
 ' is a SQLite database; Provider and password are accepted and not used. As with OleDb, parameters
 ' bind by position, and the Access "&" joins strings. An Access-style file holds the SQLite database
-' after a 16-byte Access signature, so that, as on Windows, it does not begin with "SQLite": the
+' after a 19-byte Access signature, so that, as on Windows, it does not begin with "SQLite": the
 ' database is worked on in a temporary copy, written back when its last connection closes.
 Imports System.Data.SQLite
 Imports System.Text
