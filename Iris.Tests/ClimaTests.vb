@@ -2,11 +2,6 @@ Imports System.Data.SQLite
 
 Public Class ClimaTests
 
-    Private Shared Function NuovoProg() As Iris.ClsProgIris
-        Iris.modIris.Prog = New Iris.ClsProgIris
-        Return Iris.modIris.Prog
-    End Function
-
     <Fact>
     Public Sub ProgettoConComuneScelto()
         ' provincia e comune scelti come in FrmClimaEst
@@ -25,7 +20,7 @@ Public Class ClimaTests
 
     <Fact>
     Public Sub CondizioniInterneClasse3()
-        Dim prog = NuovoProg()
+        Dim prog = NuovoProgetto(False)
         For m As Integer = 1 To 12
             prog.Clima.Mesi(m) = New ClsClimaMese With {.Te = 20, .Press = 1000}
         Next
@@ -68,7 +63,7 @@ Public Class ClimaTests
 
     <Fact>
     Public Sub CondizioniAlContornoSalvateERilette()
-        NuovoProg()
+        NuovoProgetto(False)
         Dim cli As New ClsClimaPonte With {.IndMese = 1, .Test = -5, .UrEst = 0.9, .Bdefault = 0}
         cli.Bint = {0, 1, 2, -2}
         cli.Temper(2) = 20

@@ -29,14 +29,6 @@ Public Class PontiTests
         Calcolato.Calcola()
     End Function
 
-    ''' <summary> Attende il compito elaborando i messaggi, come il ciclo della finestra principale </summary>
-    Private Shared Sub Attendi(t As Task)
-        While Not t.IsCompleted
-            Application.DoEvents()
-        End While
-        t.GetAwaiter.GetResult()
-    End Sub
-
     <Fact>
     Public Sub CavitaSalvataERiaperta()
         NuovoProgetto()

@@ -25,4 +25,12 @@ Friend Module Programma
         GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {New DataGridViewCellEventArgs(colonna, riga)})
     End Sub
 
+    ''' <summary> Attende il compito elaborando i messaggi, come il ciclo della finestra principale </summary>
+    Friend Sub Attendi(t As Task)
+        While Not t.IsCompleted
+            Application.DoEvents()
+        End While
+        t.GetAwaiter.GetResult()
+    End Sub
+
 End Module

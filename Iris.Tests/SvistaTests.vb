@@ -128,14 +128,6 @@ Public Class SvistaTests
         End Using
     End Sub
 
-    ''' <summary> Il task del programma finito, con la coda dei messaggi che gira come nella finestra </summary>
-    Private Shared Sub Attendi(t As Task)
-        While Not t.IsCompleted
-            Application.DoEvents()
-        End While
-        t.GetAwaiter.GetResult()
-    End Sub
-
     ''' <summary> Progetto salvato e riaperto: la parete resta legata per nome al cassonetto con l'apostrofo </summary>
     <Fact>
     Public Sub CassonettoConApostrofoNelProgetto()
