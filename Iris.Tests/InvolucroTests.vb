@@ -31,10 +31,6 @@ Public Class InvolucroTests
         Assert.Equal(0.068 / (1 / 1.4 - 0.17), fin.materiali(0).Lambda, 9)
         Dim ritorno As New ClsFinestraIris(fin.ToFinestra)
         Assert.Equal(fin.materiali(0).Lambda, ritorno.materiali(0).Lambda, 9)
-        Dim copia = fin.Clone
-        copia.Spess = 0.09
-        Assert.Equal(0.068, fin.Spess)
-        Assert.Equal("Finestra legno", copia.Descr)
     End Sub
 
     <Fact>

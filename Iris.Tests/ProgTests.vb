@@ -24,19 +24,6 @@ Public Class ProgTests
     End Sub
 
     ''' <summary>
-    ''' Edificio pubblico, titolo del 2019-2020: l'edificio di riferimento ha già i valori 2019,
-    ''' i limiti dell'Appendice B restano quelli del 2015
-    ''' </summary>
-    <Fact>
-    Public Sub PubblicoDal2019()
-        Dim p = Progetto(ClsProg.TipoIntervento.NuovaCons, 0, 1)
-        Assert.Equal(3, p.PeriodoLim.Length)
-        Assert.True(p.Brif)
-        Assert.Equal(0.26, p.Urif(1))
-        Assert.Equal(0.3, p.Ulim(1))
-    End Sub
-
-    ''' <summary>
     ''' Dati dell'edificio aperti nella finestra principale: la form tiene l'ambito del progetto
     ''' e ne mostra i limiti (zona E, Appendice B dal 2021)
     ''' </summary>

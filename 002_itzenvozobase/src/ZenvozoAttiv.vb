@@ -11,17 +11,10 @@ Imports System.Text
 Public Module ZenvozoAttiv
 
     ''' <summary>
-    ''' Tipo di attivazione: Demo (periodo di prova) o uno dei tipi di licenza.
+    ''' Tipo di attivazione: Demo (periodo di prova); i numeri da 1 sono i tipi di licenza che FrmSplash distingue.
     ''' </summary>
     Public Enum TipoAttiv
         Demo = 0
-        Singola = 1
-        Rete = 2
-        Annuale = 3
-        Studente = 4
-        Docente = 5
-        Scuola = 6
-        Rivenditore = 7
     End Enum
 
     ''' <summary>

@@ -2,7 +2,6 @@
 ' NotImplementedException: keeps what the code sets and paints enabled series as plain lines.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
-Imports System.Drawing.Drawing2D
 Imports System.Windows.Forms
 
 Namespace System.Windows.Forms.DataVisualization.Charting
@@ -77,7 +76,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                         Dim v = vMin + i * passo
                         etich.Add(New KeyValuePair(Of Double, String)(v, v.ToString(If(String.IsNullOrEmpty(asse.LabelStyle.Format), "0.###", asse.LabelStyle.Format))))
                         If asse.MajorGrid.Enabled AndAlso i > 0 AndAlso v < vMax Then
-                            Using pg = Penna(asse.MajorGrid.LineColor, 1, asse.MajorGrid.LineDashStyle)
+                            Using pg = Penna(asse.MajorGrid.LineColor, 1)
                                 If orizz Then g.DrawLine(pg, Punto(v, y0).X, riq.Top, Punto(v, y0).X, riq.Bottom) Else g.DrawLine(pg, riq.Left, Punto(x0, v).Y, riq.Right, Punto(x0, v).Y)
                             End Using
                         End If
@@ -92,7 +91,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     End If
                 Next
                 For Each sl In asse.StripLines
-                    Using ps = Penna(sl.BorderColor, sl.BorderWidth, sl.BorderDashStyle)
+                    Using ps = Penna(sl.BorderColor, sl.BorderWidth)
                         If orizz Then g.DrawLine(ps, Punto(sl.IntervalOffset, y0).X, riq.Top, Punto(sl.IntervalOffset, y0).X, riq.Bottom) Else g.DrawLine(ps, riq.Left, Punto(x0, sl.IntervalOffset).Y, riq.Right, Punto(x0, sl.IntervalOffset).Y)
                     End Using
                 Next
@@ -106,7 +105,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim stato = g.Save()
             g.IntersectClip(riq)
             For Each s In Series.Where(Function(q) q.Enabled AndAlso q.Points.Count > 1)
-                Using ps = Penna(s.Color, s.BorderWidth, s.BorderDashStyle)
+                Using ps = Penna(s.Color, s.BorderWidth)
                     g.DrawLines(ps, s.Points.Select(Function(p) Punto(p.XValue, p.YValues(0))).ToArray)
                 End Using
             Next
@@ -141,15 +140,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Return New PointF(CSng(riq.Left + (x - x0) / (x1 - x0) * riq.Width), CSng(riq.Bottom - (y - y0) / (y1 - y0) * riq.Height))
         End Function
 
-        Private Shared Function Penna(col As Color, spessore As Integer, stile As ChartDashStyle) As Pen
-            Dim p As New Pen(col, Math.Max(spessore, 1))
-            Select Case stile
-                Case ChartDashStyle.Dash : p.DashStyle = DashStyle.Dash
-                Case ChartDashStyle.DashDot : p.DashStyle = DashStyle.DashDot
-                Case ChartDashStyle.DashDotDot : p.DashStyle = DashStyle.DashDotDot
-                Case ChartDashStyle.Dot : p.DashStyle = DashStyle.Dot
-            End Select
-            Return p
+        Private Shared Function Penna(col As Color, spessore As Integer) As Pen
+            Return New Pen(col, Math.Max(spessore, 1))
         End Function
     End Class
 

@@ -82,7 +82,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     ''' <summary>
-    ''' Series drawn as a line through its points in Color, BorderWidth and BorderDashStyle; a
+    ''' Series drawn as a line through its points in Color and BorderWidth; a
     ''' non-empty Legend puts its name in the legend.
     ''' </summary>
     Public Class Series
@@ -125,11 +125,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Enum
 
     Public Enum ChartDashStyle
-        NotSet
-        Dash
-        DashDot
-        DashDotDot
-        Dot
         Solid
     End Enum
 
