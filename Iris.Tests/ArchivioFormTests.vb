@@ -130,4 +130,66 @@ Public Class ArchivioFormTests
         End Using
     End Sub
 
+    ''' <summary> Mostra la finestra e preme il pulsante, rispondendo col file alla scelta del file </summary>
+    Private Shared Function Premi(frm As Form, pulsante As String, file As String) As List(Of String)
+        frm.MdiParent.Show()
+        frm.Show()
+        Return Messaggi(AddressOf CType(frm.Controls.Find(pulsante, True).Single, Button).PerformClick, file)
+    End Function
+
+    ''' <summary> Strato del formato XML importato: descrizione, famiglia, spessore in mm e conduttività </summary>
+    Private Shared Function StratoXml(descr As String, famiglia As Integer, spess As Integer, lambda As String) As String()
+        Return {"<strato>", $"<descrizione>{descr}</descrizione>", $"<famiglia>{famiglia}</famiglia>", $"<spessore>{spess}</spessore>",
+                $"<conduttivita>{lambda}</conduttivita>", "<massaVol>1600</massaVol>", "<capTerm>1</capTerm>", "<resVapore>10</resVapore>", "</strato>"}
+    End Function
+
+    ''' <summary> Le pareti importate da XML in FrmArch mostrano la loro trasmittanza </summary>
+    <Fact>
+    Public Sub ParetiImportateDaXmlConLaTrasmittanza()
+        NuovoProgetto()
+        Dim percorso = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".xml")
+        File.WriteAllLines(percorso, {"<strutture>", "<struttura>", "<descrizione>Muro in laterizio</descrizione>", "<strati>"}.
+                           Concat(StratoXml("Intonaco", 5, 20, "0.7")).Concat(StratoXml("Laterizio", 3, 300, "0.5")).
+                           Concat({"</strati>", "</struttura>", "</strutture>"}))
+        Using frm As New Iris.FrmArch
+            Assert.Empty(Premi(frm, "BtnXML", percorso))
+            Dim grd = CType(frm.Controls.Find("GrdOpa", True).Single, DataGridView)
+            Assert.Equal("Muro in laterizio", grd(0, 0).Value)
+            ' RT = 0,13 + 0,02/0,7 + 0,3/0,5 + 0,04
+            Assert.Equal(1 / (0.77 + 0.02 / 0.7), CDbl(grd(1, 0).Value), 9)
+        End Using
+    End Sub
+
+    ''' <summary> Il ponte importato da XML in FrmPonti prende il nome del file, senza cartelle né estensione </summary>
+    <Fact>
+    Public Sub PonteImportatoDaXmlColNomeDelFile()
+        NuovoProgetto()
+        Dim nome = "Balcone " & Guid.NewGuid.ToString("N")
+        Dim percorso = Path.Combine(Path.GetTempPath, nome & ".xml")
+        File.WriteAllLines(percorso, {"<Iris>", "<localita></localita>", $"<altitudine>{Iris.modIris.Prog.Clima.Alt}</altitudine>", "<tempEst>-5</tempEst>",
+                                  "<tipo>Ca1</tipo>", "<strutture>", "<struttura>", "<tipo>1</tipo>", "<descrizione>Muro</descrizione>", "<strati>"}.
+                           Concat(StratoXml("Laterizio", 3, 300, "0.5")).Concat({"</strati>", "</struttura>", "</strutture>", "</Iris>"}))
+        Using frm As New Iris.FrmPonti
+            Assert.Empty(Premi(frm, "BtnXML", percorso))
+        End Using
+        Assert.Equal(nome, Iris.modIris.Prog.Ponti.Single.Descr)
+    End Sub
+
+    ''' <summary>
+    ''' Un file di testo scelto come progetto PAN dà il messaggio d'errore di FrmArch, senza aprire
+    ''' FrmImporta, e resta com'è
+    ''' </summary>
+    <Fact>
+    Public Sub FileNonArchivioImportatoComePan()
+        NuovoProgetto()
+        Dim percorso = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".pan")
+        File.WriteAllText(percorso, "Non è un archivio")
+        Using frm As New Iris.FrmArch
+            Dim testo = Premi(frm, "btnProgPan", percorso).Single
+            Assert.StartsWith("Errore durante l'apertura del file", testo)
+        End Using
+        Assert.Empty(Application.OpenForms.OfType(Of FrmImporta))
+        Assert.Equal("Non è un archivio", File.ReadAllText(percorso))
+    End Sub
+
 End Class

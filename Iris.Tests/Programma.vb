@@ -33,4 +33,30 @@ Friend Module Programma
         t.GetAwaiter.GetResult()
     End Sub
 
+    ''' <summary>
+    ''' Testi dei messaggi aperti mentre gira l'azione, chiusi appena mostrati; alla finestra di
+    ''' scelta del file si risponde col file dato
+    ''' </summary>
+    Friend Function Messaggi(azione As Action, Optional file As String = "") As List(Of String)
+        Dim testi As New List(Of String)
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList
+                                       Select Case m.GetType.Name
+                                           Case "MessageBoxForm"
+                                               testi.Add(CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)))
+                                               m.Close()
+                                           Case "DialogForm"
+                                               Dim ctl = m.Controls.Cast(Of Control)
+                                               ctl.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                               ctl.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                       End Select
+                                   Next
+                               End Sub
+            t.Start()
+            azione()
+        End Using
+        Return testi
+    End Function
+
 End Module

@@ -38,22 +38,6 @@ Public Class SvistaTests
         Return CType(frm.Controls.Find(nome, True).Single, TextBox)
     End Function
 
-    ''' <summary> Testi dei messaggi aperti mentre gira l'azione, chiusi appena mostrati </summary>
-    Private Shared Function Messaggi(azione As Action) As List(Of String)
-        Dim testi As New List(Of String)
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
-                                       testi.Add(CStr(m.GetType.GetField("msgbox_text", Privato).GetValue(m)))
-                                       m.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            azione()
-        End Using
-        Return testi
-    End Function
-
     ''' <summary> L'umidità si digita in percento sulla scheda dell'ambiente e si tiene in frazione </summary>
     <Fact>
     Public Sub UmiditaDigitataInPercentoSullAmbiente()

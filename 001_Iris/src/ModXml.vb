@@ -39,10 +39,7 @@ Module ModXml
         Dim Descr As String
         Dim qi As Integer
 
-        Descr = XmlFile.Substring(0, XmlFile.Length - 4)
-        Do While Descr.IndexOf("\") <> -1
-            Descr = Descr.Substring(Descr.IndexOf("\") + 1)
-        Loop
+        Descr = IO.Path.GetFileNameWithoutExtension(XmlFile)
 
         ' These reads must follow the file's order of localita, altitudine, tempEst, tipo and
         ' posizione. A tag asked for too late is never found.

@@ -150,19 +150,17 @@ Public Class ClsPareteIris
         Return m.Res
     End Function
     ''' <summary>
-    ''' Totali della struttura: spessore e resistenza termica totale RT = Rsi + Σ s/λ + Rse (UNI EN
-    ''' ISO 6946)
+    ''' Totali della struttura: spessore, resistenza termica totale RT = Rsi + Σ s/λ + Rse (UNI EN
+    ''' ISO 6946) e trasmittanza U = 1 / RT. Esempio: Rsi 0,13, 0,3 m a 0,5 W/mK e Rse 0,04 danno
+    ''' U = 1/0,77.
     ''' </summary>
     Public Sub CalcTot()
         mSpess = materiali.Sum(Function(m) m.Spess)
         mRes = mRsi + materiali.Sum(Function(m) RStrato(m)) + mRse
+        mU = If(mRes > 0, 1 / mRes, 0)
     End Sub
-    ''' <summary>
-    ''' Trasmittanza U = 1 / RT. Esempio: Rsi 0,13, 0,3 m a 0,5 W/mK e Rse 0,04 danno U = 1/0,77.
-    ''' </summary>
     Public Sub CalcU()
         CalcTot()
-        mU = If(mRes > 0, 1 / mRes, 0)
     End Sub
     ''' <summary>
     ''' Una struttura presente si estende per almeno 1 m e per tre volte il suo spessore (UNI EN ISO

@@ -4,7 +4,8 @@
 ' is a SQLite database; Provider and password are accepted and not used. As with OleDb, parameters
 ' bind by position, and the Access "&" joins strings. An Access-style file holds the SQLite database
 ' after a 19-byte Access signature, so that, as on Windows, it does not begin with "SQLite": the
-' database is worked on in a temporary copy, written back when its last connection closes.
+' database is worked on in a temporary copy, written back when its last connection closes. Any other
+' non-empty file is refused on Open, as the Access engine refuses a file that is no database.
 Imports System.Data.SQLite
 Imports System.Text
 
@@ -63,6 +64,9 @@ Public Class OleDbConnection
                 Dim dati As Byte() = If(IO.File.Exists(mFile), IO.File.ReadAllBytes(mFile), New Byte() {})
                 If dati.Length >= Firma.Length AndAlso dati.Take(Firma.Length).SequenceEqual(Firma) Then
                     dati = dati.Skip(Firma.Length).ToArray
+                ElseIf dati.Length > 0 Then
+                    ' come il motore Access, un file che non è un archivio non si apre
+                    Throw New IO.InvalidDataException($"Formato di database non riconosciuto: '{mFile}'.")
                 End If
                 IO.File.WriteAllBytes(copia.Item1, dati)
             End If
