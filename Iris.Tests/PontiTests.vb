@@ -109,4 +109,32 @@ Public Class PontiTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' "Aggiungi nuovo" due volte con la stessa categoria: FrmNuovoPonte, riusata, ne elenca i
+    ''' modelli anche la seconda volta
+    ''' </summary>
+    <Fact>
+    Public Sub DueModelliDellaStessaCategoria()
+        NuovoProgetto()
+        Dim scelte As New Queue(Of String)({"Caso 1", "Caso 2"})
+        ' FrmNuovoPonte è modale: un timer sceglie la categoria e il modello, o la chiude se l'elenco ne è privo
+        Using f As New Iris.FrmPonti, t As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   Dim n = Application.OpenForms.OfType(Of Iris.FrmNuovoPonte).FirstOrDefault(Function(x) x.Visible)
+                                   If n Is Nothing Then Exit Sub
+                                   Dim cbo = CType(n.Controls.Find("cboCat", True).Single, ComboBox)
+                                   cbo.SelectedIndex = cbo.FindString("SNr")
+                                   Dim voce = CType(n.Controls.Find("lvwPonti", True).Single, ListView).Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = scelte.Peek)
+                                   If voce Is Nothing Then n.Close() Else scelte.Dequeue() : voce.Selected = True
+                               End Sub
+            f.MdiParent.Show()
+            f.Show()
+            t.Start()
+            For i = 1 To 2
+                CType(f.Controls.Find("BtnAgg", True).Single, Button).PerformClick()
+            Next
+        End Using
+        Assert.Equal({"Caso 1", "Caso 2"}, Iris.modIris.Prog.Ponti.Select(Function(p) p.Descr))
+    End Sub
+
 End Class

@@ -5,8 +5,9 @@
 Public Class ValidazioneTests
 
     ''' <summary>
-    ''' Il caso aperto come FrmPonti apre un modello e calcolato; FrmVal, all'attivazione, scrive lo
-    ''' scostamento massimo delle temperature e, per il caso 2, quello del flusso
+    ''' Il caso aperto come FrmPonti apre un modello e calcolato; FrmVal, aperta da "Visualizza
+    ''' validazione" di FrmRis, scrive lo scostamento massimo delle temperature e, per il caso 2,
+    ''' quello del flusso
     ''' </summary>
     <Theory>
     <InlineData("Caso 1")>
@@ -23,11 +24,23 @@ Public Class ValidazioneTests
         Assert.True(pon.bVal)
         pon.Calcola()
 
-        Using frm As New Iris.FrmVal With {.ponte = pon}
-            GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {EventArgs.Empty})
-            Dim err = Function(nome As String) Double.Parse(frm.Controls.Find(nome, True).Single.Text)
-            Assert.InRange(err("lblErr"), 0, 0.099)
-            If descr = "Caso 2" Then Assert.InRange(err("LblErrFlusso"), 0, 0.099)
+        ' FrmVal è modale: un timer ne legge gli scostamenti e la chiude
+        Dim err As New Dictionary(Of String, String)
+        Using f As New Iris.FrmRis With {.ponte = pon}, t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   Dim v = Application.OpenForms.OfType(Of Iris.FrmVal).FirstOrDefault(Function(x) x.Visible)
+                                   If v Is Nothing Then Exit Sub
+                                   For Each nome In {"lblErr", "LblErrFlusso"}
+                                       err(nome) = v.Controls.Find(nome, True).Single.Text
+                                   Next
+                                   v.Close()
+                               End Sub
+            f.MdiParent.Show()
+            f.Show()
+            t.Start()
+            CType(f.Controls.Find("btnVal", True).Single, Button).PerformClick()
         End Using
+        Assert.InRange(Double.Parse(err("lblErr")), 0, 0.099)
+        If descr = "Caso 2" Then Assert.InRange(Double.Parse(err("LblErrFlusso")), 0, 0.099)
     End Sub
 End Class

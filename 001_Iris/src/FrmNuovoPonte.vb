@@ -76,10 +76,10 @@ Public Class FrmNuovoPonte
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, not only the first, so returning to the dialog clears the
-    ''' category and the list.
+    ''' This runs on every load and activation, not only the first, so returning to the dialog
+    ''' clears the category and the list.
     ''' </summary>
-    Private Sub FrmNuovoPonte_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmNuovoPonte_Activated(sender As Object, e As EventArgs) Handles Me.Activated, Me.Load
         cboCat.SelectedIndex = -1
         lvwPonti.Items.Clear()
         lvwPonti.SelectedIndices.Clear()

@@ -9,13 +9,14 @@ Public Class FrmVal
     Dim Tan1(7, 4) As Double
     Dim Tan2(9) As Double
 
-    Private Sub FrmVal_Activated(sender As Object, e As EventArgs) Handles Me.Activated
-        ' Activated can fire repeatedly, so both panels are hidden before the selected case is
-        ' reloaded.
+    Private Sub FrmVal_Activated(sender As Object, e As EventArgs) Handles Me.Activated, Me.Load
+        ' Load and Activated can fire repeatedly (a modal dialog gets no Activated under Mono without
+        ' a window manager, but Load on each opening), so both panels are hidden before the selected
+        ' case is reloaded.
         pnlCaso1.Visible = False
         pnlCaso2.Visible = False
         ' Any Descr other than "Caso 2" shows case 1; ponte must be set before the form is
-        ' activated.
+        ' shown.
         If ponte.Descr = "Caso 2" Then
             pnlCaso2.Visible = True
             Carica2()
