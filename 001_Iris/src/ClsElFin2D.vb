@@ -1068,7 +1068,12 @@ Public Class ClsElFin2D
             End If
             mat(k, k) = CDbl(Math.Sqrt(mat(k, k) - s))
             ' Keeps the form responsive during long solves.
-            My.Application.DoEvents()
+            ' Every 32 rows: under Mono a DoEvents after a repaint of prbCalc waits 15 ms (the bar's
+            ' paint leaves an X event that gives no message), which once per row made the solve
+            ' take minutes.
+            If k Mod 32 = 0 Then
+                My.Application.DoEvents()
+            End If
 
             Try
                 FrmMainIris.prbCalc.Value += 1
@@ -1087,7 +1092,9 @@ Public Class ClsElFin2D
                 If rMsg = DialogResult.Cancel Then Exit Sub
             End If
             tn(k) = CDbl((tn(k) - s) / mat(k, k))
-            My.Application.DoEvents()
+            If k Mod 32 = 0 Then
+                My.Application.DoEvents()
+            End If
             Try
 
                 FrmMainIris.prbCalc.Value += 1
@@ -1106,7 +1113,9 @@ Public Class ClsElFin2D
                 If rmsg = DialogResult.Cancel Then Exit Sub
             End If
             tn(k) = CDbl((tn(k) - s) / mat(k, k))
-            My.Application.DoEvents()
+            If k Mod 32 = 0 Then
+                My.Application.DoEvents()
+            End If
             Try
                 FrmMainIris.prbCalc.Value += 1
             Catch ex As Exception
