@@ -61,19 +61,15 @@ Public Class AttivTests
         Dim giorni = ZenvozoAttiv.VerifAttiv(True)
         Assert.True(giorni <= 0)
 
-        ' FrmPW è modale: un timer ne legge lo stato e la chiude.
+        ' FrmPW è modale: se ne legge lo stato e la si chiude.
         Dim avviato = False
         Dim demo As Boolean? = Nothing
-        Using t As New Timer With {.Interval = 200}
-            AddHandler t.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of FrmPW).FirstOrDefault()
-                                   If f Is Nothing Then Exit Sub
-                                   demo = f.BtnDemo.Enabled
-                                   f.Close()
-                               End Sub
-            t.Start()
-            ZenvozoAttiv.AvviaSoftware(giorni, Sub() avviato = True)
-        End Using
+        Rispondi(Sub() ZenvozoAttiv.AvviaSoftware(giorni, Sub() avviato = True),
+                 Sub(f)
+                     If Not TypeOf f Is FrmPW Then Exit Sub
+                     demo = CType(f, FrmPW).BtnDemo.Enabled
+                     f.Close()
+                 End Sub)
         Assert.False(avviato)
         Assert.Equal(False, demo)
     End Sub

@@ -117,22 +117,22 @@ Public Class PontiTests
     Public Sub DueModelliDellaStessaCategoria()
         NuovoProgetto()
         Dim scelte As New Queue(Of String)({"Caso 1", "Caso 2"})
-        ' FrmNuovoPonte è modale: un timer sceglie la categoria e il modello, o la chiude se l'elenco ne è privo
-        Using f As New Iris.FrmPonti, t As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   Dim n = Application.OpenForms.OfType(Of Iris.FrmNuovoPonte).FirstOrDefault(Function(x) x.Visible)
-                                   If n Is Nothing Then Exit Sub
-                                   Dim cbo = CType(n.Controls.Find("cboCat", True).Single, ComboBox)
-                                   cbo.SelectedIndex = cbo.FindString("SNr")
-                                   Dim voce = CType(n.Controls.Find("lvwPonti", True).Single, ListView).Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = scelte.Peek)
-                                   If voce Is Nothing Then n.Close() Else scelte.Dequeue() : voce.Selected = True
-                               End Sub
+        ' FrmNuovoPonte è modale: vi si sceglie la categoria e il modello, o la si chiude se l'elenco ne è privo
+        Using f As New Iris.FrmPonti
             f.MdiParent.Show()
             f.Show()
-            t.Start()
-            For i = 1 To 2
-                CType(f.Controls.Find("BtnAgg", True).Single, Button).PerformClick()
-            Next
+            Rispondi(Sub()
+                         For i = 1 To 2
+                             CType(f.Controls.Find("BtnAgg", True).Single, Button).PerformClick()
+                         Next
+                     End Sub,
+                     Sub(n)
+                         If Not TypeOf n Is Iris.FrmNuovoPonte Then Exit Sub
+                         Dim cbo = CType(n.Controls.Find("cboCat", True).Single, ComboBox)
+                         cbo.SelectedIndex = cbo.FindString("SNr")
+                         Dim voce = CType(n.Controls.Find("lvwPonti", True).Single, ListView).Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.Text = scelte.Peek)
+                         If voce Is Nothing Then n.Close() Else scelte.Dequeue() : voce.Selected = True
+                     End Sub)
         End Using
         Assert.Equal({"Caso 1", "Caso 2"}, Iris.modIris.Prog.Ponti.Select(Function(p) p.Descr))
     End Sub

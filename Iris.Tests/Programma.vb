@@ -39,24 +39,34 @@ Friend Module Programma
     ''' </summary>
     Friend Function Messaggi(azione As Action, Optional file As String = "") As List(Of String)
         Dim testi As New List(Of String)
+        Rispondi(azione, Sub(m)
+                             Select Case m.GetType.Name
+                                 Case "MessageBoxForm"
+                                     testi.Add(CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)))
+                                     m.Close()
+                                 Case "DialogForm"
+                                     Dim ctl = m.Controls.Cast(Of Control)
+                                     ctl.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                     ctl.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                             End Select
+                         End Sub)
+        Return testi
+    End Function
+
+    ''' <summary>
+    ''' Esegue l'azione; intanto un timer passa alla risposta ogni finestra visibile, così anche le
+    ''' finestre modali che l'azione apre
+    ''' </summary>
+    Friend Sub Rispondi(azione As Action, risposta As Action(Of Form))
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
-                                   For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList
-                                       Select Case m.GetType.Name
-                                           Case "MessageBoxForm"
-                                               testi.Add(CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)))
-                                               m.Close()
-                                           Case "DialogForm"
-                                               Dim ctl = m.Controls.Cast(Of Control)
-                                               ctl.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                               ctl.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
-                                       End Select
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList
+                                       risposta(f)
                                    Next
                                End Sub
             t.Start()
             azione()
         End Using
-        Return testi
-    End Function
+    End Sub
 
 End Module

@@ -64,21 +64,19 @@ Public Class ReportTests
     Public Sub RelazioneDelPonteInPdf()
         Dim pon = PontiTests.Calcolato("Ca", 5)
         Dim file As String = IO.Path.GetTempFileName()
-        Using sel As New Iris.FrmSelRel With {.ponte = pon}, t As New Timer With {.Interval = 50}
-            ' FrmRtfRep si apre modale: salvata e chiusa appena mostrata
-            AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of FrmRtfRep).ToList
-                                       f.SalvaPdf(file)
-                                       f.Close()
-                                   Next
-                               End Sub
+        Using sel As New Iris.FrmSelRel With {.ponte = pon}
             sel.Show()
             CType(sel.Controls.Find("ChkSelL10", True).Single, CheckBox).Checked = False
             For Each nome In {"chkDettaglioPon", "chkGrafTempSup"}
                 CType(sel.Controls.Find(nome, True).Single, CheckBox).Checked = True
             Next
-            t.Start()
-            CType(sel.Controls.Find("btnRel", True).Single, Button).PerformClick()
+            ' FrmRtfRep si apre modale: salvata e chiusa appena mostrata
+            Rispondi(AddressOf CType(sel.Controls.Find("btnRel", True).Single, Button).PerformClick,
+                     Sub(f)
+                         If Not TypeOf f Is FrmRtfRep Then Exit Sub
+                         CType(f, FrmRtfRep).SalvaPdf(file)
+                         f.Close()
+                     End Sub)
         End Using
         Dim testo As String = TestoPdf(file)
         Assert.Contains(pon.PsiInt.ToString("0.000"), testo)

@@ -24,21 +24,19 @@ Public Class ValidazioneTests
         Assert.True(pon.bVal)
         pon.Calcola()
 
-        ' FrmVal è modale: un timer ne legge gli scostamenti e la chiude
+        ' FrmVal è modale: se ne leggono gli scostamenti e la si chiude
         Dim err As New Dictionary(Of String, String)
-        Using f As New Iris.FrmRis With {.ponte = pon}, t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   Dim v = Application.OpenForms.OfType(Of Iris.FrmVal).FirstOrDefault(Function(x) x.Visible)
-                                   If v Is Nothing Then Exit Sub
-                                   For Each nome In {"lblErr", "LblErrFlusso"}
-                                       err(nome) = v.Controls.Find(nome, True).Single.Text
-                                   Next
-                                   v.Close()
-                               End Sub
+        Using f As New Iris.FrmRis With {.ponte = pon}
             f.MdiParent.Show()
             f.Show()
-            t.Start()
-            CType(f.Controls.Find("btnVal", True).Single, Button).PerformClick()
+            Rispondi(AddressOf CType(f.Controls.Find("btnVal", True).Single, Button).PerformClick,
+                     Sub(v)
+                         If Not TypeOf v Is Iris.FrmVal Then Exit Sub
+                         For Each nome In {"lblErr", "LblErrFlusso"}
+                             err(nome) = v.Controls.Find(nome, True).Single.Text
+                         Next
+                         v.Close()
+                     End Sub)
         End Using
         Assert.InRange(Double.Parse(err("lblErr")), 0, 0.099)
         If descr = "Caso 2" Then Assert.InRange(Double.Parse(err("LblErrFlusso")), 0, 0.099)
