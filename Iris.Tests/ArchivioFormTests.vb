@@ -167,7 +167,7 @@ Public Class ArchivioFormTests
         Dim nome = "Balcone " & Guid.NewGuid.ToString("N")
         Dim percorso = Path.Combine(Path.GetTempPath, nome & ".xml")
         File.WriteAllLines(percorso, {"<Iris>", "<localita></localita>", $"<altitudine>{Iris.modIris.Prog.Clima.Alt}</altitudine>", "<tempEst>-5</tempEst>",
-                                  "<tipo>Ca1</tipo>", "<strutture>", "<struttura>", "<tipo>1</tipo>", "<descrizione>Muro</descrizione>", "<strati>"}.
+                                  "<tipo>A1</tipo>", "<strutture>", "<struttura>", "<tipo>1</tipo>", "<descrizione>Muro</descrizione>", "<strati>"}.
                            Concat(StratoXml("Laterizio", 3, 300, "0.5")).Concat({"</strati>", "</struttura>", "</strutture>", "</Iris>"}))
         Using frm As New Iris.FrmPonti
             Assert.Empty(Premi(frm, "BtnXML", percorso))

@@ -34,7 +34,7 @@ Public Module modIris
     ''' </summary>
     Public Function NuovoPonte(cat As String, bsb As Byte) As ClsPonte
         Select Case cat
-            Case "Aa", "Ab", "GF", "GWa"
+            Case "A", "Aa", "Ab", "GF", "GWa"
                 Return New ClsPonteA(cat)
             Case "B", "IF", "NF", "SF", "BW", "Bw", "BW1", "BW2"
                 Return New ClsPonteB(cat)

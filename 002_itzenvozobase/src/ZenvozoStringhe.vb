@@ -21,6 +21,7 @@ Public Module ZenvozoStringhe
     ''' tipo di ponte e zona climatica, quindi ogni categoria ha tipo 0: nessun valore limite.
     ''' </summary>
     Public categoriePonti As New Dictionary(Of String, Tuple(Of String, Integer)) From {
+        {"A", Tuple.Create("Nodi a croce", 0)},
         {"Aa", Tuple.Create("Nodi a croce (sez. vert.)", 0)},
         {"Ab", Tuple.Create("Nodi a croce (sez. orizz.)", 0)},
         {"B", Tuple.Create("Balconi", 0)},
