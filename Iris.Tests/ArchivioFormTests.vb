@@ -160,7 +160,7 @@ Public Class ArchivioFormTests
         End Using
     End Sub
 
-    ''' <summary> Il ponte importato da XML in FrmPonti prende il nome del file, senza cartelle né estensione </summary>
+    ''' <summary> Il ponte importato da XML in FrmPonti prende il nome del file, senza cartelle né estensione, e la sua struttura, aggiunta ai componenti, la sua trasmittanza </summary>
     <Fact>
     Public Sub PonteImportatoDaXmlColNomeDelFile()
         NuovoProgetto()
@@ -173,6 +173,7 @@ Public Class ArchivioFormTests
             Assert.Empty(Premi(frm, "BtnXML", percorso))
         End Using
         Assert.Equal(nome, Iris.modIris.Prog.Ponti.Single.Descr)
+        Assert.Equal(1 / (0.13 + 0.6 + 0.04), Iris.modIris.Prog.ParProg.Single.U, 3)
     End Sub
 
     ''' <summary>

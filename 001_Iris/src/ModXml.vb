@@ -185,6 +185,7 @@ Module ModXml
                     Case 4
                         po.SelStrutt(stru, 0, 2, 0)
                 End Select
+                stru.CalcTot()
             End If
 
 
