@@ -160,7 +160,7 @@ Public Class ArchivioFormTests
         End Using
     End Sub
 
-    ''' <summary> Il ponte importato da XML in FrmPonti prende il nome del file, senza cartelle né estensione, e la sua struttura, aggiunta ai componenti, la sua trasmittanza </summary>
+    ''' <summary> Il ponte importato da XML in FrmPonti prende il nome del file, senza cartelle né estensione, e la sua struttura, aggiunta ai componenti, ha la sua trasmittanza </summary>
     <Fact>
     Public Sub PonteImportatoDaXmlColNomeDelFile()
         NuovoProgetto()
