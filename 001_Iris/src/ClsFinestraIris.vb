@@ -120,7 +120,7 @@ Public Class ClsFinestraIris
         Try
             dr = cmd.ExecuteReader()
         Catch ex As Exception
-            Exit Sub
+            Throw
         End Try
         If dr.HasRows Then
             dr.Read()
@@ -153,7 +153,7 @@ Public Class ClsFinestraIris
                 cmd.CommandText = cmd.CommandText.Replace("ID", "IDfin")
                 dr = cmd.ExecuteReader()
             Catch
-                Exit Sub
+                Throw
             End Try
         End Try
         If dr.HasRows Then
@@ -205,6 +205,7 @@ Public Class ClsFinestraIris
         Dim prm As OleDbParameterCollection
         'Apro transazione
         tran = cnn.BeginTransaction()
+        Try
         'CREO IL COMANDO
         cmd = New OleDbCommand("", cnn)
         cmd.Transaction = tran
@@ -222,6 +223,12 @@ Public Class ClsFinestraIris
             .ExecuteNonQuery()
         End With
         tran.Commit()
+        Catch
+            tran.Rollback()
+            Throw
+        Finally
+            tran.Dispose()
+        End Try
     End Sub
 #End Region
 
