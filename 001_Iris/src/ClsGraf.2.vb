@@ -218,6 +218,7 @@ Public MustInherit Class ClsGraf
         ' DisegnaBordi, so each A/B letter gets the colour of its edge.
         For i As Integer = 0 To 3
             If mPonte.cli.Bint(i) >= 0 Then
+                br.Dispose()
                 br = New SolidBrush(DefCol(mPonte.cli.Bint(i), nR, nG, nB))
                 Dim Index As Integer
 
@@ -239,6 +240,7 @@ Public MustInherit Class ClsGraf
                 g.DrawString("B", fnt, br, x, y)
             End If
         Next
+        br.Dispose() : fnt.Dispose()
     End Sub
     ''' <summary>
     ''' indX 0 and N+1 select the blocks left and right of the lower-wall layers, and 1..N select
@@ -277,10 +279,12 @@ Public MustInherit Class ClsGraf
                     y1 = ny(0) : y2 = y0
             End Select
             ' Alpha 50 keeps the highlighted layer visible underneath.
-            Dim br As New SolidBrush(Color.FromArgb(50, Color.LightSkyBlue))
-            g.FillRectangle(br, x1, y1, x2 - x1, y2 - y1)
-            g.DrawRectangle(New Pen(Color.Blue, 2.5), x1, y1, x2 - x1, y2 - y1)
+            Using br As New SolidBrush(Color.FromArgb(50, Color.LightSkyBlue)), pn As New Pen(Color.Blue, 2.5)
+                g.FillRectangle(br, x1, y1, x2 - x1, y2 - y1)
+                g.DrawRectangle(pn, x1, y1, x2 - x1, y2 - y1)
+            End Using
         End With
+        g.Dispose()
 
     End Sub
     ''' <summary>Valore minimo eell'insieme di valori del grafomaterticale</summary>
@@ -372,12 +376,14 @@ Public MustInherit Class ClsGraf
             For i As Integer = 0 To 3
                 If mPonte.cli.Bint(i) >= 0 Then
                     Index = AmbIni(i)
+                    pen.Dispose()
                     pen = New Pen(DefCol(mPonte.cli.Bint(i), nR, nG, nB), 2)
                     SeguiBordo(sxIni(Index), syIni(Index), g, 0, pen)
                 End If
             Next
         End If
         ScriviAB(g)
+        pen.Dispose()
 
     End Sub
     ''' <summary>
@@ -778,10 +784,11 @@ Public MustInherit Class ClsGraf
                 If mValMax < mPonte.Cavita(i).T Then mValMax = mPonte.Cavita(i).T
                 If mValMin > mPonte.Cavita(i).T Then mValMin = mPonte.Cavita(i).T
             Next
-            ' Equal extremes are widened to 50 % and 150 %, so 20 and 20 give 10 to 30. If all
-            ' values are zero the range stays 0 to 0, and ColPonte then paints everything white.
+            ' Equal extremes are widened by half their size each way, so 20 and 20 give 10 to 30
+            ' and -4 and -4 give -6 to -2. If all values are zero the range stays 0 to 0, and
+            ' ColPonte then paints everything white.
             If mValMax = mValMin Then
-                mValMin = 0.5 * mValMin : mValMax = 1.5 * mValMax
+                mValMin = mValMin - 0.5 * Math.Abs(mValMin) : mValMax = mValMax + 0.5 * Math.Abs(mValMax)
             End If
             mPonte.defTMax = mValMax : mPonte.defTmin = mValMin
             mPonte.TMaxScala = mValMax : mPonte.TMinScala = mValMin
@@ -796,7 +803,7 @@ Public MustInherit Class ClsGraf
                 y = y0 - j + 1
                 ' This repeats the shifts of CoordGrafToFis inline, so the two must be changed
                 ' together.
-                tem = j / mScala
+                tem = (j - 1) / mScala
                 If (mPonte.cli.Bint(mPonte.nAmb(0) - 1) = -2) Or (mPonte.cli.Bint(mPonte.nAmb(1) - 1) = -2) Then
                     tem = tem + mPonte.ParInf.Lungh - LarghGF
                 End If
@@ -934,6 +941,7 @@ Public MustInherit Class ClsGraf
                     Catch ex As Exception
                         ' Any error in the colour pass ends the call, leaving the image without
                         ' overlays.
+                        If g IsNot Nothing Then g.Dispose()
                         Exit Sub
                     End Try
                 End If
@@ -954,6 +962,7 @@ Public MustInherit Class ClsGraf
                 DisegnaPonteMat(dimX, dimY, 0, g)
             Case 2
                 DisegnaLineeFlusso(g)
+                If g IsNot Nothing Then g.Dispose()
             Case 3, 4
                 DisegnaPonteMat(dimX, dimY, 0, g)
         End Select
@@ -1075,8 +1084,9 @@ Public MustInherit Class ClsGraf
     ''' Colour points use size 1 and isoline points size 2, drawn one pixel up and left of (x, y).
     ''' </summary>
     Private Sub DisegnaPunto(g As Graphics, x As Single, y As Single, spess As Integer, c As Color)
-        Dim br As New SolidBrush(c)
-        g.FillRectangle(br, x - 1, y - 1, spess, spess)
+        Using br As New SolidBrush(c)
+            g.FillRectangle(br, x - 1, y - 1, spess, spess)
+        End Using
     End Sub
     ''' <summary>
     ''' Only bCol 1 and 4 fill with the material colour. Other modes draw outlines only and skip
@@ -1243,13 +1253,13 @@ Public MustInherit Class ClsGraf
             ' Selection colours copy the cell colours, so selecting a row does not change its
             ' look.
             grd.Rows(i).Cells(0).Style.SelectionBackColor = grd.Rows(i).Cells(0).Style.BackColor
-            grd.Rows(i).Cells(0).Style.SelectionForeColor = grd.Rows(i).Cells(0).Style.ForeColor
             ' Text is white on dark backgrounds (red channel below 128) and black otherwise.
             If grd.Rows(i).Cells(0).Style.BackColor.R < 128 Then
                 grd.Rows(i).Cells(0).Style.ForeColor = Color.White
             Else
                 grd.Rows(i).Cells(0).Style.ForeColor = Color.Black
             End If
+            grd.Rows(i).Cells(0).Style.SelectionForeColor = grd.Rows(i).Cells(0).Style.ForeColor
         Next
         ' Clearing the current cell removes the selection highlight.
         grd.CurrentCell = Nothing
@@ -1266,7 +1276,10 @@ Public MustInherit Class ClsGraf
         g.FillRectangle(hb, 0, 0, 50, 20)
         g.DrawString(CInt(Index / 10).ToString, font, brT, 18, 4)
         g.Dispose()
-        Return bmt.Clone
+        hb.Dispose() : brT.Dispose() : font.Dispose()
+        Dim res As Image = CType(bmt.Clone, Image)
+        bmt.Dispose()
+        Return res
     End Function
 
     ''' <summary>
