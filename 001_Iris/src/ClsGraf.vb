@@ -383,6 +383,7 @@ Public MustInherit Class ClsGraf
 
 
                 If mPonte.cli.Bint(i) >= 0 Then
+                    b.Dispose()
                     b = New SolidBrush(DefCol(mPonte.cli.Bint(i), v1, v2, v3))
                     'Scrive il nome del punto A
                     indice = AmbIni(i)
@@ -1140,8 +1141,8 @@ Public MustInherit Class ClsGraf
                 ' A flat range is widened to 50 %..150 %, so 20 gives 10..30. A flat range at 0
                 ' stays 0..0, and ColPonte then paints everything white.
                 If mValMax = mValMin Then
-                    mValMin = mValMin * 0.5
-                    mValMax = mValMax * 1.5
+                    mValMin = mValMin - Math.Abs(mValMin) * 0.5
+                    mValMax = mValMax + Math.Abs(mValMax) * 0.5
                 End If
                 mPonte.defTMax = mValMax
                 mPonte.defTmin = mValMin
@@ -1158,7 +1159,7 @@ Public MustInherit Class ClsGraf
                 ' hPix.
                 For j = 1 To hPix 'Righe
                     y = y0 - j + 1
-                    py = j / mScala
+                    py = (j - 1) / mScala
                     ' The same fictitious-width shifts as in CoordGrafToFis keep px and py matched
                     ' to the tested pixel.
                     If (mPonte.cli.Bint(mPonte.nAmb(0) - 1) = -2) _
@@ -1830,12 +1831,12 @@ Public MustInherit Class ClsGraf
             ' Selection colours copy the normal ones so a selected cell keeps its legend colour.
             ' Text turns white where the red component is below 128.
             grd.Rows(i).Cells(0).Style.SelectionBackColor = grd.Rows(i).Cells(0).Style.BackColor
-            grd.Rows(i).Cells(0).Style.SelectionForeColor = grd.Rows(i).Cells(0).Style.ForeColor
             If grd.Rows(i).Cells(0).Style.BackColor.R < 128 Then
                 grd.Rows(i).Cells(0).Style.ForeColor = Color.White
             Else
                 grd.Rows(i).Cells(0).Style.ForeColor = Color.Black
             End If
+            grd.Rows(i).Cells(0).Style.SelectionForeColor = grd.Rows(i).Cells(0).Style.ForeColor
         Next
         ' Clearing CurrentCell removes the default highlight on the first cell.
         grd.CurrentCell = Nothing
@@ -1861,7 +1862,8 @@ Public MustInherit Class ClsGraf
         End Using
         g.Dispose()
         '
-        Return CType(bit.Clone, Image)
+        GrafCav = CType(bit.Clone, Image)
+        bit.Dispose()
     End Function
 
     ''' <summary>
