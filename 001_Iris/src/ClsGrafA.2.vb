@@ -52,6 +52,7 @@ Public Class ClsGrafA : Inherits ClsGraf
             ' The label is the space index plus 1, so the spaces show as 1 to 4.
             g.DrawString((AMB + 1).ToString, Sfont, colore, x, y)
         Next
+        Sfont.Dispose()
     End Sub
 
     Protected Overrides Sub DisegnaEstInt(ByRef g As Graphics)
@@ -146,6 +147,9 @@ Public Class ClsGrafA : Inherits ClsGraf
         g.DrawLine(pen, sxFin(0), y0, sxIni(1), y0)
         g.DrawLine(pen, x0 + wPix, syIni(2), x0 + wPix, syFin(1))
         g.DrawLine(pen, sxIni(3), y0 - hPix, sxFin(2), y0 - hPix)
+        pen.Dispose()
+        penRe.Dispose()
+        penBl.Dispose()
     End Sub
 
     Protected Overrides Sub DisegnaTerreno(ByRef g As Graphics)
@@ -168,6 +172,7 @@ Public Class ClsGrafA : Inherits ClsGraf
                 End Select
                 g.FillRectangle(b, x, y, w, h)
             End If
+            b.Dispose()
         Next
 
     End Sub
