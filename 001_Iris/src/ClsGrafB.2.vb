@@ -76,6 +76,9 @@ Public Class ClsGrafB : Inherits ClsGraf
         g.DrawLine(OrangePen, sxIni(3), syIni(3), sxFin(2), syFin(2))
         g.DrawLine(OrangePen, sxFin(1), syFin(1), sxIni(2), syIni(2))
         g.DrawLine(OrangePen, sxFin(0), syFin(0), sxIni(1), syIni(1))
+        OrangePen.Dispose()
+        RedPen.Dispose()
+        BluePen.Dispose()
     End Sub
     ''' <summary>
     ''' The label colour follows Bint: 0 blue, 1 green, 2 red, -2 brown, any other value black.
@@ -113,6 +116,7 @@ Public Class ClsGrafB : Inherits ClsGraf
             End Select
             g.DrawString((n + 1).ToString, MyFont, MyBrush, xp, yp)
         Next
+        MyFont.Dispose()
     End Sub
     Sub New(ByRef po As ClsPonte)
         MyBase.New(po)
@@ -147,6 +151,7 @@ Public Class ClsGrafB : Inherits ClsGraf
                 End Select
                 g.FillRectangle(Pennello, x0, y0, x1, y1)
             End If
+            Pennello.Dispose()
         Next
     End Sub
     Protected Overrides Sub ScriviNumStrutt(ByRef g As Graphics)
@@ -184,5 +189,6 @@ Public Class ClsGrafB : Inherits ClsGraf
             yp = y0 - hPix - 30
             g.DrawString(n.ToString, MyFont, MyBrush, xp, yp)
         End If
+        MyFont.Dispose()
     End Sub
 End Class
