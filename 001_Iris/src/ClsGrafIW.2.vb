@@ -56,6 +56,9 @@ Public Class ClsGrafIW : Inherits ClsGraf
         g.DrawLine(OrangePen, sxFin(3), syFin(3), sxIni(0), syIni(0))
         g.DrawLine(OrangePen, sxFin(0), syFin(0), sxIni(1), syIni(1))
         g.DrawLine(OrangePen, sxIni(2), syIni(2), sxFin(1), syFin(1))
+        RedPen.Dispose()
+        BluePen.Dispose()
+        OrangePen.Dispose()
     End Sub
     Protected Overrides Sub ScriviNumAmb(ByRef g As Graphics, ByVal AltFont As Integer)
         Dim MyFont As New System.Drawing.Font("Microsoft sans serif", AltFont, FontStyle.Bold)
@@ -89,6 +92,7 @@ Public Class ClsGrafIW : Inherits ClsGraf
             End Select
             g.DrawString((n + 1).ToString, MyFont, MyBrush, xp, yp)
         Next
+        MyFont.Dispose()
     End Sub
     Sub New(ByRef po As ClsPonte)
         MyBase.New(po)
@@ -121,6 +125,7 @@ Public Class ClsGrafIW : Inherits ClsGraf
                 End Select
                 g.FillRectangle(Pennello, x0, y0, x1, y1)
             End If
+            Pennello.Dispose()
         Next
     End Sub
     Protected Overrides Sub ScriviNumStrutt(ByRef g As Graphics)
@@ -159,5 +164,6 @@ Public Class ClsGrafIW : Inherits ClsGraf
                 g.DrawString(n.ToString, MyFont, MyBrush, xp, yp)
             End If
         End If
+        MyFont.Dispose()
     End Sub
 End Class
