@@ -27,6 +27,7 @@ Public Class ClsGrafP : Inherits ClsGraf
         MyPen.Color = Color.Orange
         g.DrawLine(MyPen, sxIni(0), syIni(0), sxFin(3), syFin(3))
         g.DrawLine(MyPen, sxFin(1), syFin(1), sxIni(2), syIni(2))
+        MyPen.Dispose()
     End Sub
     Protected Overrides Sub ScriviNumAmb(ByRef g As Graphics, ByVal AltFont As Integer)
         Dim MyFont As New System.Drawing.Font("Microsoft sans serif", AltFont, FontStyle.Bold)
@@ -56,6 +57,7 @@ Public Class ClsGrafP : Inherits ClsGraf
                 MyBrush = Brushes.Red
         End Select
         g.DrawString("2", MyFont, MyBrush, xp, yp)
+        MyFont.Dispose()
     End Sub
     Sub New(ByRef po As ClsPonte)
         MyBase.New(po)
