@@ -29,6 +29,9 @@ Public Class ClsGrafPP : Inherits ClsGraf
         ' Orange is drawn after the coloured lines so it stays on top.
         g.DrawLine(OrangePen, sxIni(3), syIni(3), sxFin(2), syFin(2))
         g.DrawLine(OrangePen, sxIni(2), syIni(2), sxFin(1), syFin(1))
+        OrangePen.Dispose()
+        RedPen.Dispose()
+        BluePen.Dispose()
     End Sub
     Protected Overrides Sub ScriviNumAmb(ByRef g As Graphics, ByVal AltFont As Integer)
         Dim MyFont As New System.Drawing.Font("Microsoft sans serif", AltFont, FontStyle.Bold)
@@ -58,6 +61,7 @@ Public Class ClsGrafPP : Inherits ClsGraf
             End Select
             g.DrawString((n + 1).ToString, MyFont, MyBrush, xp, yp)
         Next
+        MyFont.Dispose()
     End Sub
     Sub New(ByRef po As ClsPonte)
         MyBase.New(po)
