@@ -22,6 +22,7 @@ Public Class ClsGrafPP : Inherits ClsGraf
                 ' Pipe lines are drawn last, on top of both edges.
                 g.DrawLine(pTub, sxIni(3), syIni(3), sxFin(2), syFin(2))
                 g.DrawLine(pTub, sxIni(2), syIni(2), sxFin(1), syFin(1))
+                pTub.Dispose()
                 pax.Dispose()
             End Using
         End Using
