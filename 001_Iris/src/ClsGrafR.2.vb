@@ -44,6 +44,9 @@ Public Class ClsGrafR : Inherits ClsGraf
         ' Orange is drawn after the coloured boundaries so it lies on top.
         g.DrawLine(OrangePen, sxFin(0), syFin(0), sxIni(1), syIni(1))
         g.DrawLine(OrangePen, sxIni(2), syIni(2), sxFin(1), syFin(1))
+        OrangePen.Dispose()
+        RedPen.Dispose()
+        BluePen.Dispose()
 
     End Sub
     Protected Overrides Sub ScriviNumAmb(ByRef g As Graphics, ByVal AltFont As Integer)
@@ -80,6 +83,7 @@ Public Class ClsGrafR : Inherits ClsGraf
                 MyBrush = Brushes.Red
         End Select
         g.DrawString("2", MyFont, MyBrush, xp, yp)
+        MyFont.Dispose()
     End Sub
     Sub New(ByRef po As ClsPonte)
         MyBase.New(po)
