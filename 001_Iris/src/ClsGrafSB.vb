@@ -33,6 +33,7 @@ Public Class ClsGrafSB
         pen.Color = Color.Orange
         g.DrawLine(pen, sxFin(0), syFin(0), sxIni(1), syIni(1))
         g.DrawLine(pen, sxIni(3), syIni(3), sxFin(2), syFin(2))
+        pen.Dispose()
 
     End Sub
 
@@ -62,6 +63,7 @@ Public Class ClsGrafSB
             Case 2 : b = Brushes.Red
         End Select
         g.DrawString("2", f, b, Px, Py)
+        f.Dispose()
 
     End Sub
     Public Sub New(po As ClsPonte)
@@ -231,6 +233,7 @@ Public Class ClsGrafSB
             Py = y0 - hPix - 30
             g.DrawString(ct.ToString, f, b, Px, Py)
         End If
+        f.Dispose()
 
     End Sub
     Protected Overrides Function AmbIni(Index As Integer) As Integer
