@@ -53,6 +53,7 @@ Public Class ClsGrafSN
             g.DrawLine(pen, sxFin(1), syFin(1), sxIni(2), syIni(2))
 
         End If
+        pen.Dispose()
 
 
     End Sub
@@ -84,6 +85,7 @@ Public Class ClsGrafSN
             Case 2 : b = Brushes.Red
         End Select
         g.DrawString("2", f, b, Px, Py)
+        f.Dispose()
 
     End Sub
 
