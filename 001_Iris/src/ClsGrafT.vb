@@ -43,6 +43,7 @@ Public Class ClsGrafT
             End Select
             g.DrawString((cont + 1).ToString, f, b, Px, Py)
         Next
+        f.Dispose()
 
     End Sub
 
@@ -103,6 +104,9 @@ Public Class ClsGrafT
         g.DrawLine(penO, sxIni(0), syIni(0), sxFin(3), syFin(3))
         g.DrawLine(penO, sxIni(2), syIni(2), sxFin(1), syFin(1))
         g.DrawLine(penO, sxIni(3), syIni(3), sxFin(2), syFin(2))
+        penR.Dispose()
+        penB.Dispose()
+        penO.Dispose()
     End Sub
 
     Protected Overrides Sub DisegnaTerreno(ByRef g As Graphics)
@@ -134,6 +138,7 @@ Public Class ClsGrafT
                 End Select
                 g.FillRectangle(b, px, py, l, h)
             End If
+            b.Dispose()
 
         Next
 
@@ -164,6 +169,7 @@ Public Class ClsGrafT
             Py = y0 - hPix - 30
             g.DrawString(ct.ToString, f, b, Px, Py)
         End If
+        f.Dispose()
     End Sub
     Protected Overrides Function AmbIni(Index As Integer) As Integer
         AmbIni = Index
