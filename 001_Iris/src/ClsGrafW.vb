@@ -32,6 +32,7 @@ Public Class ClsGrafW
         ' py from label 1 is reused so both labels line up.
         px = x0 + wPix + 2 * f.Size
         g.DrawString("2", f, b, px, py)
+        f.Dispose()
 
     End Sub
 
@@ -85,6 +86,7 @@ Public Class ClsGrafW
 
         g.DrawLine(pen, sxFin(0), syFin(0), sxIni(1), syIni(1))
         g.DrawLine(pen, sxIni(3), syIni(3), sxFin(2), syFin(2))
+        pen.Dispose()
 
     End Sub
 
