@@ -137,4 +137,17 @@ Public Class PontiTests
         Assert.Equal({"Caso 1", "Caso 2"}, Iris.modIris.Prog.Ponti.Select(Function(p) p.Descr))
     End Sub
 
+    ''' <summary> Una riga inserita in cima al nodo, come per lo strato vuoto aggiunto sotto una parete, ha tante celle quante le altre </summary>
+    <Fact>
+    Public Sub RigaInCimaAlNodo()
+        NuovoProgetto()
+        Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
+            cnn.Open()
+            Dim nodo = Modello(cnn, "R", 15).nodo
+            Dim n = nodo.N
+            nodo.InsRiga(0, 0)
+            Assert.All(nodo.mat, Sub(riga) Assert.Equal(n, riga.Count))
+        End Using
+    End Sub
+
 End Class

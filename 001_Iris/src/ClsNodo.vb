@@ -97,15 +97,16 @@ Public Class ClsNodo
 		End Set
 	End Property
 	Public Sub InsRiga(ByVal Index As Integer, ByVal Bfill As Byte)
+		Dim nCol As Integer = If(mat.Count > 0, mat(0).Count, 0)
 		' An index past the end appends the row instead.
 		If Index >= mat.Count Then Index = mat.Count : mat.Add(New List(Of ClsMateriale)) Else mat.Insert(Index, New List(Of ClsMateriale))
-		' Bfill=1 copies the row above; at index 0 the row is empty.
+		' Bfill=1 copies the row above; at index 0 the row gets new materials.
 		If Index > 0 AndAlso Bfill = 1 Then
-			For i As Integer = 0 To mat(0).Count - 1
+			For i As Integer = 0 To nCol - 1
 				mat(Index).Add(mat(Index - 1)(i).Clone)
 			Next
 		Else
-			For i As Integer = 0 To mat(0).Count - 1
+			For i As Integer = 0 To nCol - 1
 				mat(Index).Add(New ClsMateriale)
 			Next
 		End If
