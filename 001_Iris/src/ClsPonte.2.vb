@@ -20,7 +20,7 @@ Partial Public MustInherit Class ClsPonte
 				tot = sp(i)
 			End While
 			i += 1 : j += 1
-			If j = par.materiali.Count Or i = sp.Length Then Exit While
+			If j = par.materiali.Count Or i >= sp.Length Then Exit While
 			tot = sp(i) : sm += par.materiali(j).Spess
 		End While
 		' The node is never shrunk; M or N is only raised to the interval count.
@@ -80,8 +80,9 @@ Partial Public MustInherit Class ClsPonte
 			Exit Sub
 		End Try
 		If rs.HasRows Then
-			rs.Read() : Apri(rs) : rs.Close()
+			rs.Read() : Apri(rs)
 		End If
+		rs.Close()
 
 		cli.ApriCondCont(cnn, ID) : DefRs()
 		' A wall of zero length takes its layers from its counterpart instead of its own records.
@@ -159,8 +160,9 @@ Partial Public MustInherit Class ClsPonte
 				If nAdd > 0 Then rs.Close() : ApriV5(cnn, ID) : Exit Sub
 			Catch ex As Exception
 			End Try
-			Apri(rs) : rs.Close()
+			Apri(rs)
 		End If
+		rs.Close()
 		cli.ApriCondCont(cnn, ID) : DefRs()
 		If mParInf.Lungh > 0 Or mParSup.Lungh = 0 Then ApriMat(cnn, "par", ID)
 		If mSolDx.Lungh > 0 Or mSolSx.Lungh = 0 Then ApriMat(cnn, "sol", ID)
@@ -236,8 +238,8 @@ Partial Public MustInherit Class ClsPonte
 			Catch ex As Exception
 
 			End Try
-			rs.Close()
 		End If
+		rs.Close()
 		DefRs()
 		ApriMat(cnn, "par", ID) : ApriMat(cnn, "sol", ID)
 		ApriMat(cnn, "par2", ID) : ApriMat(cnn, "sol2", ID)
