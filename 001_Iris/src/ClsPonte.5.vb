@@ -171,9 +171,10 @@ Partial Public MustInherit Class ClsPonte
         ' Integer condition: the loop continues for any nonzero nNulli.
         While nNulli
             iret = SetLamNodo()
-            ' A pass with no change means the labels are stable; this path returns without calling
-            ' ElimCavNulle.
+            ' A pass with no change means the labels are stable; this path drops unused cavities
+            ' and returns.
             If iret = 0 Then
+                If Cavita.Any Then ElimCavNulle()
                 For i = 0 To Math.Min(Cavita.Count - 1, cVecchia.GetLength(0) - 1)
                     Cavita(i).Rs = cVecchia(i, 0)
                     Cavita(i).T = cVecchia(i, 1)
