@@ -197,8 +197,8 @@ Partial Public MustInherit Class ClsPonte
             rig(0).AddParagraph("Trasmittanza lineare esterna [W/mK]")
             rig(1).AddParagraph(FlEst1.Psi.ToString("0.000"))
             rig(2).AddParagraph(FlEst2.Psi.ToString("0.000"))
+            rig(3).AddParagraph(PsiEst.ToString("0.000"))
         End If
-        rig(3).AddParagraph(PsiEst.ToString("0.000"))
 
         rig = tab.AddRow
         rig(0).AddParagraph("Coefficiente di accoppiamento [W/mK]")
