@@ -1007,6 +1007,7 @@ Public Class ClsPonteA
 
         ' When no row matches ID, the header fields are skipped. DefRs and the material loads
         ' below still run, with nodo.M and nodo.N left as they were.
+        Try
         If rdcomp.HasRows Then
             rdcomp.Read()
             Descr = rdcomp("descr").ToString
@@ -1060,6 +1061,10 @@ Public Class ClsPonteA
 
             rdcomp.Close()
         End If
+        Finally
+            rdcomp.Close()
+            cmdcomp.Dispose()
+        End Try
         ' This first DefRs uses the boundary data loaded by cli.Apri. It runs again at the end
         ' because the GF branch changes Bint.
         DefRs()
