@@ -30,7 +30,7 @@ Public Class ClsPonteIW
             Else
                 ' For a slab not in plan, the oriented resistance depends on which neighbour is
                 ' warmer. At equal temperatures it falls to RsiOa.
-                If cli.Temper(0) >= cli.Temper(1) Then
+                If cli.Temper(0) >= cli.Temper(2) Then
                     mSolSx.Rsi = elFin.RsiOa
                 Else
                     mSolSx.Rsi = elFin.RsiOb
@@ -333,11 +333,11 @@ Public Class ClsPonteIW
             flI2 = elFin(0) + elFin.FlFinV(0)
             flE1 = -elFin(2) - elFin.FlSol(2) - elFin.FlFinV(2) - elFin.FlFinH(2)
             flE2 = -elFin(1) - elFin.FlSol(1) - elFin.FlFinV(1) - elFin.FlFinH(1)
-            If elFin.FlFinV(0) + elFin.FlFinH(0) <> 0 And elFin.FlFinH(0) * elFin.FlFinH(0) = 0 Then
+            If elFin.FlFinV(0) + elFin.FlFinH(0) <> 0 And elFin.FlFinV(0) * elFin.FlFinH(0) = 0 Then
                 'esiste un flusso "z" dovuto alla presenza esterna e uno dovuto alla struttura confinante esterna
                 If elFin.FlFinV(0) <> 0 Then
                     ModFluFin(2, mParInf.Lungh, 0)
-                ElseIf elFin.FlFinH(0) = 0 Then
+                ElseIf elFin.FlFinH(0) <> 0 Then
                     ModFluFin(1, mSolSx.Lungh, mSolDx.U)
                 End If
             End If
@@ -359,7 +359,7 @@ Public Class ClsPonteIW
             flI2 = elFin.FlSol(2) + elFin(2) + elFin.FlFinV(2) + elFin.FlFinH(2)
             flE1 = -elFin(1) - elFin.FlFinV(1)
             flE2 = -elFin.FlSol(1) - elFin.FlFinH(1)
-            If elFin.FlFinV(1) + elFin.FlFinH(1) <> 0 And elFin.FlFinH(1) * elFin.FlFinH(1) = 0 Then
+            If elFin.FlFinV(1) + elFin.FlFinH(1) <> 0 And elFin.FlFinV(1) * elFin.FlFinH(1) = 0 Then
                 'esiste un flusso "z" dovuto alla presenza esterna e uno dovuto alla struttura confinante esterna
                 If elFin.FlFinV(1) <> 0 Then
                     ModFluFin(1, mParInf.Lungh, 0)
@@ -600,8 +600,8 @@ Public Class ClsPonteIW
         If myRead.HasRows Then
             myRead.Read()
             MyBase.Apri(myRead)
-            myRead.Close()
         End If
+        myRead.Close()
         cli.ApriCondCont(cnn, ID)
         ' DefRs needs the conditions loaded just above. It runs before the layers are read.
         DefRs()
@@ -666,8 +666,8 @@ Public Class ClsPonteIW
 
             End Try
             MyBase.Apri(myRead)
-            myRead.Close()
         End If
+        myRead.Close()
         cli.ApriCondCont(cnn, ID)
         DefRs()
         If mParInf.Lungh > 0 Or mParSup.Lungh = 0 Then ApriMat(cnn, "par", ID)
