@@ -282,8 +282,8 @@ Partial Public MustInherit Class ClsPonte
                     Dim ax As Double, br As Double
                     ' Flux is −λ times the gradient of the same bilinear field: the x derivative
                     ' varies with y inside the cell, and the y derivative with x.
-                    ax = -elFin.lambda(ii, kk) * ((elFin.temp(mIk + 1) - elFin.temp(mIk)) / elFin.deltaX(kk) + (y - Bij) * (elFin.temp(mJi + 1) - elFin.temp(mIk + 1) - elFin.temp(mJi) + elFin.temp(mIk)) / (elFin.deltaX(kk) * elFin.deltaY(ii)))
-                    br = -elFin.lambda(ii, kk) * ((elFin.temp(mJi) - elFin.temp(mIk)) / elFin.deltaY(ii) + (x - Aij) * (elFin.temp(mJi + 1) - elFin.temp(mIk + 1) - elFin.temp(mJi) + elFin.temp(mIk)) / (elFin.deltaX(kk) * elFin.deltaY(ii)))
+                    ax = -ijelFin.lambda(ii, kk) * ((ijelFin.temp(mIk + 1) - ijelFin.temp(mIk)) / ijelFin.deltaX(kk) + (y - Bij) * (ijelFin.temp(mJi + 1) - ijelFin.temp(mIk + 1) - ijelFin.temp(mJi) + ijelFin.temp(mIk)) / (ijelFin.deltaX(kk) * ijelFin.deltaY(ii)))
+                    br = -ijelFin.lambda(ii, kk) * ((ijelFin.temp(mJi) - ijelFin.temp(mIk)) / ijelFin.deltaY(ii) + (x - Aij) * (ijelFin.temp(mJi + 1) - ijelFin.temp(mIk + 1) - ijelFin.temp(mJi) + ijelFin.temp(mIk)) / (ijelFin.deltaX(kk) * ijelFin.deltaY(ii)))
                     'risultante
                     ValXY = it.zenvozo.base.ZenvozoUtil.Modulo(ax, br)
                 Else
@@ -372,8 +372,8 @@ Partial Public MustInherit Class ClsPonte
     Protected Overrides Function CreaCopia() As it.zenvozo.base.ClsInvolucro
         'funzione per creare una copia indipendente del ponte termico'
         Dim ponte = modIris.NuovoPonte(mCat, mBsb)
-        ponte.Descr = Descr
         If ponte IsNot Nothing Then
+            ponte.Descr = Descr
             'definizione delle pareti'
             ponte.ParInf = mParInf.Clone
             ponte.ParSup = mParSup.Clone
@@ -549,7 +549,9 @@ Partial Public MustInherit Class ClsPonte
                 If cli.Bint(i) >= 0 Then TSupMin = Math.Min(TSupMin, TempSupMin(i))
             Next
             TSupMin -= 1
-
+        Else
+            TSupMax = Tmax
+            TSupMin = Tmin
         End If
         ' An empty or inverted range leaves the chart untouched.
         If TSupMax <= TSupMin Then Exit Sub
