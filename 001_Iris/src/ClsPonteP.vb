@@ -328,8 +328,9 @@ Public Class ClsPonteP
         Try : ris = dc.ExecuteReader
         Catch ex As Exception : Exit Sub : End Try
         If ris.HasRows Then
-            ris.Read() : MyBase.Apri(ris) : ris.Close()
+            ris.Read() : MyBase.Apri(ris)
         End If
+        ris.Close()
         cli.ApriCondCont(cnn, ID)
         DefRs()
 
@@ -374,8 +375,9 @@ Public Class ClsPonteP
                     Exit Sub
                 End If
             Catch : End Try
-            MyBase.Apri(ris) : ris.Close()
+            MyBase.Apri(ris)
         End If
+        ris.Close()
         cli.ApriCondCont(cnn, ID)
         DefRs()
 
@@ -471,8 +473,8 @@ Public Class ClsPonteP
                 RsiOb = ris.Item("RsiOb")
             Catch ex As Exception
             End Try
-            ris.Close()
         End If
+        ris.Close()
         ' DefRs runs again after the swap below, because Rsi and Rse depend on Bint and Temper.
         DefRs()
 
