@@ -205,8 +205,10 @@ Public Class ClsPontePP : Inherits ClsPonte
         Try
             rd = cmm.ExecuteReader
         Catch ex As Exception
+            cmm.Dispose()
             Exit Sub
         End Try
+        Try
         If rd.HasRows Then
             rd.Read()
             Descr = rd("descr").ToString
@@ -247,6 +249,10 @@ Public Class ClsPontePP : Inherits ClsPonte
             End Try
             rd.Close()
         End If
+        Finally
+            rd.Close()
+            cmm.Dispose()
+        End Try
         ' Runs before the layers are loaded. It is repeated at the end so that CalcU uses the
         ' final layers.
         DefRs()
