@@ -292,6 +292,7 @@ Public Class ClsPonteR
         Catch ex As Exception
             Exit Sub
         End Try
+        Try
         If rd.HasRows Then
             rd.Read()
             Descr = rd("descr").ToString()
@@ -342,8 +343,10 @@ Public Class ClsPonteR
 
             End Try
 
-            rd.Close()
         End If
+        Finally
+            rd.Close()
+        End Try
         ' This runs even when no row matched, using whatever climate and resistances are already
         ' set.
         DefRs()
