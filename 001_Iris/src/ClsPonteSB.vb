@@ -85,7 +85,7 @@ Public Class ClsPonteSB
             End If
             If coord(0) < mSpessX(0) And cli.Bint(nAmb(0) - 1) = -2 Or
                 coord(0) > mSpessX(1) And cli.Bint(nAmb(1) - 1) = -2 Then
-                il = nodo.M + 1
+                il = nodo.M
             End If
 
 
