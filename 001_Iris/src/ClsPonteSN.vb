@@ -1177,6 +1177,7 @@ Public Class ClsPonteSN
         End Try
 
         'Lettura del Tipo pontetermico
+        Try
         If DR.HasRows Then
             DR.Read()
 
@@ -1239,6 +1240,9 @@ Public Class ClsPonteSN
             DR.Close()
 
         End If
+        Finally
+            DR.Close()
+        End Try
 
         ' Runs before the materials are read, on the climate and resistances just loaded.
         Call DefRs()
