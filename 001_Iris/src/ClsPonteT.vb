@@ -424,9 +424,9 @@ Public Class ClsPonteT
                 End If
             End If
         End If
-        ' Interior flows pass their own path length where exterior flows pass Zte.
-        mFlInt1 = New ClsFlusso(DTlin, flI1, mAi1, U1, btr1, mAi1, Uterra1, AiFin1, Ufin1)
-        mFlInt2 = New ClsFlusso(DTlin, flI2, mAi2, U2, btr2, mAi2, Uterra2, AiFin2, Ufin2)
+        ' Interior flows pass Zterra where exterior flows pass Zte.
+        mFlInt1 = New ClsFlusso(DTlin, flI1, mAi1, U1, btr1, Zterra1, Uterra1, AiFin1, Ufin1)
+        mFlInt2 = New ClsFlusso(DTlin, flI2, mAi2, U2, btr2, Zterra2, Uterra2, AiFin2, Ufin2)
         mFlEst1 = New ClsFlusso(DTlin, flE1, mAe1, U1, btr1, Zte1, Uterra1, AeFin1, Ufin1)
         mFlEst2 = New ClsFlusso(DTlin, flE2, mAe2, U2, btr2, Zte2, Uterra2, AeFin2, Ufin2)
     End Sub
@@ -551,8 +551,10 @@ Public Class ClsPonteT
             reader = cmd.ExecuteReader()
         Catch ex As Exception
             ' If the query fails, nothing is loaded and DefRs is not called.
+            cmd.Dispose()
             Exit Sub
         End Try
+        Try
         If reader.HasRows Then
             reader.Read()
             Descr = reader("descr").ToString()
@@ -593,8 +595,11 @@ Public Class ClsPonteT
                 RsiOb = CDbl(reader("RsiOb"))
             Catch ex As Exception
             End Try
-            reader.Close()
         End If
+        Finally
+            reader.Close()
+            cmd.Dispose()
+        End Try
         ' Resistances are set here from the unswapped rooms. They are set again at the end.
         DefRs()
         ApriMat(cnn, "par", ID)
