@@ -317,6 +317,7 @@ Public Class ClsPonteW
             Exit Sub
         End Try
 
+        Try
         If rd.HasRows Then
             rd.Read()
             Descr = rd("descr").ToString()
@@ -386,6 +387,9 @@ Public Class ClsPonteW
             rd.Close()
 
         End If
+        Finally
+            rd.Close()
+        End Try
 
 
         ' Uses the cli.Bint values loaded by cli.Apri above.
@@ -555,13 +559,17 @@ Public Class ClsPonteW
             Exit Sub
         End Try
 
-        If rd.HasRows Then
-            rd.Read()
+        Try
+            If rd.HasRows Then
+                rd.Read()
 
-            Call MyBase.Apri(rd)
+                Call MyBase.Apri(rd)
 
+                rd.Close()
+            End If
+        Finally
             rd.Close()
-        End If
+        End Try
 
         'carica condizioni al contorno
         cli.ApriCondCont(cnn, ID)
@@ -658,6 +666,8 @@ Public Class ClsPonteW
 
             rd.Close()
 
+        Else
+            rd.Close()
         End If
 
         'carica condizioni al contorno
