@@ -133,7 +133,7 @@ Public Class FrmArch
             Dim firstLine As String = sr.ReadLine()
             ' SQLite database files begin with the text "SQLite"; any other file is opened as an
             ' Access database.
-            isSQLite = firstLine.StartsWith("SQLite")
+            isSQLite = firstLine IsNot Nothing AndAlso firstLine.StartsWith("SQLite")
         End Using
 
         Dim conn As System.Data.IDbConnection
@@ -330,7 +330,7 @@ Public Class FrmArch
         Dim isSQLite As Boolean
         Using sr As IO.StreamReader = New IO.StreamReader(cfd.FileName)
             Dim firstLine As String = sr.ReadLine()
-            isSQLite = firstLine.StartsWith("SQLite")
+            isSQLite = firstLine IsNot Nothing AndAlso firstLine.StartsWith("SQLite")
         End Using
 
         Dim conn As System.Data.IDbConnection
