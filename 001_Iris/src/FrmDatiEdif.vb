@@ -40,7 +40,7 @@ Public Class FrmDatiEdif
     ' RbtDest_CheckedChanged, which fills cboPeriodo, so this line must come before the period is
     ' selected.
     GrpDestUso.Controls.OfType(Of RadioButton).Where(Function(rbt) CType(rbt.Tag, Byte) = Prog.DestUsoIsPriv).First.Checked = True
-    cboPeriodo.SelectedIndex = Prog.AnnoLim
+    cboPeriodo.SelectedIndex = Math.Min(Prog.AnnoLim, cboPeriodo.Items.Count - 1)
 
     lblZona.Text = Prog.Clima.ZC
 
