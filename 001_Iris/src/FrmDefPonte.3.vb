@@ -134,7 +134,7 @@ Partial Public Class FrmDefPonte
         Dim strTooltip = ""
         If pi(0) >= 0 And pi(1) >= 0 Then
             Dim mat = ponte.Mtrl(pi(0), pi(1))
-            If mat.Lambda > 0 Then
+            If mat.Lambda <> 0 Then
                 If mat.Lambda < 0 Then
                     Dim n = ponte.NambCav(mat.Lambda)
                     If n < 5 Then
