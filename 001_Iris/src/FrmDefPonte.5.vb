@@ -296,9 +296,9 @@ Partial Public Class FrmDefPonte
         mtrl.Spess = Val(TxtSpessW.Text)
         ' The layer's resistance is 1/U minus both surface resistances, and lambda is thickness
         ' over that resistance. For example, U = 2.0, Rse = 0.04, RsiV = 0.13 gives 0.5 - 0.17 =
-        ' 0.33 m²K/W, and Spess = 0.066 gives lambda = 0.2. When U is 0 or negative, lambda keeps
-        ' its previous value.
-        If U > 0 Then mtrl.Lambda = mtrl.Spess / (1.0 / U - ponte.Rse - ponte.RsiV)
+        ' 0.33 m²K/W, and Spess = 0.066 gives lambda = 0.2. When U is 0 or negative, or that
+        ' resistance is not positive, lambda keeps its previous value.
+        If U > 0 AndAlso 1.0 / U - ponte.Rse - ponte.RsiV > 0 Then mtrl.Lambda = mtrl.Spess / (1.0 / U - ponte.Rse - ponte.RsiV)
         LblLambdaW.Text = mtrl.Lambda.ToString("0.000")
     End Sub
 
@@ -307,8 +307,13 @@ Partial Public Class FrmDefPonte
     End Sub
 
     Private Sub TxtZ_KeyUp(sender As Object, e As KeyEventArgs) Handles TxtZ.KeyUp
+        Dim zTxt As String = TxtZ.Text, zPos As Integer = TxtZ.SelectionStart
         ponte.Terreno.Muri(0).Z = Val(TxtZ.Text)
         Me.AggiornaTerreno()
+        If TxtZ.Text <> zTxt Then
+            TxtZ.Text = zTxt
+            TxtZ.SelectionStart = zPos
+        End If
     End Sub
 
     Private Sub ChkCass_CheckedChanged(sender As Object, e As EventArgs) Handles ChkCass.CheckedChanged
