@@ -53,7 +53,14 @@ Partial Public Class FrmDefPonte
 
         ' The note is copied back however the dropdown closes, so dismissing it still keeps the
         ' typed text.
-        AddHandler dd.Closed, Sub(s, ev) ponte.Nota = txtNota.Text
+        AddHandler dd.Closed, Sub(s, ev)
+                                  ponte.Nota = txtNota.Text
+                                  Me.BeginInvoke(New MethodInvoker(Sub()
+                                                                       Dim fnt As Font = lbl.Font
+                                                                       dd.Dispose()
+                                                                       fnt.Dispose()
+                                                                   End Sub))
+                              End Sub
         AddHandler dd.Opened, Sub(s, ev)
                                   txtNota.Focus()
                                   ' Caret goes to the end so typing appends to the existing note.
