@@ -137,6 +137,23 @@ Public Class PontiTests
         Assert.Equal({"Caso 1", "Caso 2"}, Iris.modIris.Prog.Ponti.Select(Function(p) p.Descr))
     End Sub
 
+    ''' <summary>
+    ''' Progetto nuovo da "Progetto > Nuovo" con un solo cassonetto: si chiede prima di salvare, e
+    ''' Annulla lascia il progetto com'è
+    ''' </summary>
+    <Fact>
+    Public Sub NuovoProgettoChiedeDiSalvareICassonetti()
+        Dim prog = NuovoProgetto()
+        Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
+            cnn.Open()
+            prog.Cassonetti.Add(Modello(cnn, "SB", 101))
+        End Using
+        Dim forms = GetType(Iris.ClsProgIris).Assembly.GetType("Iris.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim menu = CType(CType(forms.FrmMainIris, Form).Controls.Find("MenuStrip", True).Single, MenuStrip)
+        Assert.Equal({"Salvare il progetto corrente?"}, Messaggi(AddressOf menu.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)).Single(Function(i) i.Name = "mnuItemNuovo").PerformClick))
+        Assert.Same(prog, Iris.modIris.Prog)
+    End Sub
+
     ''' <summary> Una riga inserita in cima al nodo, come per lo strato vuoto aggiunto sotto una parete, ha tante celle quante le altre </summary>
     <Fact>
     Public Sub RigaInCimaAlNodo()

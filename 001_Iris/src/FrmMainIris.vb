@@ -394,8 +394,8 @@ Public Class FrmMainIris
 
     Private Async Sub MnuItemApri_Click(sender As Object, e As EventArgs) Handles mnuItemApri.Click
         Dim resp As DialogResult
-        ' Only bridges are checked before asking to save.
-        If Prog.Ponti.Any Then
+        ' Bridges and cassonetti are checked before asking to save.
+        If Prog.Ponti.Any OrElse Prog.Cassonetti.Any Then
             resp = MessageBox.Show("Salvare il progetto corrente?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If resp = DialogResult.Cancel Then Exit Sub
             If resp = DialogResult.Yes Then Await SalvaProgIris()
@@ -450,7 +450,7 @@ Public Class FrmMainIris
     End Sub
 
     Private Async Sub MnuItemNuovo_Click(sender As Object, e As EventArgs) Handles mnuItemNuovo.Click
-        If Prog.Ponti.Any Then
+        If Prog.Ponti.Any OrElse Prog.Cassonetti.Any Then
             Dim resp = MessageBox.Show("Salvare il progetto corrente?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If resp = DialogResult.Cancel Then Exit Sub
             If resp = DialogResult.Yes Then Await SalvaProgIris()
