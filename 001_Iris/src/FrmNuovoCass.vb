@@ -24,11 +24,18 @@ Public Class FrmNuovoCass
             ' checked it stays 0.
             Dim cm As New OleDbCommand(String.Format("SELECT ID FROM ponti WHERE descr='SB{0}'", tipo), cn)
             Dim numP As Integer
-            ' Any failure here is caught, so the climate setup below still runs.
+            ' Any failure here is caught: it is reported and the form stays open.
             Try
-                numP = CInt(cm.ExecuteScalar)
+                Dim res As Object = cm.ExecuteScalar
+                If res Is Nothing OrElse IsDBNull(res) Then
+                    Throw New InvalidOperationException(String.Format("Ponte SB{0} non trovato", tipo))
+                End If
+                numP = CInt(res)
                 cass.Apri(cn, numP)
-            Catch
+            Catch ex As Exception
+                .Close()
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
             .Close()
         End With
