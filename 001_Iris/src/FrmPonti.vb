@@ -270,6 +270,7 @@ Public Class FrmPonti
     Private Sub BtnSalvaIris_Click(sender As Object, e As EventArgs) Handles BtnSalvaIris.Click
         Dim connNuovo As OleDbConnection
         connNuovo = New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, "C:\SOFTWARE\ZENVOZO_DLL\ZENVOZO_DLL_COD\it.zenvozo.base\DATI\iris.mdb", "DB_PASSWORD_PLACEHOLDER"))
+        Try
         connNuovo.Open()
         Dim qrnId As OleDbCommand = New OleDbCommand("SELECT ID FROM ponti WHERE descr=?", connNuovo)
         qrnId.Parameters.AddWithValue("@descr", Prog.Ponti(0).Cat & "0")
@@ -285,7 +286,12 @@ Public Class FrmPonti
             End Try
 
         Next
-        connNuovo.Close()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Exit Sub
+        Finally
+            connNuovo.Close()
+        End Try
         MessageBox.Show("Fatto!")
     End Sub
 
@@ -300,7 +306,7 @@ Public Class FrmPonti
 
     End Sub
     Private Sub GrdPonti_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles GrdPonti.CellValueChanged
-        If Not GrdPonti.Focus OrElse e.RowIndex < 0 Then Exit Sub
+        If Not GrdPonti.ContainsFocus OrElse e.RowIndex < 0 Then Exit Sub
         If e.ColumnIndex = 4 Then
             Dim idx As Integer = CInt(GrdPonti.Rows(e.RowIndex).HeaderCell.Value) - 1
             With Prog.Ponti(idx)
