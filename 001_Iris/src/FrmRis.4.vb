@@ -220,7 +220,9 @@ Partial Public Class FrmRis
         _txtTop = (_txtRect.Top + ((_txtRect.Height - _txt.Height) / 2))
 
         e.Graphics.DrawString(tooltipText, e.Font, Brushes.Black, _txtLeft, _txtTop)
-        e.Graphics.DrawRectangle(New Pen(tooltipColor) With {.Width = 5}, New Rectangle(0, 0, e.Bounds.Width - 1, e.Bounds.Height - 1))
+        Using _pen As New Pen(tooltipColor) With {.Width = 5}
+            e.Graphics.DrawRectangle(_pen, New Rectangle(0, 0, e.Bounds.Width - 1, e.Bounds.Height - 1))
+        End Using
         e.DrawBorder()
     End Sub
 
