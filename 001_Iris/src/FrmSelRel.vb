@@ -79,7 +79,7 @@ Public Class FrmSelRel
         Dim xTxt = ""
         Dim Doc As Document = Nothing
         Try
-            If Prog.Ponti.IndexOf(ponte) = -1 Then
+            If Prog.Ponti.Union(Prog.Cassonetti).ToList.IndexOf(ponte) = -1 Then
                 xTxt = "Relazione di progetto"
                 Doc = Await Task.Run(Function()
                                          Return Prog.CreaDoc()
@@ -90,6 +90,8 @@ Public Class FrmSelRel
             End If
         Catch ex As Exception
             MessageBox.Show("Errore durante la generazione: " + ex.Message)
+            FrmMainIris.TrvProg.SelectedNode = Nothing
+            Return
         Finally
             Application.UseWaitCursor = False
             Close()
