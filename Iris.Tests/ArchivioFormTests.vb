@@ -176,6 +176,19 @@ Public Class ArchivioFormTests
         Assert.Equal(1 / (0.13 + 0.6 + 0.04), Iris.modIris.Prog.ParProg.Single.U, 3)
     End Sub
 
+    ''' <summary> Un ponte XML la cui struttura non ha strati non si importa: FrmPonti lo dice e non aggiunge il ponte </summary>
+    <Fact>
+    Public Sub PonteXmlConStrutturaSenzaStrati()
+        NuovoProgetto()
+        Dim percorso = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".xml")
+        File.WriteAllLines(percorso, {"<Iris>", "<localita></localita>", $"<altitudine>{Iris.modIris.Prog.Clima.Alt}</altitudine>", "<tempEst>-5</tempEst>",
+                                  "<tipo>A1</tipo>", "<strutture>", "<struttura>", "<tipo>1</tipo>", "<descrizione>Muro</descrizione>", "</struttura>", "</strutture>", "</Iris>"})
+        Using frm As New Iris.FrmPonti
+            Assert.StartsWith("Il file non contiene ponti termici", Premi(frm, "BtnXML", percorso).First)
+        End Using
+        Assert.Empty(Iris.modIris.Prog.Ponti)
+    End Sub
+
     ''' <summary>
     ''' Un file di testo scelto come progetto PAN dà il messaggio d'errore di FrmArch, senza aprire
     ''' FrmImporta, e resta com'è

@@ -11,7 +11,7 @@ Module ModXml
 
         Do While fn = True
             strutt = ImportaStruttura(f, 2)
-            If strutt Is Nothing Then Return False
+            If strutt Is Nothing Then f.Close() : Return False
             ' Layers keep file order only for Orient 0, which means descriptions starting with
             ' "S".
             If strutt.Orient <> 0 Then strutt.materiali.Reverse()
@@ -63,7 +63,7 @@ Module ModXml
         Test = ZenvozoUtil.Val(EstraiDato(f, "tempEst"))
 
         Dim cod = EstraiDato(f, "tipo")
-        If cod = "" Then Return Nothing
+        If cod = "" Then f.Close() : Return Nothing
 
         qi = 0
         If cod = "SN" Or cod = "RD" Then
@@ -131,6 +131,7 @@ Module ModXml
         Do While fn = True
 
             Dim stru = ImportaStruttura(f, 1)
+            If stru Is Nothing Then f.Close() : Return Nothing
 
             ' Structures of tipo 8 or 9 come back with Orient 10 and no layers. They are skipped
             ' and do not advance ii, so ii counts only the structures placed in the bridge.
