@@ -42,10 +42,10 @@ Public Class ClsOmbra
     ''' <param name="DR"></param>
     Public Sub Apri(ByVal DR As IDataReader)
         Dim i As Integer
-        ' L and H columns are read only when the reader exposes columns named "L" and "H".
+        ' L and H columns are read only when the reader exposes columns named "L0" and "H0".
         ' Otherwise mL and mH keep their current values.
         Dim hash As HashSet(Of String) = New HashSet(Of String)(Enumerable.Range(0, DR.FieldCount).Select(AddressOf DR.GetName))
-        If hash.Contains("L") AndAlso hash.Contains("H") Then
+        If hash.Contains("L0") AndAlso hash.Contains("H0") Then
             For i = 0 To 2
                 mL(i) = DR("L" & i)
                 mH(i) = DR("H" & i)
@@ -116,8 +116,8 @@ Public Class ClsOmbra
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
     ''' <summary>
     ''' Apre l'ombra da db in base al tipo e dall'id principale della tabella (idFin o idPon)
@@ -148,15 +148,19 @@ Public Class ClsOmbra
         Try
             DR = cmm.ExecuteReader
         Catch
-            ' Here only "ID=" is renamed, and always to IDfin.
-            cmm.CommandText = sql.Replace("ID=", "IDfin=")
+            ' Here only "ID=" is renamed, to IDpon for mTipo 2 and to IDfin otherwise.
+            If mTipo = 2 Then
+                cmm.CommandText = sql.Replace("ID=", "IDpon=")
+            Else
+                cmm.CommandText = sql.Replace("ID=", "IDfin=")
+            End If
             DR = cmm.ExecuteReader
         End Try
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
     ''' <summary>
     ''' Salva l'ombra su rispettivo db
