@@ -360,8 +360,8 @@ Public Class ClsGiunto
         If DR.HasRows Then
             DR.Read()
             Me.Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
     Overrides Sub Apri(cnn As SQLite.SQLiteConnection, ID As Integer)
         Dim cmd As New SQLite.SQLiteCommand
@@ -388,8 +388,8 @@ Public Class ClsGiunto
         If DR.HasRows Then
             DR.Read()
             Me.Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
     Overrides Sub Apri(DR As IDataReader)
 
