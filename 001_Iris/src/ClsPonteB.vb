@@ -500,8 +500,8 @@ Public Class ClsPonteB
             'prima riga --> record numero 1
             RS.Read()
             MyBase.Apri(RS)
-            RS.Close()
         End If
+        RS.Close()
         cli.ApriCondCont(cnn, ID)
         DefRs()
         'Applica materiale
@@ -560,8 +560,8 @@ Public Class ClsPonteB
             Catch ex As Exception
             End Try
             MyBase.Apri(RS)
-            RS.Close()
         End If
+        RS.Close()
         cli.ApriCondCont(cnn, ID)
         DefRs()
         'Applica materiale
