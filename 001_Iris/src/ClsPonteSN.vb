@@ -852,8 +852,9 @@ Public Class ClsPonteSN
         While nNulli <> 0
             Resist = SetLamNodo()
 
-            ' This early return restores properties but skips SetCavChiuse and ElimCavNulle.
+            ' This early return drops unused cavities and restores properties but skips SetCavChiuse.
             If Resist = 0 Then
+                If Cavita.Any Then ElimCavNulle()
                 ' Min keeps both the rebuilt list and the saved array within bounds when their
                 ' counts differ.
                 For i = 0 To Math.Min(Cavita.Count - 1, CC.GetLength(0) - 1)
