@@ -93,18 +93,18 @@ Public Class ClsFinestraIris
         For Each dr As DataRow In dt.Rows()
             If Not CType(dr.Item("chk"), Boolean) Then Continue For
             Dim id As Integer = CInt(dr.Item(0))
-            Dim sdc As New ClsFinestraIris
+            Dim fin As New ClsFinestraIris
             If TypeOf grdImp.Tag Is OleDbConnection Then
-                sdc.Apri(CType(grdImp.Tag, OleDbConnection), id)
+                fin.Apri(CType(grdImp.Tag, OleDbConnection), id)
             Else
-                sdc.Apri(CType(grdImp.Tag, SQLite.SQLiteConnection), id)
+                fin.Apri(CType(grdImp.Tag, SQLite.SQLiteConnection), id)
             End If
-            If sdc.Spess = 0 Then
+            If fin.Spess = 0 Then
                 Dim strS As String
-                strS = InputBox(String.Format("Inserisci lo spessore del telaio dell'elemento '{0}':", sdc.Descr), "Spessore telaio [m]")
-                sdc.Spess = ZenvozoUtil.Val(strS)
+                strS = InputBox(String.Format("Inserisci lo spessore del telaio dell'elemento '{0}':", fin.Descr), "Spessore telaio [m]")
+                fin.Spess = ZenvozoUtil.Val(strS)
             End If
-            ocEl.Add(sdc)
+            ocEl.Add(fin)
         Next
         Return ocEl
     End Function

@@ -505,7 +505,7 @@ Partial Public MustInherit Class ClsPonte
     Protected Overridable Sub CalcDelta(ByRef iter As Integer)
         Dim nX As Double
         Dim i, j As Integer
-        Dim nuk As Integer
+        Dim nDiv As Integer
 
         For g = 0 To mParInf.materiali.Count - 1
             mParInf.materiali(g).nX = 0
@@ -569,26 +569,26 @@ Partial Public MustInherit Class ClsPonte
                 ' Divisions follow the thickness share. With mNfix 20, a layer of 0.05 in 0.40
                 ' gives 2.5, and Math.Round rounds half to even, giving 2.
                 nX = mNfix * mParInf.materiali(i).Spess / mParInf.Spess
-                nuk = Math.Round(nX)
-                If nuk < 1 Then nuk = 1
+                nDiv = Math.Round(nX)
+                If nDiv < 1 Then nDiv = 1
                 ' With mNfix 20, a layer of 0.015 in 0.40 gives 0.75, rounded to 1, then raised to
                 ' 2 because it is thicker than 0.01.
-                If mParInf.materiali(i).Spess > 0.01 Then If nuk < 2 Then nuk = 2
-                mParInf.materiali(i).nX = nuk
-                mParInf.materiali(i).deltaX = mParInf.materiali(i).Spess / nuk
-                eLocal.Ntot += nuk
+                If mParInf.materiali(i).Spess > 0.01 Then If nDiv < 2 Then nDiv = 2
+                mParInf.materiali(i).nX = nDiv
+                mParInf.materiali(i).deltaX = mParInf.materiali(i).Spess / nDiv
+                eLocal.Ntot += nDiv
             End If
         Next
 
         For i = 0 To mSolDx.materiali.Count - 1
             If mSolDx.materiali(i).Spess > 0 Then
                 nX = mNfix * mSolDx.materiali(i).Spess / mSolDx.Spess
-                nuk = Math.Round(nX)
-                If nuk < 1 Then nuk = 1
-                If mSolDx.materiali(i).Spess > 0.01 Then If nuk < 2 Then nuk = 2
-                mSolDx.materiali(i).nY = nuk
-                mSolDx.materiali(i).deltaY = mSolDx.materiali(i).Spess / nuk
-                eLocal.Mtot += nuk
+                nDiv = Math.Round(nX)
+                If nDiv < 1 Then nDiv = 1
+                If mSolDx.materiali(i).Spess > 0.01 Then If nDiv < 2 Then nDiv = 2
+                mSolDx.materiali(i).nY = nDiv
+                mSolDx.materiali(i).deltaY = mSolDx.materiali(i).Spess / nDiv
+                eLocal.Mtot += nDiv
             End If
         Next
 

@@ -45,12 +45,12 @@ Partial Public Class FrmDefPonte
                     ' farther from the click. For example, with rows 2..6 (midpoint 4), clicking
                     ' row 3 anchors on row 6 and gives rows 3..6, while clicking row 5 anchors on
                     ' row 2 and gives rows 2..5.
-                    Dim mover = {If(pi(0) <= (r1 + r2) \ 2, r2, r1), If(pi(1) <= (c1 + c2) \ 2, c2, c1)}
+                    Dim anchorCell = {If(pi(0) <= (r1 + r2) \ 2, r2, r1), If(pi(1) <= (c1 + c2) \ 2, c2, c1)}
 
-                    Dim imin As Integer = Math.Min(mover(0), pi(0))
-                    Dim imax As Integer = Math.Max(mover(0), pi(0))
-                    Dim jmin As Integer = Math.Min(mover(1), pi(1))
-                    Dim jmax As Integer = Math.Max(mover(1), pi(1))
+                    Dim imin As Integer = Math.Min(anchorCell(0), pi(0))
+                    Dim imax As Integer = Math.Max(anchorCell(0), pi(0))
+                    Dim jmin As Integer = Math.Min(anchorCell(1), pi(1))
+                    Dim jmax As Integer = Math.Max(anchorCell(1), pi(1))
 
                     ' The selection becomes the full rectangle, (imax-imin+1)*(jmax-jmin+1) cells.
                     grafica.SelMat = Enumerable. _

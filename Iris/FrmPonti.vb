@@ -241,8 +241,8 @@ Public Class FrmPonti
             ' with a warning, and the loop goes on.
             If verPon.All(Function(x) x = -1) Then
                 pon.Calcola()
-                Dim moP = FrmMainIris.TrvProg.Nodes.Item(0).Nodes("ndPonti").Nodes(indice)
-                With moP
+                Dim ndPon = FrmMainIris.TrvProg.Nodes.Item(0).Nodes("ndPonti").Nodes(indice)
+                With ndPon
                     ' Result and report nodes are added only the first time, so recalculating does
                     ' not duplicate them.
                     If .Nodes.Count = 0 Then
@@ -272,11 +272,11 @@ Public Class FrmPonti
         connNuovo = New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, "C:\SOFTWARE\ZENVOZO_DLL\ZENVOZO_DLL_COD\it.zenvozo.base\DATI\iris.mdb", "DB_PASSWORD_PLACEHOLDER"))
         Try
         connNuovo.Open()
-        Dim qrnId As OleDbCommand = New OleDbCommand("SELECT ID FROM ponti WHERE descr=?", connNuovo)
-        qrnId.Parameters.AddWithValue("@descr", Prog.Ponti(0).Cat & "0")
+        Dim cmdId As OleDbCommand = New OleDbCommand("SELECT ID FROM ponti WHERE descr=?", connNuovo)
+        cmdId.Parameters.AddWithValue("@descr", Prog.Ponti(0).Cat & "0")
         ' IDs continue from the one found for the category name with "0" appended. If that ID is
         ' 40, the bridges are saved as 41, 42 and so on.
-        Dim i As Integer = CInt(qrnId.ExecuteScalar)
+        Dim i As Integer = CInt(cmdId.ExecuteScalar)
         For Each Pon In Prog.Ponti
             i = i + 1
             Try

@@ -90,9 +90,9 @@ Partial Public Class FrmRis
         btnVal.Visible = ponte.bVal
 
         ' determina i colori delle tsup di ogni ambiente
-        Dim iBues As Integer
-        Dim iGues As Integer
-        Dim iRues As Integer
+        Dim iBlue As Integer
+        Dim iGreen As Integer
+        Dim iRed As Integer
         Dim bColsB() As Color = {Color.Blue, Color.SteelBlue, Color.DodgerBlue}
         Dim bColsG() As Color = {Color.Green, Color.LimeGreen, Color.LawnGreen}
         Dim bColsR() As Color = {Color.Red, Color.Coral, Color.DarkRed}
@@ -105,14 +105,14 @@ Partial Public Class FrmRis
                 Case -1
                     aColors(i) = Color.White
                 Case 0
-                    aColors(i) = bColsB(iBues)
-                    iBues = (iBues + 1) Mod bColsB.Length
+                    aColors(i) = bColsB(iBlue)
+                    iBlue = (iBlue + 1) Mod bColsB.Length
                 Case 1
-                    aColors(i) = bColsG(iGues)
-                    iGues = (iGues + 1) Mod bColsG.Length
+                    aColors(i) = bColsG(iGreen)
+                    iGreen = (iGreen + 1) Mod bColsG.Length
                 Case 2
-                    aColors(i) = bColsR(iRues)
-                    iRues = (iRues + 1) Mod bColsR.Length
+                    aColors(i) = bColsR(iRed)
+                    iRed = (iRed + 1) Mod bColsR.Length
             End Select
         Next
     End Sub
