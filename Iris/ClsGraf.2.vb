@@ -164,7 +164,7 @@ Public MustInherit Class ClsGraf
                 syP = sy
                 ' Vertical-wall layers are numbered from the right edge, each label 10 px further
                 ' left, at the mid-height of its layer starting from ny(1).
-                sy = syP + CType(mPonte.SolSx, ClsPareteBase).materiali(j - 1).Spess * mScala
+                sy = syP + mPonte.SolSx.materiali(j - 1).Spess * mScala
                 sx -= 10
                 g.DrawString(j.ToString, font, Brushes.Black, sx, (syP + sy) / 2 - font.Size)
             Next
@@ -172,9 +172,9 @@ Public MustInherit Class ClsGraf
             sy = y0 - 10 : sx = nx(0)
             ' Lower-wall layers are numbered left to right from nx(0), each label 10 px higher
             ' than the last.
-            For i As Integer = 1 To CType(mPonte.ParInf, ClsPareteBase).materiali.Count
+            For i As Integer = 1 To mPonte.ParInf.materiali.Count
                 sxP = sx
-                sx = sxP + CType(mPonte.ParInf, ClsPareteBase).materiali(i - 1).Spess * mScala
+                sx = sxP + mPonte.ParInf.materiali(i - 1).Spess * mScala
                 sy -= 10
                 g.DrawString(i.ToString, font, Brushes.Black, (sxP + sx) / 2 - font.Size / 2, sy)
             Next
@@ -260,9 +260,9 @@ Public MustInherit Class ClsGraf
                     ' Layer k starts after the thicknesses of layers 1..k-1. Example: thicknesses
                     ' 0.1 and 0.2 at 360 px/m put layer 3 at nx(0) + 108.
                     For i As Integer = 0 To indX - 2
-                        s += CType(mPonte.ParInf, ClsPareteBase).materiali(i).Spess
+                        s += mPonte.ParInf.materiali(i).Spess
                     Next
-                    x1 = nx(0) + s * mScala : x2 = x1 + CType(mPonte.ParInf, ClsPareteBase).materiali(indX - 1).Spess * mScala
+                    x1 = nx(0) + s * mScala : x2 = x1 + mPonte.ParInf.materiali(indX - 1).Spess * mScala
                 Case .N + 1
                     x1 = nx(1) : x2 = nx(2)
             End Select
@@ -272,9 +272,9 @@ Public MustInherit Class ClsGraf
                 Case 1 To .M
                     Dim s As Double = 0
                     For i As Integer = 0 To indY - 2
-                        s += CType(mPonte.SolDx, ClsPareteBase).materiali(i).Spess
+                        s += mPonte.SolDx.materiali(i).Spess
                     Next
-                    y1 = ny(1) + mScala * s : y2 = y1 + mScala * CType(mPonte.SolDx, ClsPareteBase).materiali(indY - 1).Spess
+                    y1 = ny(1) + mScala * s : y2 = y1 + mScala * mPonte.SolDx.materiali(indY - 1).Spess
                 Case .M + 1
                     y1 = ny(0) : y2 = y0
             End Select
@@ -505,8 +505,8 @@ Public MustInherit Class ClsGraf
         If mPonte.ParInf.Lungh > 0 Then
             'disegna la parete inferiore
             For i As Integer = 0 To mPonte.nodo.N - 1
-                x2 = x1 + CType(mPonte.ParInf, ClsPareteBase).materiali(i).Spess * mScala
-                sp = New SolidBrush(CType(mPonte.ParInf, ClsPareteBase).materiali(i).Colore)
+                x2 = x1 + mPonte.ParInf.materiali(i).Spess * mScala
+                sp = New SolidBrush(mPonte.ParInf.materiali(i).Colore)
                 DisegnaMat(g, bCol, sp, x1, x2, y1, y2)
                 x1 = x2
             Next
@@ -518,16 +518,16 @@ Public MustInherit Class ClsGraf
 
         'disegna la parte destra
         For j As Integer = mPonte.nodo.M - 1 To 0 Step -1
-            y1 = y2 - CType(mPonte.SolDx, ClsPareteBase).materiali(j).Spess * mScala
+            y1 = y2 - mPonte.SolDx.materiali(j).Spess * mScala
             x1 = x0
             x2 = nx(0)
             If mPonte.SolSx.Lungh > 0 Then
-                sp = New SolidBrush(CType(mPonte.SolSx, ClsPareteBase).materiali(j).Colore)
+                sp = New SolidBrush(mPonte.SolSx.materiali(j).Colore)
                 DisegnaMat(g, bCol, sp, x1, x2, y1, y2)
             End If
             x1 = x2
-            For i As Integer = 0 To CType(mPonte.ParInf, ClsPareteBase).materiali.Count - 1
-                x2 = x1 + CType(mPonte.ParInf, ClsPareteBase).materiali(i).Spess * mScala
+            For i As Integer = 0 To mPonte.ParInf.materiali.Count - 1
+                x2 = x1 + mPonte.ParInf.materiali(i).Spess * mScala
                 ' A Lambda of -10 or less marks a cavity cell, which is hatched instead of filled
                 ' with a material colour.
                 If mPonte.nodo.mat(j)(i).Lambda <= -10 Then
@@ -542,7 +542,7 @@ Public MustInherit Class ClsGraf
             Next
             If mPonte.SolDx.Lungh > 0 Then
                 x2 = x0 + wPix
-                sp = New SolidBrush(CType(mPonte.SolDx, ClsPareteBase).materiali(j).Colore)
+                sp = New SolidBrush(mPonte.SolDx.materiali(j).Colore)
                 DisegnaMat(g, bCol, sp, x1, x2, y1, y2)
             End If
             y2 = y1
@@ -550,9 +550,9 @@ Public MustInherit Class ClsGraf
         If mPonte.ParSup.Lungh > 0 Then
             y1 = y0 - hPix
             x1 = nx(0)
-            For i As Integer = 0 To CType(mPonte.ParSup, ClsPareteBase).materiali.Count - 1
-                x2 = x1 + CType(mPonte.ParSup, ClsPareteBase).materiali(i).Spess * mScala
-                sp = New SolidBrush(CType(mPonte.ParSup, ClsPareteBase).materiali(i).Colore)
+            For i As Integer = 0 To mPonte.ParSup.materiali.Count - 1
+                x2 = x1 + mPonte.ParSup.materiali(i).Spess * mScala
+                sp = New SolidBrush(mPonte.ParSup.materiali(i).Colore)
                 DisegnaMat(g, bCol, sp, x1, x2, y1, y2)
                 x1 = x2
             Next

@@ -78,7 +78,7 @@ Public Class ClsProgIris
                     If ParProg.Where(Function(x) x.Descr = par.Descr).Count > 1 Then
                         par.Descr = ZenvozoStringhe.GetUniqueName(ParProg, par.Descr)
                     End If
-                    AddHandler CType(par, ClsPareteIris).PropertyChanged, AddressOf Par_PropertyChanged
+                    AddHandler par.PropertyChanged, AddressOf Par_PropertyChanged
                 Case Specialized.NotifyCollectionChangedAction.Replace
                     Dim parN As ClsPareteIris = e.NewItems(0)
                     Dim parV As ClsPareteIris = e.OldItems(0)
@@ -90,7 +90,7 @@ Public Class ClsProgIris
                     If Ponti.SelectMany(Function(po) {po.ParInf, po.ParSup, po.SolDx, po.SolSx}).Any(Function(x) x?.Descr = parV.Descr) Then
                         ' l'elemento è utilizzato, impossibile effettuare modifica
                         ripristina = True
-                        ris = MessageBox.Show($"Elemento '{CType(parV, ClsPareteIris).Descr}' utilizzato nel progetto, impossibile modificarlo. Aggiungere una copia?", "!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                        ris = MessageBox.Show($"Elemento '{parV.Descr}' utilizzato nel progetto, impossibile modificarlo. Aggiungere una copia?", "!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
                         If ris = DialogResult.Yes Then
                             ' Changes to the collection are deferred with BeginInvoke until this
                             ' handler has returned, because ObservableCollection blocks reentrant
@@ -106,10 +106,10 @@ Public Class ClsProgIris
                         End If
                     Else
                         ' posso modificare la parete
-                        ris = MessageBox.Show($"Modificare l'elemento '{CType(parV, ClsPareteIris).Descr}'?", "Modifica", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                        ris = MessageBox.Show($"Modificare l'elemento '{parV.Descr}'?", "Modifica", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If ris = DialogResult.Yes Then
-                            RemoveHandler CType(parV, ClsPareteIris).PropertyChanged, AddressOf Par_PropertyChanged
-                            AddHandler CType(parN, ClsPareteIris).PropertyChanged, AddressOf Par_PropertyChanged
+                            RemoveHandler parV.PropertyChanged, AddressOf Par_PropertyChanged
+                            AddHandler parN.PropertyChanged, AddressOf Par_PropertyChanged
                             ' A replace does not pass through the Add branch, so the uniqueness
                             ' check is run here by hand for the incoming item.
                             Par_PropertyChanged(parN, New System.ComponentModel.PropertyChangedEventArgs("Descr"))
@@ -138,15 +138,15 @@ Public Class ClsProgIris
                     Dim ripristina As Boolean = False
                     If Ponti.SelectMany(Function(po) {po.ParInf, po.ParSup, po.SolDx, po.SolSx}).Any(Function(x) x?.Descr = parV.Descr) Then
                         ' l'elemento è utilizzato, impossibile eliminarlo
-                        ris = MessageBox.Show($"Elemento '{CType(parV, ClsPareteIris).Descr}' utilizzato nel progetto, impossibile eliminarlo.", "!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        ris = MessageBox.Show($"Elemento '{parV.Descr}' utilizzato nel progetto, impossibile eliminarlo.", "!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         ripristina = True
                     Else
                         ' posso eliminare l'elemento
-                        ris = MessageBox.Show($"Eliminare l'elemento '{CType(parV, ClsPareteIris).Descr}'?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                        ris = MessageBox.Show($"Eliminare l'elemento '{parV.Descr}'?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If ris = DialogResult.Yes Then
                             ' The removed wall is no longer renamed by this project when it is
                             ' edited later.
-                            RemoveHandler CType(parV, ClsPareteIris).PropertyChanged, AddressOf Par_PropertyChanged
+                            RemoveHandler parV.PropertyChanged, AddressOf Par_PropertyChanged
                         Else
                             ripristina = True
                         End If
@@ -175,9 +175,9 @@ Public Class ClsProgIris
             If cont > 1 Then
                 ' The handler is detached around the assignment so that setting Descr does not
                 ' raise this same handler again.
-                RemoveHandler CType(par, ClsPareteIris).PropertyChanged, AddressOf Par_PropertyChanged
+                RemoveHandler par.PropertyChanged, AddressOf Par_PropertyChanged
                 par.Descr = ZenvozoStringhe.GetUniqueName(ParProg, par.Descr)
-                AddHandler CType(par, ClsPareteIris).PropertyChanged, AddressOf Par_PropertyChanged
+                AddHandler par.PropertyChanged, AddressOf Par_PropertyChanged
             End If
         End If
     End Sub
@@ -194,7 +194,7 @@ Public Class ClsProgIris
                     If FinProg.Where(Function(x) x.Descr = fin.Descr).Count > 1 Then
                         fin.Descr = ZenvozoStringhe.GetUniqueName(FinProg, fin.Descr)
                     End If
-                    AddHandler CType(fin, ClsFinestraIris).PropertyChanged, AddressOf Fin_PropertyChanged
+                    AddHandler fin.PropertyChanged, AddressOf Fin_PropertyChanged
 
                 Case Specialized.NotifyCollectionChangedAction.Replace
                     Dim finN As ClsFinestraIris = e.NewItems(0)
@@ -215,8 +215,8 @@ Public Class ClsProgIris
                         ' posso modificare l'elemento
                         ris = MessageBox.Show($"Modificare l'elemento '{finV.Descr}'?", "Modifica", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If ris = DialogResult.Yes Then
-                            RemoveHandler CType(finV, ClsFinestraIris).PropertyChanged, AddressOf Fin_PropertyChanged
-                            AddHandler CType(finN, ClsFinestraIris).PropertyChanged, AddressOf Fin_PropertyChanged
+                            RemoveHandler finV.PropertyChanged, AddressOf Fin_PropertyChanged
+                            AddHandler finN.PropertyChanged, AddressOf Fin_PropertyChanged
                             Fin_PropertyChanged(finN, New System.ComponentModel.PropertyChangedEventArgs("Descr"))
                         Else
                             ripristina = True
@@ -243,7 +243,7 @@ Public Class ClsProgIris
                         ' posso eliminare l'elemento
                         ris = MessageBox.Show($"Eliminare l'elemento '{finV.Descr}'?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If ris = DialogResult.Yes Then
-                            RemoveHandler CType(finV, ClsFinestraIris).PropertyChanged, AddressOf Fin_PropertyChanged
+                            RemoveHandler finV.PropertyChanged, AddressOf Fin_PropertyChanged
                         Else
                             ripristina = True
                         End If
@@ -267,9 +267,9 @@ Public Class ClsProgIris
         If e.PropertyName.Equals("Descr") Then
             Dim cont As Integer = FinProg.Where(Function(f) f.Descr = fin.Descr).Count
             If cont > 1 Then
-                RemoveHandler CType(fin, ClsFinestraIris).PropertyChanged, AddressOf Fin_PropertyChanged
+                RemoveHandler fin.PropertyChanged, AddressOf Fin_PropertyChanged
                 fin.Descr = ZenvozoStringhe.GetUniqueName(FinProg, fin.Descr)
-                AddHandler CType(fin, ClsFinestraIris).PropertyChanged, AddressOf Fin_PropertyChanged
+                AddHandler fin.PropertyChanged, AddressOf Fin_PropertyChanged
             End If
         End If
 
@@ -315,8 +315,8 @@ Public Class ClsProgIris
                         ' posso modificare l'elemento
                         ris = MessageBox.Show($"Modificare l'elemento '{casV.Descr}'?", "Modifica", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If ris = DialogResult.Yes Then
-                            RemoveHandler CType(casV, ClsPonteSB).PropertyChanged, AddressOf Cas_PropertyChanged
-                            AddHandler CType(casN, ClsPonteSB).PropertyChanged, AddressOf Cas_PropertyChanged
+                            RemoveHandler casV.PropertyChanged, AddressOf Cas_PropertyChanged
+                            AddHandler casN.PropertyChanged, AddressOf Cas_PropertyChanged
                             Cas_PropertyChanged(casN, New System.ComponentModel.PropertyChangedEventArgs("Descr"))
                         Else
                             ripristina = True
@@ -343,7 +343,7 @@ Public Class ClsProgIris
                         ' posso eliminare l'elemento
                         ris = MessageBox.Show($"Eliminare l'elemento '{casV.Descr}'?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                         If ris = DialogResult.Yes Then
-                            RemoveHandler CType(casV, ClsPonteSB).PropertyChanged, AddressOf Cas_PropertyChanged
+                            RemoveHandler casV.PropertyChanged, AddressOf Cas_PropertyChanged
                             ' The child nodes of trAss mirror the order of Cassonetti, so the
                             ' removed index is also the node index. Added boxes are appended at
                             ' 247 to keep the two in step. Restores never remove a node, so no
