@@ -7,10 +7,7 @@ Imports it.zenvozo.base
 Public Class ClsFinestraIris
     Inherits ClsPareteIris
     Protected Overrides Function CreaCopia() As ClsInvolucro
-        Dim ret As ClsFinestraIris
-
-        ret = CType(MyBase.CreaCopia(), ClsFinestraIris)
-        Return ret
+        Return CType(MyBase.CreaCopia(), ClsFinestraIris)
     End Function
 
     Public Overloads Function Clone() As ClsFinestraIris
@@ -51,7 +48,7 @@ Public Class ClsFinestraIris
         Try
             ' Paired with the True call in Finally, so the grid is restored even if binding
             ' throws.
-            ZenvozoForm.SendMessage(grdImp.Handle, 11, False, 0)
+            ZenvozoForm.SendMessage(grdImp.Handle, ZenvozoForm.WM_SETREDRAW, False, 0)
             grdImp.SuspendLayout()
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
             grdImp.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
@@ -72,7 +69,7 @@ Public Class ClsFinestraIris
             grdImp.DataSource = dt
         Finally
             grdImp.ResumeLayout()
-            ZenvozoForm.SendMessage(grdImp.Handle, 11, True, 0)
+            ZenvozoForm.SendMessage(grdImp.Handle, ZenvozoForm.WM_SETREDRAW, True, 0)
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grdImp.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
             grdImp.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)

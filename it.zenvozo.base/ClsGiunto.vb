@@ -258,7 +258,7 @@ Public Class ClsGiunto
         Try
             ' Paired with the call in Finally that passes True, so the grid is restored even if
             ' binding throws.
-            ZenvozoForm.SendMessage(grdImp.Handle, 11, False, 0)
+            ZenvozoForm.SendMessage(grdImp.Handle, ZenvozoForm.WM_SETREDRAW, False, 0)
             grdImp.SuspendLayout()
 
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
@@ -292,7 +292,7 @@ Public Class ClsGiunto
 
         Finally
             grdImp.ResumeLayout()
-            ZenvozoForm.SendMessage(grdImp.Handle, 11, True, 0)
+            ZenvozoForm.SendMessage(grdImp.Handle, ZenvozoForm.WM_SETREDRAW, True, 0)
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grdImp.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
             grdImp.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)

@@ -3,7 +3,7 @@
 ''' </summary>
 Public Module ZenvozoForm
 
-    Private Const WM_SETREDRAW As Integer = 11
+    Public Const WM_SETREDRAW As Integer = 11
 
     ''' <summary>
     ''' Fa sul controllo del handle hWnd ciò che chiedono i chiamanti del messaggio di Windows
