@@ -198,7 +198,7 @@ Partial Public MustInherit Class ClsPonte
 
         'se l'orientamento della cassa corrispondente a una cavità è -1 viene invertito l'ordine dei materiali
         'bisogna fare lo stesso quando la cassa è la sinistra
-        If (DirectCast(par, ClsPareteTermica).Orient = -1) OrElse (mCat = "Cb") Then par.materiali.Reverse()
+        If (par.Orient = -1) OrElse (mCat = "Cb") Then par.materiali.Reverse()
 
         ' Can insert leading empty materials into par. It must run before par is cloned below so
         ' that the clones carry them.
@@ -708,7 +708,7 @@ Partial Public MustInherit Class ClsPonte
         Set(ByVal Val As ClsPareteIris)
             mSolDx = Val
             ' Setting a slab resets its orientation. Only SolDx also resizes the node rows.
-            DirectCast(mSolDx, ClsPareteTermica).Orient = 0
+            mSolDx.Orient = 0
             nodo.M = mSolDx.materiali.Count
 
         End Set
@@ -727,7 +727,7 @@ Partial Public MustInherit Class ClsPonte
         End Get
         Set(ByVal Val As ClsPareteIris)
             mSolSx = Val
-            DirectCast(mSolSx, ClsPareteTermica).Orient = 0
+            mSolSx.Orient = 0
 
         End Set
     End Property

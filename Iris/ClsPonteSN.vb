@@ -178,8 +178,8 @@ Public Class ClsPonteSN
             mBpianta = 1
             RsiOa = RsiV
             RsiOb = RsiV
-            CType(mSolDx, ClsPareteTermica).Orient = 1
-            CType(mSolSx, ClsPareteTermica).Orient = 1
+            mSolDx.Orient = 1
+            mSolSx.Orient = 1
         End If
 
     End Sub
@@ -1012,20 +1012,20 @@ Public Class ClsPonteSN
             temperInt = cli.Temper(0)
             temperEst = cli.Temper(1)
             ' Calcola i flussi positivi uscenti all'estremita' del muro  (esterni)
-            mFlEst1 = New ClsFlusso(temperInt - temperEst, -elFin(1), mAe1, CType(mSolSx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
-            mFlEst2 = New ClsFlusso(temperInt - temperEst, -elFin.FlSol(1), mAe2, CType(mSolDx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
+            mFlEst1 = New ClsFlusso(temperInt - temperEst, -elFin(1), mAe1, mSolSx.U, 1, 0, 0, 0, 0)
+            mFlEst2 = New ClsFlusso(temperInt - temperEst, -elFin.FlSol(1), mAe2, mSolDx.U, 1, 0, 0, 0, 0)
             ' Calcola i flussi positivi uscenti all'interno dell'involucro (interni)
-            mFlInt1 = New ClsFlusso(temperInt - temperEst, +elFin(0), mAi1, CType(mSolSx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
-            mFlInt2 = New ClsFlusso(temperInt - temperEst, +elFin.FlSol(0), mAi2, CType(mSolDx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
+            mFlInt1 = New ClsFlusso(temperInt - temperEst, +elFin(0), mAi1, mSolSx.U, 1, 0, 0, 0, 0)
+            mFlInt2 = New ClsFlusso(temperInt - temperEst, +elFin.FlSol(0), mAi2, mSolDx.U, 1, 0, 0, 0, 0)
         Else
             ' Calcola i flussi positivi uscenti all'estremita' del muro  (esterni)
             temperInt = cli.Temper(1)
             temperEst = cli.Temper(0)
-            mFlInt1 = New ClsFlusso(temperInt - temperEst, +elFin(1), mAe1, CType(mSolSx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
-            mFlInt2 = New ClsFlusso(temperInt - temperEst, +elFin.FlSol(1), mAe2, CType(mSolDx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
+            mFlInt1 = New ClsFlusso(temperInt - temperEst, +elFin(1), mAe1, mSolSx.U, 1, 0, 0, 0, 0)
+            mFlInt2 = New ClsFlusso(temperInt - temperEst, +elFin.FlSol(1), mAe2, mSolDx.U, 1, 0, 0, 0, 0)
             ' Calcola i flussi positivi uscenti all'interno dell'involucro (interni)
-            mFlEst1 = New ClsFlusso(temperInt - temperEst, -elFin(0), mAi1, CType(mSolSx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
-            mFlEst2 = New ClsFlusso(temperInt - temperEst, -elFin.FlSol(0), mAi2, CType(mSolDx, ClsPareteTermica).U, 1, 0, 0, 0, 0)
+            mFlEst1 = New ClsFlusso(temperInt - temperEst, -elFin(0), mAi1, mSolSx.U, 1, 0, 0, 0, 0)
+            mFlEst2 = New ClsFlusso(temperInt - temperEst, -elFin.FlSol(0), mAi2, mSolDx.U, 1, 0, 0, 0, 0)
         End If
 
         mArea = mAi1 + mAi2

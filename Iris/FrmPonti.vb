@@ -142,8 +142,7 @@ Public Class FrmPonti
 
             FrmArch.CallNewPonte = Function(cat As String)
                                        ' genera ponte generico
-                                       Dim pon = NuovoPonte(cat, 0)
-                                       Return pon
+                                       Return NuovoPonte(cat, 0)
                                    End Function
 
             FrmArch.CallAddPonte = Sub(pon As ClsInvolucro)

@@ -341,11 +341,9 @@ Module ModXml
 
         Loop
 
-        Dim val As String
         ' The value is the text between "<tag>" and the first "</" on the same line, so tag and
         ' value must share one line.
-        val = s.Substring(s.IndexOf("<" & tag & ">") + tag.Length + 2, s.IndexOf("</") - s.IndexOf("<" & tag & ">") - tag.Length - 2)
-        Return val
+        Return s.Substring(s.IndexOf("<" & tag & ">") + tag.Length + 2, s.IndexOf("</") - s.IndexOf("<" & tag & ">") - tag.Length - 2)
     End Function
 
 #End Region
