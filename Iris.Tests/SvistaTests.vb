@@ -3,7 +3,9 @@ Imports Iris
 Imports MigraDocCore.DocumentObjectModel
 
 ''' <summary>
-''' Sviste del primo commit che davano risultati errati, provate dal lavoro in cui stanno
+''' Regole di ponti, progetto e relazione provate dal lavoro in cui stanno: umidità in percento,
+''' divisione di uno strato, solaio mancante, flussi nella relazione, provincia riaperta, apostrofo
+''' nel nome del cassonetto
 ''' </summary>
 Public Class SvistaTests
 
