@@ -150,6 +150,7 @@ Public MustInherit Class ClsGraf
             i += 1 : sx = (nx(0) + nx(1)) / 2 - 10 : sy = y0 - hPix - 30
             g.DrawString(i.ToString, font, bb, sx, sy)
         End If
+        font.Dispose()
     End Sub
     ''' <summary>Visualizza i numeri associati all'interno della parete verticale e orizzontale</summary>
     ''' <param name="g"></param>
@@ -179,6 +180,7 @@ Public MustInherit Class ClsGraf
                 g.DrawString(i.ToString, font, Brushes.Black, (sxP + sx) / 2 - font.Size / 2, sy)
             Next
         End With
+        font.Dispose()
         ScriviNumStrutt(g)
         ScriviNumAmb(g, 20)
 
@@ -857,7 +859,9 @@ Public MustInherit Class ClsGraf
                 indRif = mPonte.IndTempSupMin(i)
                 s0 = CoordFisToGraf(mPonte.IndToCoord(indRif))
                 If mPonte.Adiac(indRif, indPrec) Then
-                    g.DrawLine(New Pen(Brushes.Black, 4), s1(0), s1(1), s0(0), s0(1))
+                    Using pn As New Pen(Brushes.Black, 4)
+                        g.DrawLine(pn, s1(0), s1(1), s0(0), s0(1))
+                    End Using
                 Else
                     g.FillEllipse(Brushes.Black, s0(0) - 4, s0(1) - 4, 8, 8)
                     g.FillEllipse(Brushes.Black, s1(0) - 4, s1(1) - 4, 8, 8)
