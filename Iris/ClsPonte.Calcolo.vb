@@ -171,16 +171,10 @@ Partial Public MustInherit Class ClsPonte
         ' Integer condition: the loop continues for any nonzero nNulli.
         While nNulli
             iret = SetLamNodo()
-            ' A pass with no change means the labels are stable; this path drops unused cavities
-            ' and returns.
+            ' A pass with no change means the labels are stable; the loop ends and the steps below
+            ' drop unused cavities and restore the old values.
             If iret = 0 Then
-                If Cavita.Any Then ElimCavNulle()
-                For i = 0 To Math.Min(Cavita.Count - 1, cVecchia.GetLength(0) - 1)
-                    Cavita(i).Rs = cVecchia(i, 0)
-                    Cavita(i).T = cVecchia(i, 1)
-                    Cavita(i).P = cVecchia(i, 2)
-                Next
-                Exit Sub
+                Exit While
             Else
                 nNulli -= iret
             End If
