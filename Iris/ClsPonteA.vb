@@ -1059,7 +1059,6 @@ Public Class ClsPonteA
 
             End Try
 
-            rdcomp.Close()
         End If
         Finally
             rdcomp.Close()

@@ -247,7 +247,6 @@ Public Class ClsPontePP : Inherits ClsPonte
                 RsiOb = rd("RsiOb")
             Catch ex As Exception
             End Try
-            rd.Close()
         End If
         Finally
             rd.Close()

@@ -1238,8 +1238,6 @@ Public Class ClsPonteSN
             Catch ex As Exception
             End Try
 
-            DR.Close()
-
         End If
         Finally
             DR.Close()

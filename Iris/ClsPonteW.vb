@@ -384,8 +384,6 @@ Public Class ClsPonteW
 
             End Try
 
-            rd.Close()
-
         End If
         Finally
             rd.Close()
@@ -565,7 +563,6 @@ Public Class ClsPonteW
 
                 Call MyBase.Apri(rd)
 
-                rd.Close()
             End If
         Finally
             rd.Close()
