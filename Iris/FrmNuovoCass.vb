@@ -33,11 +33,11 @@ Public Class FrmNuovoCass
                 numP = CInt(res)
                 cass.Apri(cn, numP)
             Catch ex As Exception
-                .Close()
                 MessageBox.Show(ex.Message)
                 Exit Sub
+            Finally
+                .Close()
             End Try
-            .Close()
         End With
         'Impostazione dati climatici
         With cass.cli
