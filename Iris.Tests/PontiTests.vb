@@ -18,6 +18,12 @@ Public Class PontiTests
         Return pon
     End Function
 
+    ''' <summary> L'istanza predefinita di FrmMainIris, quella che il programma mostra (My.Forms) </summary>
+    Private Shared Function FinestraPrincipale() As Form
+        Dim forms = GetType(Iris.ClsProgIris).Assembly.GetType("Iris.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(forms.FrmMainIris, Form)
+    End Function
+
     ''' <summary> Modello ID di iris.mdb aggiunto a un progetto nuovo e calcolato, come da "Calcola tutti" </summary>
     Friend Shared Function Calcolato(cat As String, id As Integer) As Iris.ClsPonte
         NuovoProgetto()
@@ -66,8 +72,7 @@ Public Class PontiTests
 
         ' SalvaAsync aggiorna la barra della finestra principale con Invoke, dal suo thread
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
-        Dim forms = GetType(Iris.ClsProgIris).Assembly.GetType("Iris.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim h = CType(forms.FrmMainIris, Form).Handle
+        Dim h = FinestraPrincipale().Handle
         Iris.modIris.sFile = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".iris")
         Attendi(Iris.modIris.SalvaProgIris())
         Attendi(Iris.modIris.ApriProgIris())
@@ -148,8 +153,7 @@ Public Class PontiTests
             cnn.Open()
             prog.Cassonetti.Add(Modello(cnn, "SB", 101))
         End Using
-        Dim forms = GetType(Iris.ClsProgIris).Assembly.GetType("Iris.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim menu = CType(CType(forms.FrmMainIris, Form).Controls.Find("MenuStrip", True).Single, MenuStrip)
+        Dim menu = CType(FinestraPrincipale().Controls.Find("MenuStrip", True).Single, MenuStrip)
         Assert.Equal({"Salvare il progetto corrente?"}, Messaggi(AddressOf menu.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)).Single(Function(i) i.Name = "mnuItemNuovo").PerformClick))
         Assert.Same(prog, Iris.modIris.Prog)
     End Sub
