@@ -21,6 +21,7 @@ Public Class ArchivioFormTests
         Dim descr = "Balcone " & Guid.NewGuid.ToString("N")
         Dim pon = Iris.modIris.NuovoPonte("B", 0)
         pon.Descr = descr
+        pon.Nota = "Nota per la relazione"
         Dim s As ZenvozoIO.Salva = ZenvozoIO.Salva.nulla
         pon.Salva(ZenvozoIO.connUte, s)
 
@@ -35,6 +36,7 @@ Public Class ArchivioFormTests
         Dim letto = Assert.IsType(Of Iris.ClsPonteB)(aperti.Single)
         Assert.Equal(descr, letto.Descr)
         Assert.Equal("B", letto.Cat)
+        Assert.Equal("Nota per la relazione", letto.Nota)
     End Sub
 
     <Fact>
@@ -160,7 +162,7 @@ Public Class ArchivioFormTests
         End Using
     End Sub
 
-    ''' <summary> Il ponte importato da XML in FrmPonti prende il nome del file, senza cartelle né estensione, e la sua struttura, aggiunta ai componenti, ha la sua trasmittanza </summary>
+    ''' <summary> Il ponte importato da XML in FrmPonti prende il nome del file, senza cartelle né estensione, e la sua struttura, aggiunta ai componenti, ha i suoi strati e la sua trasmittanza </summary>
     <Fact>
     Public Sub PonteImportatoDaXmlColNomeDelFile()
         NuovoProgetto()
@@ -173,6 +175,7 @@ Public Class ArchivioFormTests
             Assert.Empty(Premi(frm, "BtnXML", percorso))
         End Using
         Assert.Equal(nome, Iris.modIris.Prog.Ponti.Single.Descr)
+        Assert.Equal({"Laterizio"}, Iris.modIris.Prog.ParProg.Single.materiali.Select(Function(m) m.Descr))
         Assert.Equal(1 / (0.13 + 0.6 + 0.04), Iris.modIris.Prog.ParProg.Single.U, 3)
     End Sub
 

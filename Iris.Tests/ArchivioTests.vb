@@ -26,4 +26,19 @@ Public Class ArchivioTests
         Assert.Equal(ConnectionState.Open, ZenvozoIO.connUte.State)
         Assert.Equal(Path.Combine(altra, "zenvozoU.db"), ZenvozoIO.connUte.FileName)
     End Sub
+
+    ''' <summary> Il giunto del serramento salvato in un archivio senza la tabella finGiunti la crea e vi si rilegge </summary>
+    <Fact>
+    Public Sub GiuntoInArchivioSenzaTabella()
+        NuovoProgetto()
+        Using cnn As New SQLite.SQLiteConnection("Data Source=" & Path.Combine(NuovaCartella(), "archivio.db"))
+            cnn.Open()
+            Dim fi As New ClsFinestra
+            fi.GiuntoTrasp.Psi = 0.08
+            fi.GiuntoTrasp.Salva(cnn, 7, 1, "finGiunti")
+            Dim letta As New ClsFinestra
+            letta.GiuntoTrasp.Apri(cnn, 7)
+            Assert.Equal(0.08, letta.GiuntoTrasp.Psi)
+        End Using
+    End Sub
 End Class

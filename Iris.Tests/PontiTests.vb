@@ -115,6 +115,27 @@ Public Class PontiTests
     End Sub
 
     ''' <summary>
+    ''' Balcone tra due ambienti riscaldati con un serramento nella struttura esterna: il flusso
+    ''' esterno è quello interno
+    ''' </summary>
+    <Fact>
+    Public Sub BalconeConSerramentoVersoLEsterno()
+        NuovoProgetto()
+        Dim pon As Iris.ClsPonte
+        Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
+            cnn.Open()
+            pon = Modello(cnn, "B", 3)
+        End Using
+        Iris.modIris.Prog.Ponti.Add(pon)
+        ' ambienti come dalle liste dell'editor: riscaldato, esterno, riscaldato
+        pon.cli.Bint(0) = 2 : pon.cli.Bint(1) = 0 : pon.cli.Bint(2) = 2
+        pon.ParInf.materiali.Last.cat = "SER"
+        pon.DefCondInt() : pon.CalcLungh() : pon.DefRs()
+        pon.Calcola()
+        Assert.Equal(pon.FlussoInt, pon.FlussoEst, 6)
+    End Sub
+
+    ''' <summary>
     ''' "Aggiungi nuovo" due volte con la stessa categoria: FrmNuovoPonte, riusata, ne elenca i
     ''' modelli anche la seconda volta
     ''' </summary>

@@ -4,8 +4,8 @@ Imports MigraDocCore.DocumentObjectModel
 
 ''' <summary>
 ''' Regole di ponti, progetto e relazione provate dal lavoro in cui stanno: umidità in percento,
-''' divisione di uno strato, solaio mancante, flussi nella relazione, provincia riaperta, apostrofo
-''' nel nome del cassonetto
+''' divisione di uno strato, frecce e annulla nell'editor, solaio mancante, flussi nella relazione,
+''' provincia riaperta, gradi della località, apostrofo nel nome del cassonetto
 ''' </summary>
 Public Class SvistaTests
 
@@ -74,6 +74,43 @@ Public Class SvistaTests
         End Using
     End Sub
 
+    ''' <summary> Freccia a destra sull'ultima colonna: la selezione resta nella griglia del ponte </summary>
+    <Fact>
+    Public Sub FrecciaOltreLUltimaColonna()
+        Using f = Apri(Ponte("W"))
+            Dim graf As ClsGraf = GetType(FrmDefPonte).GetField("grafica", Privato).GetValue(f)
+            Dim ultima = {f.ponte.nodo.N + 1, 1}
+            graf.SelMat.Clear() : graf.SelMat.Add(ultima)
+            f.ActiveControl = f.Controls.Find("PicGraf", True).Single
+            Tasto(f, "KeyDown", Keys.Right)
+            Assert.Equal({ultima}, graf.SelMat)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Annulla fino allo stato d'apertura, poi una modifica nuova: annullandola si torna a quello
+    ''' stato e non oltre, alle modifiche abbandonate
+    ''' </summary>
+    <Fact>
+    Public Sub AnnullaFinoAllAperturaPoiNuovaModifica()
+        Using f = Apri(Ponte("W"))
+            Dim m0 = f.ponte.nodo.M
+            Dim dividi = Sub()
+                             Dim graf As ClsGraf = GetType(FrmDefPonte).GetField("grafica", Privato).GetValue(f)
+                             graf.SelMat.Clear() : graf.SelMat.Add({1, 1})
+                             f.ActiveControl = f.Controls.Find("PicGraf", True).Single
+                             Tasto(f, "KeyDown", Keys.Control Or Keys.H)
+                         End Sub
+            Dim annulla = CType(f.Controls.Find("BtnUndo", True).Single, Button)
+            dividi() : dividi()
+            annulla.PerformClick() : annulla.PerformClick()
+            dividi()
+            annulla.PerformClick() : annulla.PerformClick()
+            Assert.Equal(m0, f.ponte.nodo.M)
+            Assert.False(annulla.Enabled)
+        End Using
+    End Sub
+
     ''' <summary> Solaio sinistro senza spessore: VerificaPonte dà il codice 4 e il calcolo lo chiede </summary>
     <Fact>
     Public Sub SolaioSinistroMancante()
@@ -111,6 +148,40 @@ Public Class SvistaTests
             f.MdiParent.Show()
             f.Show()
             Assert.Equal("MI - MILANO", f.Controls.Find("cboProv2", True).Single.Text)
+        End Using
+        Using cnn As New OleDbConnection(Prog.Clima.ConnCli.ConnectionString)
+            cnn.Open()
+            Dim cmd As New OleDbCommand("INSERT INTO confProv (sigla, siglaConf) VALUES ('MI', 'TO')", cnn)
+            cmd.ExecuteNonQuery()
+            Try
+                Prog.Clima.SiglaRif = "TO"
+                Using f As New FrmClimaEst
+                    f.MdiParent.Show()
+                    f.Show()
+                    Assert.Equal("TO - TORINO", f.Controls.Find("cboProv2", True).Single.Text)
+                End Using
+            Finally
+                cmd.CommandText = "DELETE FROM confProv WHERE sigla='MI'"
+                cmd.ExecuteNonQuery()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary> Un tasto nei gradi che restano quelli lascia primi e secondi, anche da 30' in su </summary>
+    <Fact>
+    Public Sub GradiDellaLocalitaRiletti()
+        NuovoProgetto()
+        Using f As New FrmClimaEst
+            f.MdiParent.Show()
+            f.Show()
+            With Prog.Clima
+                .Lat = 41.9 : .LatMin = 54 : .Longitudine = 7.683333 : .LongMin = 41
+            End With
+            For Each c In {("txtLatGr", "41"), ("txtLongGr", "7")}
+                Casella(f, c.Item1).Text = c.Item2
+                Tasto(Casella(f, c.Item1), "KeyUp", Keys.Right)
+            Next
+            Assert.Equal({54, 41}, {Prog.Clima.LatMin, Prog.Clima.LongMin})
         End Using
     End Sub
 

@@ -109,7 +109,8 @@ Partial Public MustInherit Class ClsPonte
         U DOUBLE DEFAULT 0,
         bSempl BYTE DEFAULT 0,
         potenza DOUBLE DEFAULT 0,
-        spessSb DOUBLE DEFAULT 0)"
+        spessSb DOUBLE DEFAULT 0,
+        nota TEXT)"
 
         Dim cmd As New SQLiteCommand(strSql, cnn)
         Try
@@ -268,7 +269,7 @@ Partial Public MustInherit Class ClsPonte
 
     Overrides Sub Salva(cnn As SQLite.SQLiteConnection, ID As Integer)
         Dim cmd As New SQLiteCommand("", cnn)
-        cmd.CommandText = "INSERT INTO ponti (ID, cat, descr, bCond, bMuffa, PsiInt, PsiEst, Rse, RsiV, RsiOa, RsiOb, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso) VALUES (@ID, @cat, @descr, @bCond, @bMuffa, @PsiInt, @PsiEst, @Rse, @RsiV, @RsiOa, @RsiOb, @descrParInf, @descrParSup, @descrSolSx, @descrSolDx, @bPosIso)"
+        cmd.CommandText = "INSERT INTO ponti (ID, cat, descr, bCond, bMuffa, PsiInt, PsiEst, Rse, RsiV, RsiOa, RsiOb, descrParInf, descrParSup, descrSolSx, descrSolDx, bPosIso, nota) VALUES (@ID, @cat, @descr, @bCond, @bMuffa, @PsiInt, @PsiEst, @Rse, @RsiV, @RsiOa, @RsiOb, @descrParInf, @descrParSup, @descrSolSx, @descrSolDx, @bPosIso, @nota)"
 
         With cmd.Parameters
             .AddWithValue("@ID", ID)
@@ -287,6 +288,7 @@ Partial Public MustInherit Class ClsPonte
             .AddWithValue("@descrSolSx", SolSx.Descr)
             .AddWithValue("@descrSolDx", SolDx.Descr)
             .AddWithValue("@bPosIso", BposIso)
+            .AddWithValue("@nota", Nota)
         End With
         Try
             cmd.ExecuteNonQuery()
@@ -356,6 +358,13 @@ Partial Public MustInherit Class ClsPonte
 
             Try
                 mCmd.CommandText = "ALTER TABLE ponti ADD bPosIso TINYINT DEFAULT 0"
+                mCmd.ExecuteNonQuery()
+            Catch
+
+            End Try
+
+            Try
+                mCmd.CommandText = "ALTER TABLE ponti ADD nota TEXT"
                 mCmd.ExecuteNonQuery()
             Catch
 

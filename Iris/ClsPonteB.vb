@@ -370,8 +370,8 @@ Public Class ClsPonteB
 
             flI1 = elFin.FlPar(0) + elFin.FlSol(0) + elFin.FlFinV(0) + elFin.FlFinH(0)
             flI2 = elFin.FlPar(2) + elFin.FlSol(2) + elFin.FlFinV(2) + elFin.FlFinH(2)
-            flE1 = -elFin.FlPar(1) + elFin.FlFinV(1)
-            flE2 = -elFin.FlSol(1) + elFin.FlFinH(1)
+            flE1 = -elFin.FlPar(1) - elFin.FlFinV(1)
+            flE2 = -elFin.FlSol(1) - elFin.FlFinH(1)
             If elFin.FlFinV(1) + elFin.FlFinH(1) <> 0 And elFin.FlFinV(1) * elFin.FlFinH(1) = 0 Then
                 If elFin.FlFinV(1) <> 0 And elFin.FlFinH(1) = 0 Then
                     ModFluFin(1, mParInf.Lungh, mParSup.U)

@@ -65,7 +65,7 @@ Public Class FrmClimaEst
                 ' FindString matches the start of "sigla - prov", so the sigla finds its province.
                 cboProv.SelectedIndex = cboProv.FindString(.Sigla.Trim)
                 cboComune.SelectedValue = .ID
-                cboProv2.SelectedIndex = cboProv2.FindString(.Sigla)
+                cboProv2.SelectedIndex = cboProv2.FindString(.SiglaRif)
             End If
         End With
         bSyncing = False
@@ -183,9 +183,9 @@ Public Class FrmClimaEst
             Prog.Clima.LatGr = 0
         Else
             Prog.Clima.LatGr = ZenvozoUtil.Val(txtLatGr.Text)
-            ' CInt rounds, so 45.6 compares as 46. When the whole degrees change, minutes and
-            ' seconds are reset.
-            If CInt(Prog.Clima.Lat) <> Prog.Clima.LatGr Then
+            ' Fix drops the fraction, so 45.6 compares as 45. When the whole degrees change,
+            ' minutes and seconds are reset.
+            If Fix(Prog.Clima.Lat) <> Prog.Clima.LatGr Then
                 Prog.Clima.LatMin = 0
                 Prog.Clima.LatSec = 0
                 txtLatPr.Text = ""
@@ -212,7 +212,7 @@ Public Class FrmClimaEst
             Prog.Clima.LongGr = 0
         Else
             Prog.Clima.LongGr = ZenvozoUtil.Val(txtLongGr.Text)
-            If CInt(Prog.Clima.Longitudine) <> Prog.Clima.LongGr Then
+            If Fix(Prog.Clima.Longitudine) <> Prog.Clima.LongGr Then
                 Prog.Clima.LongMin = 0
                 Prog.Clima.LongSec = 0
                 txtLongPr.Text = ""

@@ -163,7 +163,7 @@ Partial Public Class FrmDefPonte
     ''' past IDvers are discarded first.
     ''' </summary>
     Private Sub AddPonte()
-        If IDvers > 0 Then
+        If IDvers >= 0 Then
             If IDvers < ponti.Count - 1 Then
                 ponti.RemoveRange(IDvers + 1, ponti.Count - IDvers - 1)
             End If

@@ -358,8 +358,8 @@ Partial Public Class FrmDefPonte
         Dim dir As Point = directions(e.KeyCode)
         Dim c As Integer = l(0) + dir.X
         Dim r As Integer = l(1) + dir.Y
-        ' A move past column 0 or row 0 is ignored and keeps the current selection.
-        If c < 0 OrElse r < 0 Then Exit Sub
+        ' A move past the first or last column or row is ignored and keeps the current selection.
+        If c < 0 OrElse r < 0 OrElse c > ponte.nodo.N + 1 OrElse r > ponte.nodo.M + 1 Then Exit Sub
         If e.Shift Then
             grafica.SelMat.Clear()
             ' selezionare quello di partenza e tutti fino a quello raggiunto

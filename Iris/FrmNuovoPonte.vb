@@ -15,7 +15,7 @@ Public Class FrmNuovoPonte
         modIris.Prog.ColForm(Me)
     End Sub
 
-    Private Sub Lbl_Click(sender As Object, e As EventArgs) Handles lblGWa.Click, LblAa.Click, LblSNr.Click, lblGWb.Click, lblGWb.Click, lblP.Click, lblS.Click, lblIF.Click, lblR.Click, lblB.Click, LblSNw.Click, LblR1.Click, LblWb.Click, LblWc.Click, LblT.Click, lblAb.Click, lblBw.Click, lblGF.Click, lblIWb.Click, lblIWa.Click, lblWa.Click, lblGWa.Click, lblCb.Click, lblCa.Click, lblPP.Click
+    Private Sub Lbl_Click(sender As Object, e As EventArgs) Handles lblGWa.Click, LblAa.Click, LblSNr.Click, lblGWb.Click, lblP.Click, lblS.Click, lblIF.Click, lblR.Click, lblB.Click, LblSNw.Click, LblR1.Click, LblWb.Click, LblWc.Click, LblT.Click, lblAb.Click, lblBw.Click, lblGF.Click, lblIWb.Click, lblIWa.Click, lblWa.Click, lblCb.Click, lblCa.Click, lblPP.Click
         Dim Lbl As Label = CType(sender, Label)
         ' lblR and LblR1 share the Tag "R", so both zones open the same category.
         cat = Lbl.Tag.ToString
@@ -54,6 +54,7 @@ Public Class FrmNuovoPonte
             Catch
             End Try
         Loop
+        dr1.Close()
 
     End Sub
 

@@ -140,8 +140,8 @@ Module ModXml
                 stru.materiali.Reverse()
 
                 ' A structure is added to the project only when no wall with the same description
-                ' exists.
-                If Not Prog.ParProg.Any(Function(x) x.Descr = stru.Descr) Then Prog.ParProg.Add(stru)
+                ' exists, as a copy, so the border layers added below stay out of the project wall.
+                If Not Prog.ParProg.Any(Function(x) x.Descr = stru.Descr) Then stru.CalcTot() : Prog.ParProg.Add(stru.Clone)
 
                 ' The position of the structure in the file (1st to 4th counted) picks its
                 ' SelStrutt slot for each bridge code.

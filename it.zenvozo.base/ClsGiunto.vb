@@ -479,6 +479,7 @@ Public Class ClsGiunto
             cmd.ExecuteNonQuery()
             Try
                 cmd.CommandText = $"UPDATE {sTab} SET cat=? WHERE ID={ID} AND tipo=0"
+                If IDpar > 0 Then cmd.CommandText &= $" AND IDpar={IDpar}"
                 cmd.Parameters.AddWithValue("@cat", If(Cat, ""))
                 cmd.ExecuteNonQuery()
             Catch
@@ -537,6 +538,7 @@ Public Class ClsGiunto
             cmd.ExecuteNonQuery()
         Catch ex As Exception When ex.Message Like "*no such table*"
             CreaTabella(cnn, sTab)
+            cmd.ExecuteNonQuery()
         Catch
             Try
                 If ti = 0 Then
