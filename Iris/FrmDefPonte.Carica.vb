@@ -163,10 +163,8 @@ Partial Public Class FrmDefPonte
     ''' past IDvers are discarded first.
     ''' </summary>
     Private Sub AddPonte()
-        If IDvers >= 0 Then
-            If IDvers < ponti.Count - 1 Then
-                ponti.RemoveRange(IDvers + 1, ponti.Count - IDvers - 1)
-            End If
+        If IDvers < ponti.Count - 1 Then
+            ponti.RemoveRange(IDvers + 1, ponti.Count - IDvers - 1)
         End If
         ponti.Add(ponte.Clone)
         ' IDvers is set one past the last snapshot, marking the live state as unsaved (see Undo).
