@@ -24,14 +24,19 @@ Public Class PontiTests
         Return CType(forms.FrmMainIris, Form)
     End Function
 
-    ''' <summary> Modello ID di iris.mdb aggiunto a un progetto nuovo e calcolato, come da "Calcola tutti" </summary>
-    Friend Shared Function Calcolato(cat As String, id As Integer) As Iris.ClsPonte
+    ''' <summary> Modello ID di iris.mdb aggiunto a un progetto nuovo </summary>
+    Private Shared Function Aggiunto(cat As String, id As Integer) As Iris.ClsPonte
         NuovoProgetto()
         Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
             cnn.Open()
-            Calcolato = Modello(cnn, cat, id)
+            Aggiunto = Modello(cnn, cat, id)
         End Using
-        Iris.modIris.Prog.Ponti.Add(Calcolato)
+        Iris.modIris.Prog.Ponti.Add(Aggiunto)
+    End Function
+
+    ''' <summary> Modello ID di iris.mdb aggiunto a un progetto nuovo e calcolato, come da "Calcola tutti" </summary>
+    Friend Shared Function Calcolato(cat As String, id As Integer) As Iris.ClsPonte
+        Calcolato = Aggiunto(cat, id)
         Calcolato.Calcola()
     End Function
 
@@ -120,13 +125,7 @@ Public Class PontiTests
     ''' </summary>
     <Fact>
     Public Sub BalconeConSerramentoVersoLEsterno()
-        NuovoProgetto()
-        Dim pon As Iris.ClsPonte
-        Using cnn = Conn(Path.Combine(ZenvozoIO.percorsoAppl, "DATI", "iris.mdb"))
-            cnn.Open()
-            pon = Modello(cnn, "B", 3)
-        End Using
-        Iris.modIris.Prog.Ponti.Add(pon)
+        Dim pon = Aggiunto("B", 3)
         ' ambienti come dalle liste dell'editor: riscaldato, esterno, riscaldato
         pon.cli.Bint(0) = 2 : pon.cli.Bint(1) = 0 : pon.cli.Bint(2) = 2
         pon.ParInf.materiali.Last.cat = "SER"

@@ -31,6 +31,15 @@ Public Class SvistaTests
         Return f
     End Function
 
+    ''' <summary> Seleziona la cella del disegno e vi preme i tasti, come nell'editor; dà la grafica </summary>
+    Private Shared Function TastoSullaCella(f As FrmDefPonte, cella As Integer(), tasti As Keys) As ClsGraf
+        Dim graf As ClsGraf = GetType(FrmDefPonte).GetField("grafica", Privato).GetValue(f)
+        graf.SelMat.Clear() : graf.SelMat.Add(cella)
+        f.ActiveControl = f.Controls.Find("PicGraf", True).Single
+        Tasto(f, "KeyDown", tasti)
+        Return graf
+    End Function
+
     ''' <summary> Solleva l'evento del controllo (KeyUp, KeyDown) come al tasto premuto o rilasciato </summary>
     Private Shared Sub Tasto(c As Control, evento As String, tasti As Keys)
         GetType(Control).GetMethod("On" & evento, Privato).Invoke(c, {New KeyEventArgs(tasti)})
@@ -58,12 +67,7 @@ Public Class SvistaTests
     <Fact>
     Public Sub DividiStratoDaTastiera()
         Using f = Apri(Ponte("W"))
-            Dim graf As ClsGraf = GetType(FrmDefPonte).GetField("grafica", Privato).GetValue(f)
-            Dim premi = Sub(cella As Integer(), k As Keys)
-                            graf.SelMat.Clear() : graf.SelMat.Add(cella)
-                            f.ActiveControl = f.Controls.Find("PicGraf", True).Single
-                            Tasto(f, "KeyDown", Keys.Control Or k)
-                        End Sub
+            Dim premi = Sub(cella As Integer(), k As Keys) TastoSullaCella(f, cella, Keys.Control Or k)
             premi({1, 1}, Keys.H)
             Assert.Equal({4, 4}, {f.ponte.nodo.M, f.ponte.SolDx.materiali.Count})
             premi({1, 0}, Keys.H)
@@ -78,11 +82,8 @@ Public Class SvistaTests
     <Fact>
     Public Sub FrecciaOltreLUltimaColonna()
         Using f = Apri(Ponte("W"))
-            Dim graf As ClsGraf = GetType(FrmDefPonte).GetField("grafica", Privato).GetValue(f)
             Dim ultima = {f.ponte.nodo.N + 1, 1}
-            graf.SelMat.Clear() : graf.SelMat.Add(ultima)
-            f.ActiveControl = f.Controls.Find("PicGraf", True).Single
-            Tasto(f, "KeyDown", Keys.Right)
+            Dim graf = TastoSullaCella(f, ultima, Keys.Right)
             Assert.Equal({ultima}, graf.SelMat)
         End Using
     End Sub
@@ -95,12 +96,7 @@ Public Class SvistaTests
     Public Sub AnnullaFinoAllAperturaPoiNuovaModifica()
         Using f = Apri(Ponte("W"))
             Dim m0 = f.ponte.nodo.M
-            Dim dividi = Sub()
-                             Dim graf As ClsGraf = GetType(FrmDefPonte).GetField("grafica", Privato).GetValue(f)
-                             graf.SelMat.Clear() : graf.SelMat.Add({1, 1})
-                             f.ActiveControl = f.Controls.Find("PicGraf", True).Single
-                             Tasto(f, "KeyDown", Keys.Control Or Keys.H)
-                         End Sub
+            Dim dividi = Sub() TastoSullaCella(f, {1, 1}, Keys.Control Or Keys.H)
             Dim annulla = CType(f.Controls.Find("BtnUndo", True).Single, Button)
             dividi() : dividi()
             annulla.PerformClick() : annulla.PerformClick()
